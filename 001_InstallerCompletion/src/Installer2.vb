@@ -1,0 +1,3 @@
+Friend Class Installer2
+
+End Class

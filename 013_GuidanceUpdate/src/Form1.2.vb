@@ -1,0 +1,10 @@
+Imports Microsoft.Win32
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+
+#End Region
+End Class

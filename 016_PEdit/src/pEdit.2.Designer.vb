@@ -1,0 +1,59 @@
+Partial Class pEdit
+    Inherits System.Windows.Forms.Form
+#Region " Windows Form Designer generated code "
+    Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
+    Friend WithEvents debugStopAllMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents tbDebugSeperate As System.Windows.Forms.ToolBarButton
+    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents debugToggleBreakMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents debugClearBreakMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents FileImportExportMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents FileImportProjectMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents FileExportProjectMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents toolLayoutMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents toolLoadDefaultLayout As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem17 As System.Windows.Forms.MenuItem
+    Friend WithEvents robPanic As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+    Friend WithEvents helpProductActivationMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents WebLoginMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents WebOperatorMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents WebPendantMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents WebStartupMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents TimerBlinkIE As System.Windows.Forms.Timer
+    Friend WithEvents debugClearModule As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents fileCache As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents FileChangeIP As System.Windows.Forms.MenuItem
+    Friend WithEvents debugStartCompileOnlyMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents FileCloseAllEditorsMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem16 As System.Windows.Forms.MenuItem
+    Friend WithEvents debugShowVariableMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents separator0 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents fileConnectToggle As System.Windows.Forms.ToolBarButton
+    Friend WithEvents MenuItem19 As System.Windows.Forms.MenuItem
+    Friend WithEvents jogToMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem20 As System.Windows.Forms.MenuItem
+    Friend WithEvents debugEvaluateMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents toolAdvancedMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents toolClearEditorCacheMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents tbJogTo As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents WebDialogMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolRefreshKeywordList As System.Windows.Forms.MenuItem
+    Friend WithEvents editGoBack As System.Windows.Forms.ToolBarButton
+    Friend WithEvents editGoForward As System.Windows.Forms.ToolBarButton
+    Friend WithEvents separator7 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents WebLocalIOMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents editGoBackMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents editGoForwardMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem23 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem21 As System.Windows.Forms.MenuItem
+    Friend WithEvents debugRpcErrorsMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents debugRpcDebugMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents debugExceptionsMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents GoClearHistoryMenuItem As System.Windows.Forms.MenuItem
+#End Region
+End Class

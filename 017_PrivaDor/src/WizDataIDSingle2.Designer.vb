@@ -1,0 +1,58 @@
+Partial Class WizDataIDSingle2
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents lblDescription As System.Windows.Forms.Label
+    Friend WithEvents txtCh1 As System.Windows.Forms.TextBox
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.lblDescription = New System.Windows.Forms.Label()
+        Me.txtCh1 = New System.Windows.Forms.TextBox()
+        Me.SuspendLayout()
+        '
+        'lblDescription
+        '
+        Me.lblDescription.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblDescription.Location = New System.Drawing.Point(0, 0)
+        Me.lblDescription.Name = "lblDescription"
+        Me.lblDescription.Size = New System.Drawing.Size(152, 20)
+        Me.lblDescription.TabIndex = 0
+        Me.lblDescription.Text = "Description"
+        Me.lblDescription.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtCh1
+        '
+        Me.txtCh1.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.txtCh1.Location = New System.Drawing.Point(160, 0)
+        Me.txtCh1.Name = "txtCh1"
+        Me.txtCh1.Size = New System.Drawing.Size(80, 20)
+        Me.txtCh1.TabIndex = 1
+        Me.txtCh1.Text = ""
+        Me.txtCh1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'WizDataIDSingle2
+        '
+        Me.Controls.Add(Me.txtCh1)
+        Me.Controls.Add(Me.lblDescription)
+        Me.Name = "WizDataIDSingle2"
+        Me.Size = New System.Drawing.Size(248, 21)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,64 @@
+Partial Class wzdQuickRobot
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents AxisNumPage As ActiproSoftware.Wizard.WizardPage
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+
+    Friend WithEvents gbJointOnlyKine As System.Windows.Forms.GroupBox
+    Friend WithEvents lbJointOnlyInfo As System.Windows.Forms.Label
+    Friend WithEvents lbJointOnlyNumber As System.Windows.Forms.Label
+    Friend WithEvents cbJointOnlyNumber As System.Windows.Forms.ComboBox
+    Friend WithEvents gbXYZTKine As System.Windows.Forms.GroupBox
+    Friend WithEvents lbXYXTInfo As System.Windows.Forms.Label
+    Friend WithEvents chbXYZT_X As System.Windows.Forms.CheckBox
+    Friend WithEvents chbXYZT_Y As System.Windows.Forms.CheckBox
+    Friend WithEvents chbXYZT_Z As System.Windows.Forms.CheckBox
+    Friend WithEvents chbXYZT_Theta As System.Windows.Forms.CheckBox
+    Friend WithEvents gbModDefRobot As System.Windows.Forms.GroupBox
+    Friend WithEvents lbModDefRobot As System.Windows.Forms.Label
+    Friend WithEvents cbModDefRobot As System.Windows.Forms.ComboBox
+    Friend WithEvents gbModDefAxis As System.Windows.Forms.GroupBox
+    Friend WithEvents lbModDefAxis As System.Windows.Forms.Label
+    Friend WithEvents cbModDefAxis As System.Windows.Forms.ComboBox
+    Friend WithEvents btnSaveToFolder As Button
+    Friend WithEvents Label5 As Label
+    Friend WithEvents fbFolder As FolderBrowserDialog
+    Friend WithEvents rbLoadFiles As RadioButton
+    Friend WithEvents lbLoadFiles As Label
+    Friend WithEvents btnModDefRename As Button
+    Friend WithEvents ScaFacPage As ActiproSoftware.Wizard.WizardPage
+    Friend WithEvents gbScaFacRobot As GroupBox
+    Friend WithEvents lbScaFacRobot As Label
+    Friend WithEvents cbScaFacRobot As ComboBox
+    Friend WithEvents lineScaFac1 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents lblScaFacScale As Label
+    Friend WithEvents gridScaFacScale As DataGridBig12
+    Friend WithEvents gridScaFacEnc As DataGridBig12
+    Friend WithEvents lblScaFacEnc As Label
+    Friend WithEvents gridScaFacGearRatio As DataGridBig12
+    Friend WithEvents lblScaFacGearRatio As Label
+    Friend WithEvents gridScaFacPitch As DataGridBig12
+    Friend WithEvents lblScaFacPitch As Label
+    Friend WithEvents lblScaFacScaleFoot As Label
+    Friend WithEvents lblScaFacInfo As Label
+    Friend WithEvents cbModDefModel As ComboBox
+    Friend WithEvents lblModDefScale As Label
+    Friend WithEvents txtModDefScale As TextBox
+    Friend WithEvents ModDefMotorSelect As MotorSelectControl2
+    Friend WithEvents lbModDefModel As Label
+    Friend WithEvents lbModDefGearRatio As Label
+    Friend WithEvents txtModDefGearRatio As TextBox
+    Friend WithEvents txtModDefLimit As TextBox
+    Friend WithEvents txtModDefMotorFile As TextBox
+    Friend WithEvents lblModDefMotorFile As Label
+    Friend WithEvents lblModDefLimit As Label
+    Friend WithEvents gbModDefModel As GroupBox
+    Friend WithEvents gbModSelMotor As GroupBox
+    Friend WithEvents lblModDefInfo2 As Label
+    Friend WithEvents lblModDefInfo4 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents lblModDefInfo3 As Label
+    Friend WithEvents lblStoreConfigWarning As Label
+End Class
