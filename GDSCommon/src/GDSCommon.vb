@@ -1,0 +1,108 @@
+Imports System.IO
+
+Namespace GDSCommon
+
+    ''' <summary>
+    ''' Settings and paths that the editor, the update tools and the configuration parts share.
+    ''' The programs load and save these through their own preference files.
+    ''' </summary>
+    Public Module GDSCommon
+
+        Public AppDir As String = Application.StartupPath
+        Public FilePreferences As String = "Preferences.gpr"
+
+        Public IpAddress As String = ""
+        Public IsConnected As Boolean = False
+        Public projectFolder() As String = {""}
+        Public projectFolderHistory() As String = {"", "", "", "", ""}
+        Public prefFlashPartition As String = "/flash"
+
+        Public ShowStatusBar As Boolean = True
+        Public ShowToolBar As Boolean = True
+        Public MaximizeOnStart As Boolean = False
+        Public AutoPrompt As Boolean = True
+        Public AutoBrowserHelp As Boolean = False
+        Public LogComEnabled As Boolean = False
+        Public LogFileName As String = "GplComm.log"
+        Public WinLastHeight As Integer = 0
+        Public WinLastWidth As Integer = 0
+        Public WinIgnoreSize As Boolean = False
+        Public SoftEstopActive As Boolean = False
+        Public UseWebPrompts As Boolean = False
+        Public UseHoverWhileEditing As Boolean = True
+        Public UsePassiveFTP As Boolean = True
+        Public EditorFontSize As Single = 10
+        Public EditorFontIsBold As Boolean = False
+        Public isAutoBackEnabled As Boolean = False
+        Public AutoBackFolder As String = AppDir & "\backup\"
+        Public SaveWithUTF8BOM As Boolean = True
+
+        ''' <summary>The program's folder, ending in a backslash.</summary>
+        Public Function GDSSharedPath() As String
+            Return AppDir & "\"
+        End Function
+
+        ''' <summary>The library folder beside the program, ending in a backslash.</summary>
+        Public Function GDSLibPath() As String
+            Return AppDir & "\Library\"
+        End Function
+
+        Public Function GDSHelpFile() As String
+            Return AppDir & "\GDS.chm"
+        End Function
+
+        ''' <summary>True when an OEM logo ships in the Oem folder.</summary>
+        Public Function GDSIsOEM() As Boolean
+            Return File.Exists(GDSSharedPath() & "Oem\oem_logo.jpg")
+        End Function
+
+        ''' <summary>The prefix of debug trace lines: the time of day.</summary>
+        Public Function PMonTag() As String
+            Return Now.ToString("HH:mm:ss.fff") & " "
+        End Function
+
+    End Module
+
+    ''' <summary>
+    ''' Settings of the configuration program.
+    ''' </summary>
+    Public Module GCUPreferences
+        Public IpAddress As String = ""
+        Public LibraryFolder As String = ""
+        Public RemoteFtpLibrary As String = ""
+        Public projectFolderHistory() As String = {"", "", "", "", ""}
+        Public MaximizeOnStart As Boolean = False
+        Public AutoPrompt As Boolean = True
+        Public LogComEnabled As Boolean = False
+        Public LogFileName As String = "GplComm.log"
+        Public WinLastHeight As Integer = 0
+        Public WinLastWidth As Integer = 0
+    End Module
+
+    ''' <summary>
+    ''' The program's log: one file in the program's folder, each line stamped with the time.
+    ''' </summary>
+    Public Class LogFile
+        Private Shared logPath As String = ""
+
+        Public Shared Sub Create(ByVal Name As String)
+            Try
+                logPath = Path.Combine(Application.StartupPath, Name & ".log")
+                File.WriteAllText(logPath, "")
+            Catch ex As Exception
+                logPath = ""
+            End Try
+        End Sub
+
+        Public Shared Sub WriteLine(ByVal Text As String)
+            If logPath = "" Then Return
+            Try
+                SyncLock GetType(LogFile)
+                    File.AppendAllText(logPath, Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & Text & Environment.NewLine)
+                End SyncLock
+            Catch ex As Exception
+            End Try
+        End Sub
+    End Class
+
+End Namespace

@@ -1,0 +1,56 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+
+''' <summary>
+''' A command-channel listener for tests: each line received is handed to Answer, and whatever
+''' it returns is written back as is (Nothing sends no reply).
+''' </summary>
+Public Class FakeController
+    Implements IDisposable
+
+    Private listener As TcpListener
+    Public ReadOnly Port As Integer
+    Public ReadOnly Received As New List(Of String)
+    Private ReadOnly answer As Func(Of String, String)
+
+    Public Sub New(ByVal answer As Func(Of String, String))
+        Me.answer = answer
+        listener = New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Port = CType(listener.LocalEndpoint, IPEndPoint).Port
+        Dim t As New Thread(AddressOf Serve)
+        t.IsBackground = True
+        t.Start()
+    End Sub
+
+    Public Shared Function Reply(ByVal data As String, Optional ByVal status As String = "0,""Success""") As String
+        Return "<DATA>" & data & "</DATA>" & vbCrLf & "<STATUS>" & status & "</STATUS>" & vbCrLf
+    End Function
+
+    Private Sub Serve()
+        Try
+            Using client As TcpClient = listener.AcceptTcpClient()
+                Dim reader As New StreamReader(client.GetStream())
+                Dim writer As New StreamWriter(client.GetStream())
+                writer.AutoFlush = True
+                Do
+                    Dim line As String = reader.ReadLine()
+                    If line Is Nothing Then Exit Do
+                    If line.Length = 0 Then Continue Do
+                    SyncLock Received
+                        Received.Add(line)
+                    End SyncLock
+                    Dim r As String = answer(line)
+                    If r IsNot Nothing Then writer.Write(r)
+                Loop
+            End Using
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        listener.Stop()
+    End Sub
+End Class

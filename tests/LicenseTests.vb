@@ -1,0 +1,47 @@
+Imports Xunit
+
+Public Class LicenseTests
+
+    ''' <summary>Closes the first-run activation message as a user answering No would.</summary>
+    Private Shared Function AnswerNo() As System.Windows.Forms.Timer
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.Modal Then f.DialogResult = DialogResult.No
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub FirstRunStartsTheTrialAndALaterCallCountsFromTheStoredDate()
+        ' app code 3 is one that no program uses, so the test leaves the programs' own trial alone
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("System.Options")
+        key.DeleteValue("bios3", False)
+        key.Close()
+        Dim lk As New License.LKey(3, New Integer() {1})
+        Dim days As Integer = -5
+        Dim t As System.Windows.Forms.Timer = AnswerNo()
+        lk.GDS_RemainingTime(days, False)
+        t.Stop()
+        Assert.Equal(30, days)
+        Dim stored As Object = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("System.Options").GetValue("bios3")
+        Assert.NotNull(stored)
+        days = -5
+        Assert.False(lk.GDS_RemainingTime(days, False))
+        Assert.Equal(30, days)
+        Assert.Equal(stored, Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("System.Options").GetValue("bios3"))
+    End Sub
+
+    <Fact>
+    Public Sub AWrongKeyIsRefusedAndNotStored()
+        Dim lk As New License.LKey(3, New Integer() {1})
+        Dim before As String = lk.GDS_GetUserKey()
+        Dim okay As Boolean = True
+        lk.GDS_AuthenticateKey("0000-0000-0000-0000", okay)
+        Assert.False(okay)
+        Assert.Equal(before, lk.GDS_GetUserKey())
+    End Sub
+
+End Class

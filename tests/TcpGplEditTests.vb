@@ -1,0 +1,69 @@
+Imports TcpGplEdit
+Imports Xunit
+
+Public Class TcpGplEditTests
+
+    Private Shared Function Connected(ByVal fake As FakeController) As Communications
+        Dim comm As New Communications
+        Assert.True(comm.Connect("127.0.0.1", fake.Port))
+        Return comm
+    End Function
+
+    <Fact>
+    Public Sub DataIdPutThenGetReturnsTheStoredValue()
+        Dim store As New Dictionary(Of String, String)
+        Using fake As New FakeController(
+            Function(line)
+                If line.StartsWith("PC(") Then
+                    Dim key As String = line.Substring(3, line.IndexOf(")"c) - 3)
+                    store(key) = line.Substring(line.IndexOf("=") + 1)
+                    Return FakeController.Reply("")
+                End If
+                Dim k As String = line.Substring(3).Trim()
+                Return FakeController.Reply(k & ",""Speed""=" & store(k))
+            End Function)
+            Dim comm As Communications = Connected(fake)
+            Dim put As New Communications.DataIDObj With {.objDataID = 600, .objDataUnit1 = 1, .objDataValue = "42"}
+            comm.DataIdPut(put)
+            Dim got As New Communications.DataIDObj With {.objDataID = 600, .objDataUnit1 = 1}
+            comm.DataIdGet(got)
+            Assert.Equal("PC(600,1,0,0)=42", fake.Received(0))
+            Assert.Equal("PD 600,1,0,0", fake.Received(1))
+            Assert.True(got.objIsValid)
+            Assert.Equal("42", got.objDataValue)
+            Assert.Equal("Speed", got.objDataIDdescription)
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ErrorStatusIsReportedWithItsCodeAndText()
+        Using fake As New FakeController(Function(line) FakeController.Reply("", "-702,""*Invalid command*"""))
+            Dim comm As Communications = Connected(fake)
+            Dim m As Communications.MessageObj = comm.SendCmd("Bogus")
+            Assert.True(m.objValid)
+            Assert.Equal(-702, m.objStatusCode)
+            Assert.Equal("*Invalid command*", m.objStatusDesc)
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReplySpreadOverLinesKeepsItsLinesAndSkipsStrayOutput()
+        Using fake As New FakeController(
+            Function(line) "noise" & vbCrLf & FakeController.Reply("first" & vbCrLf & "second"))
+            Dim comm As Communications = Connected(fake)
+            Dim m As Communications.MessageObj = comm.SendCmd("Show Thread")
+            Assert.Equal(0, m.objStatusCode)
+            Assert.Equal("first" & vbCrLf & "second", m.objData)
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MalformedReplyIsAFormatError()
+        Dim comm As New Communications
+        Assert.Throws(Of Exception)(Function() comm.DecodeMessage("<DATA>x</DATA> no status"))
+    End Sub
+
+End Class
