@@ -7,6 +7,9 @@ Public Class dlgSelectNode
         ServoNetworkSelect
         ChangeIPSelect
         ControllerSelect
+        ConfigureNodeNet = ChangeIPSelect
+        dlgChangeIP = ChangeIPSelect
+        SELECTSERVICETOOLNODE = ControllerSelect
     End Enum
 
     ''' <summary>

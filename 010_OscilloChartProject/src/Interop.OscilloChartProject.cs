@@ -9,11 +9,9 @@ namespace OscilloChartProject {
     /// These delegates are not exposed to COM. They are used only on the managed side to receive
     /// the component's events.
     /// </summary>
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void __OscilloChartPro_ClickEventHandler();
 
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void __OscilloChartPro_DblclickEventHandler();
 
@@ -21,15 +19,12 @@ namespace OscilloChartProject {
     /// All parameters are in/out by reference, so a handler can change them and the component
     /// receives the new values.
     /// </summary>
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void __OscilloChartPro_MouseDownEventHandler([In, Out] ref short Button, [In, Out] ref short Shift, [In, Out] ref float X, [In, Out] ref float Y) ;
 
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void __OscilloChartPro_MouseMoveEventHandler([In, Out] ref short Button, [In, Out] ref short Shift, [In, Out] ref float X, [In, Out] ref float Y) ;
 
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void __OscilloChartPro_MouseUpEventHandler([In, Out] ref short Button, [In, Out] ref short Shift, [In, Out] ref float X, [In, Out] ref float Y) ;
 
@@ -37,7 +32,6 @@ namespace OscilloChartProject {
     /// Point1, Point2, Ymin and Ymax are by reference in both directions, so a handler can adjust
     /// the zoom values before they return to the component.
     /// </summary>
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void __OscilloChartPro_ZoomInEventHandler(
             [In, Out] ref double Point1, 
@@ -45,7 +39,6 @@ namespace OscilloChartProject {
             [In, Out] ref double Ymin, 
             [In, Out] ref double Ymax) ;
 
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void __OscilloChartPro_ZoomOutEventHandler();
 
@@ -84,6 +77,26 @@ namespace OscilloChartProject {
         [DispId(1610809400)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void Refresh() ;
+
+        public virtual extern double Ymax { get; set; }
+        public virtual extern double Ymin { get; set; }
+        public virtual extern int CurrentPoint { get; set; }
+        public virtual extern object value { get; set; }
+        public virtual extern object PlotColors { get; set; }
+        public virtual extern PlotStyleEnum PlotStyle { get; set; }
+        public virtual extern uint CtlBackColor { get; set; }
+        public virtual extern bool UnZoom { get; set; }
+        public virtual extern float GridPixW { get; set; }
+        public virtual extern float GridPixH { get; set; }
+        public virtual extern bool Enabled { get; set; }
+        public virtual extern short Selected { get; set; }
+        public virtual extern bool ZoomFollowsMouse { get; set; }
+        public virtual extern bool PanUp { get; set; }
+        public virtual extern bool PanDown { get; set; }
+        public virtual extern int GridXDivs { get; set; }
+        public virtual extern int GridYDivs { get; set; }
+        public virtual extern int Width { get; set; }
+        public virtual extern int iClick { get; set; }
     }
 
     [Guid("3F835BDF-A84D-43E6-8C86-EBF3A3C42359")]
@@ -255,6 +268,10 @@ namespace OscilloChartProject {
         VerticalLines,
         
         LinesAndPoints,
+        
+        ANLINE,
+        
+        ChartPlotIndividually,
     }
     
     /// <summary>

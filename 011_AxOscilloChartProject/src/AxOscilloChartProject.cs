@@ -1,6 +1,6 @@
 using System;
 using System.ComponentModel;
-using AxHost = System.Windows.Forms.AxHost;
+using AxHost = OscilloChartStandIn.OscilloChartHost;
 using System.Windows.Forms;
 using OscilloChartProject;
 
@@ -22,7 +22,7 @@ namespace AxOscilloChartProject
     DefaultProperty("GridPixH"),
     Description("Hosts the OscilloChartPro ActiveX control"),
     ]
-    public class AxOscilloChartPro : System.Windows.Forms.AxHost
+    public class AxOscilloChartPro : AxHost
     {
 
         #region OscilloChartPro Event Delegates
@@ -39,25 +39,25 @@ namespace AxOscilloChartProject
         /// Raised when the user zooms in.
         /// </summary>
         [ Description("Raised when the user zooms in."), Category("Action") ]
-        public event __OscilloChartPro_ZoomInEventHandler OnZoomIn;  
+        public event __OscilloChartPro_ZoomInEventHandler ZoomIn;  
         ///<include file='CodeDoc\AxP_OscilloChartPro.xml' path='OscilloChartPro/Events/OnMouseUpEvent/*' />
         /// <summary>
         /// Raised when the user releases a mouse button.
         /// </summary>
         [ Description("Raised when the user releases a mouse button."), Category("Action") ]
-        public event __OscilloChartPro_MouseUpEventHandler OnMouseUpEvent;  
+        public event __OscilloChartPro_MouseUpEventHandler MouseUpEvent;  
         ///<include file='CodeDoc\AxP_OscilloChartPro.xml' path='OscilloChartPro/Events/OnMouseMoveEvent/*' />
         /// <summary>
         /// Raised when the user moves the mouse.
         /// </summary>
         [ Description("Raised when the user moves the mouse."), Category("Action") ]
-        public event __OscilloChartPro_MouseMoveEventHandler OnMouseMoveEvent;  
+        public event __OscilloChartPro_MouseMoveEventHandler MouseMoveEvent;  
         ///<include file='CodeDoc\AxP_OscilloChartPro.xml' path='OscilloChartPro/Events/OnMouseDownEvent/*' />
         /// <summary>
         /// Raised when the user presses a mouse button.
         /// </summary>
         [ Description("Raised when the user presses a mouse button."), Category("Action") ]
-        public event __OscilloChartPro_MouseDownEventHandler OnMouseDownEvent;  
+        public event __OscilloChartPro_MouseDownEventHandler MouseDownEvent;  
         ///<include file='CodeDoc\AxP_OscilloChartPro.xml' path='OscilloChartPro/Events/OnDblclick/*' />
         /// <summary>
         /// Raised when the user presses and releases the left mouse button twice
@@ -101,9 +101,9 @@ namespace AxOscilloChartProject
             // Handlers run synchronously inside the chart's callback. The multicaster reads the
             // ZoomInEvent fields back only after every handler has returned, so the last handler's
             // values win.
-            if ( OnZoomIn != null )
+            if ( ZoomIn != null )
             {
-                OnZoomIn(sender,eventArg);
+                ZoomIn(sender,eventArg);
             }
         } 
             
@@ -114,11 +114,11 @@ namespace AxOscilloChartProject
         [ Description("Raised when the user releases a mouse button.") ]
         public void RaiseOnMouseUpEvent( object sender, __OscilloChartPro_MouseUpEvent eventArg ) 
         {
-            if ( OnMouseUpEvent != null )
+            if ( MouseUpEvent != null )
             {
                 // The multicaster copies button, shift, x and y back to the chart after this call,
                 // so edits made here reach the control.
-                OnMouseUpEvent(sender,eventArg);
+                MouseUpEvent(sender,eventArg);
             }
         } 
             
@@ -131,9 +131,9 @@ namespace AxOscilloChartProject
         {
             // Runs for every mouse move the chart reports, so a slow handler delays the chart's
             // own callback.
-            if ( OnMouseMoveEvent != null )
+            if ( MouseMoveEvent != null )
             {
-                OnMouseMoveEvent(sender,eventArg);
+                MouseMoveEvent(sender,eventArg);
             }
         } 
             
@@ -144,11 +144,11 @@ namespace AxOscilloChartProject
         [ Description("Raised when the user presses a mouse button.") ]
         public void RaiseOnMouseDownEvent( object sender, __OscilloChartPro_MouseDownEvent eventArg ) 
         {
-            if ( OnMouseDownEvent != null )
+            if ( MouseDownEvent != null )
             {
                 // As with mouse up, the event object's fields are written back to the chart once
                 // this returns.
-                OnMouseDownEvent(sender,eventArg);
+                MouseDownEvent(sender,eventArg);
             }
         } 
             
@@ -240,39 +240,10 @@ namespace AxOscilloChartProject
         Description("Indicates a zoom out"),
         Category("Misc")
         ]
-        public bool ZoomOut
+        public object ZoomOut()
         {
-            get 
-            {
-                // A pure pass-through with no local state. The value lives only in the hosted
-                // control, and every read is a call into it.
-                return ocx.ZoomOut;
-            }
-
-            set
-            {
-                ocx.ZoomOut = (System.Boolean)value;
-            }
-        }
-
-        /// <summary>
-        /// <para>User: Indicates a zoom in</para>
-        /// </summary>
-        [
-        Description("Indicates a zoom in"),
-        Category("Misc")
-        ]
-        public bool ZoomIn
-        {
-            get 
-            {
-                return ocx.ZoomIn;
-            }
-
-            set
-            {
-                ocx.ZoomIn = (System.Boolean)value;
-            }
+            // A pure pass-through with no local state: the chart clears its own zoom.
+            return ocx.ZoomOut();
         }
 
         /// <summary>
@@ -527,6 +498,65 @@ namespace AxOscilloChartProject
                 // The setter lets the application overwrite the index the control holds.
                 ocx.iClick = (System.Int32)value;
             }
+        }
+
+        /// <summary>Top of the Y axis.</summary>
+        [Browsable(false)]
+        public double Ymax
+        {
+            get { return ocx.Ymax; }
+            set { ocx.Ymax = value; }
+        }
+
+        /// <summary>Bottom of the Y axis.</summary>
+        [Browsable(false)]
+        public double Ymin
+        {
+            get { return ocx.Ymin; }
+            set { ocx.Ymin = value; }
+        }
+
+        /// <summary>Index into value of the point under the mouse, -1 when there is none.</summary>
+        [Browsable(false)]
+        public int CurrentPoint
+        {
+            get { return ocx.CurrentPoint; }
+        }
+
+        /// <summary>The series to plot, Double(series, point).</summary>
+        [Browsable(false)]
+        public object value
+        {
+            get { return ocx.value; }
+            set { ocx.value = value; }
+        }
+
+        /// <summary>One OLE colour per series.</summary>
+        [Browsable(false)]
+        public int[] PlotColors
+        {
+            get { return (int[])ocx.PlotColors; }
+            set { ocx.PlotColors = value; }
+        }
+
+        [Browsable(false)]
+        public PlotStyleEnum PlotStyle
+        {
+            get { return ocx.PlotStyle; }
+            set { ocx.PlotStyle = value; }
+        }
+
+        [Browsable(false)]
+        public System.Drawing.Color CtlBackColor
+        {
+            get { return System.Drawing.ColorTranslator.FromOle((int)ocx.CtlBackColor); }
+            set { ocx.CtlBackColor = (uint)System.Drawing.ColorTranslator.ToOle(value); }
+        }
+
+        /// <summary>Removes the plotted data.</summary>
+        public void Clear()
+        {
+            ocx.Clear();
         }
     }
 }

@@ -18,6 +18,11 @@ Public Class Communications
         Public objStatusDesc As String = ""
         Public objValid As Boolean = False
         Public objRawMessage As String = ""
+
+        ''' <summary>Start options that RunProject takes in its stack-size place; None sends none.</summary>
+        Enum StartFlags
+            None = 0
+        End Enum
     End Class
 
     Public Class CmdStatus
@@ -69,6 +74,21 @@ Public Class Communications
             Running
             Paused
             ThreadError
+            ' The states that the editor tells apart by the names of later controller versions.
+            THREAD_INVALID
+            THREAD_IDLE
+            THREAD_EX_FG
+            THREAD_EX_BG
+            NOT_RUNNING
+            Not_Defined
+            Neg1_One
+            Blank
+            Ended
+            Halted
+            Runable
+            Off
+            Cycle_Stop
+            Break_Point
         End Enum
 
         Public objThreadState As ThreadState
@@ -180,6 +200,20 @@ Public Class Communications
         Stack
         StartupLog
         ErrorLog
+        lfc = StartupLog
+    End Enum
+
+    ''' <summary>
+    ''' Data IDs that the editor reads and writes by name: 234 is the power state that the pendant
+    ''' also reads, 241 the power switch it writes; the others are this project's numbering.
+    ''' </summary>
+    Enum DataIdCodes
+        eStat_SysState = 234
+        eStat_SwitchPwrState = 241
+        eGPL_RobotSpeedOverride = 650
+        eStat_HomePos = 660
+        eConfig_HomeAllState = 661
+        eWeb_GPLSetWebPrompt = 1701
     End Enum
 
     Enum StepFlags

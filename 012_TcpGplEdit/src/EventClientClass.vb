@@ -384,6 +384,11 @@ Public Class GPLEventObj
         EventThreadState
         EventErrorStatus
         EventOutput
+        ' The same codes by the editor's names.
+        NoEvent = EventPowerState
+        ThreadEvent = EventThreadState
+        ErrorEvent = EventErrorStatus
+        Informational = EventOutput
     End Enum
 
     Public StatusString As String

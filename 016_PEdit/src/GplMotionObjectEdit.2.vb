@@ -573,15 +573,15 @@ Partial Public Class GplMotionObjectEdit
     End Sub
 
     Private Sub InitControl()
-        ImageIndex(VarType.StringVariableRoot) = 8
-        ImageIndex(VarType.IntegerVariableRoot) = 9
-        ImageIndex(VarType.SingleVariableRoot) = 10
-        ImageIndex(VarType.DoubleVariableRoot) = 11
+        ImageIndex(ObjectType.MotionVariableStringRoot) = 8
+        ImageIndex(ObjectType.MotionVariableIntegerRoot) = 9
+        ImageIndex(ObjectType.MotionVariableSingleRoot) = 10
+        ImageIndex(ObjectType.MotionVariableDoubleRoot) = 11
 
-        VarTypeMap(VarType.StringVariableRoot) = PEdit.GplMotionObjectEdit.varType.StringVariable
-        VarTypeMap(VarType.IntegerVariableRoot) = PEdit.GplMotionObjectEdit.varType.IntegerVariable
-        VarTypeMap(VarType.SingleVariableRoot) = PEdit.GplMotionObjectEdit.varType.SingleVariable
-        VarTypeMap(VarType.DoubleVariableRoot) = PEdit.GplMotionObjectEdit.varType.DoubleVariable
+        VarTypeMap(ObjectType.MotionVariableStringRoot) = varType.StringVariable
+        VarTypeMap(ObjectType.MotionVariableIntegerRoot) = varType.IntegerVariable
+        VarTypeMap(ObjectType.MotionVariableSingleRoot) = varType.SingleVariable
+        VarTypeMap(ObjectType.MotionVariableDoubleRoot) = varType.DoubleVariable
 
         'init types array
         VarTypeName(0) = "String"

@@ -295,6 +295,38 @@ Partial Public Class GplMotionObjectEdit
     End Sub
 
     ''' <summary>
+    ''' Builds one variable from the text between its type's Variable tags, as EncodeOutput writes
+    ''' it: the name (with ",depth" for an array), then one "name = value" or "name(i) = value"
+    ''' line per element; string values lose their quotes.
+    ''' </summary>
+    Private Function DecodeMotionVariable(ByVal strMotionVariable As String, ByVal type As varType) As MotionVariableDefinition
+        Dim newVar As New MotionVariableDefinition
+        newVar.VariableTypeRw = type
+        If strMotionVariable Is Nothing OrElse strMotionVariable.Length = 0 Then Return newVar
+        Dim lines() As String = strMotionVariable.Split(vbLf)
+        Dim head() As String = lines(0).Split(","c)
+        newVar.BaseName = head(0).Trim
+        newVar.mvDisplayName = newVar.BaseName
+        If head.Length > 1 Then
+            newVar.IsArray = True
+            newVar.Arraydepth = CInt(head(1).Trim)
+        End If
+        For i As Integer = 1 To lines.Length - 1
+            Dim line As String = lines(i).Trim
+            If line.Length = 0 OrElse line.StartsWith("'") Then Continue For
+            Dim parts() As String = SplitOnFirst(line, "=")
+            If parts.Length < 2 Then Continue For
+            Dim index As Integer = 0
+            Dim k1 As Integer = parts(0).IndexOf("(")
+            If k1 >= 0 Then index = CInt(parts(0).Substring(k1 + 1, parts(0).IndexOf(")") - k1 - 1))
+            Dim value As String = parts(1).Trim
+            If type = varType.StringVariable Then value = value.Trim(ControlChars.Quote)
+            newVar.Value(index) = value
+        Next
+        Return newVar
+    End Function
+
+    ''' <summary>
     ''' Builds one location record from the text between the MotionLocation tags. Empty input
     ''' returns a default record.
     ''' </summary>

@@ -162,7 +162,7 @@ Partial Public Class GplMotionObjectEdit
 
             If MVar.IsArray = False Then
                 ' A scalar variable keeps its single value at index 0.
-                strValue = MVar(0)
+                strValue = MVar.Value(0)
                 If MVar.VariableType = varType.StringVariable Then
                     strValue = """" & strValue & """"
                 End If
@@ -171,7 +171,7 @@ Partial Public Class GplMotionObjectEdit
                 ' The loop runs to Arraydepth inclusive, which matches the declared upper bound. A
                 ' depth of 2 writes elements 0, 1 and 2.
                 For i = 0 To MVar.Arraydepth
-                    strValue = MVar(i)
+                    strValue = MVar.Value(i)
                     If MVar.VariableType = varType.StringVariable Then
                         strValue = """" & strValue & """"
                     End If

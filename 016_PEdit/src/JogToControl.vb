@@ -1,5 +1,5 @@
 Imports TcpGplEdit
-Imports GplMotionObjectEdit
+Imports PEdit.GplMotionObjectEdit
 Imports TCPGplEdit.Communications
 Imports System.Math
 

@@ -408,7 +408,7 @@ GPLError:
 
         ' "/a/Proj/Main.gpl" splits into "", "a", "Proj" and "Main.gpl" and returns "Proj". A path
         ' with fewer than three parts returns "".
-        splitPath = Path.Split("/", "\")
+        splitPath = Path.Split("/"c, "\"c)
 
         If (splitPath.Length > 2) Then
             Return splitPath(2)

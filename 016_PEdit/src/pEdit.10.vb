@@ -465,7 +465,7 @@ Partial Public Class pEdit
                 ' For example, "arm.gpo" uses "arm", and "a.b.gpo" also uses "a".
                 Dim nameComponents() As String = name.Split(New Char() {"."c})
 
-                documentText = objectEditor.Item(nameComponents(0))
+                documentText = objectEditor(nameComponents(0))
 
         End Select
 

@@ -21,7 +21,7 @@ Partial Public Class pEdit
 
         Dim DisconnectOkay As Boolean
         Dim ConnectedFlag As Boolean = True
-        Dim dlgS As New dlgStatus
+        Dim dlgS As New DalreVan.dlgStatus
         Dim aTool As ActiproSoftware.DockableWindow.DWToolWindow
 
         If IsConnected = True Then

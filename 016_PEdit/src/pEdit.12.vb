@@ -39,7 +39,7 @@ Partial Public Class pEdit
         ' Disabled first so the licence check and prompts run only once after the splash
         ' screen.
         TimerSplash.Enabled = False
-        SplashScreen.SplashScreen.CloseForm()
+        Global.SplashScreen.SplashScreen.CloseForm()
 
         lTempModule(0) = 1
         lModules = lTempModule
@@ -502,7 +502,7 @@ Partial Public Class pEdit
                 docText = editor.Document.Text
             Case Globals.ControlType.Transform
                 Dim module1 As String = GetModuleName(GPLTrackCurrent.FileName)
-                docText = objectEditor.GPLgetObject(module1)
+                docText = objectEditor(module1)
             Case Globals.ControlType.Debugger
                 docText = ""
         End Select

@@ -220,6 +220,25 @@ Partial Public Class pEdit
 		End If
 	End Sub
 
+	''' <summary>
+	''' Opens a file that the project manager or the controller resource window hands on: an
+	''' object file (.gpo) in the object editor, any other in a text editor, or brings its tab to
+	''' the front when the same file from the same origin is open already.
+	''' </summary>
+	Private Sub plFileEditEvent(ByVal fPath As String, ByVal fData As String, ByVal origin As Integer, ByVal isDebug As Boolean, ByVal projectList() As String, ByVal SkipLoadIfModified As Boolean)
+		Dim found As Boolean
+		Dim fileTitle As String = GetFileNameFromPath(fPath)
+		If fileTitle.ToLower.EndsWith(".gpo") Then
+			gplNewObjectEditor(fileTitle, fPath, CType(origin, Resource), found)
+			If Not found Then objectEditor(GetModuleName(fileTitle)) = fData
+		Else
+			gplNewEditor(fileTitle, fPath, CType(origin, Resource), found)
+			If Not found Then editor.Text = fData
+		End If
+		If Not found Then GPLTrackCurrent.IsModified = False
+		UpdateStatusBar()
+	End Sub
+
 	Private Sub plFileCloseEvent(ByVal Path As String, ByVal ftype As Integer, ByVal isDebug As Boolean, ByRef Status As Boolean)
 		Dim doc As DWDocumentWindow, hasWindow As Boolean, Tagnm As String, TrackItem As GPLTrackItem, SafeName As String, itemExists As Boolean
 

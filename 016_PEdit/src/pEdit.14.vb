@@ -322,12 +322,12 @@ Partial Public Class pEdit
                         Dim IsUTF8 As Boolean = False
                         Select Case Fixed
                             Case "t"
-                                Dim oEdit As TcpGplEdit.GplMotionObjectEdit
+                                Dim oEdit As GplMotionObjectEdit
                                 oEdit = doc.Child
                                 ' The object is looked up by the file name up to its first dot.
                                 ' For example, "arm.gpo" reads item "arm".
                                 Dim name As String = NewTkItm.FileName.Split(".")(0)
-                                Buffer = oEdit.Item(name)
+                                Buffer = oEdit(name)
                             Case EPrefix, EPrefixProtect
                                 Dim edit As GEdit
                                 edit = doc.Child
@@ -631,7 +631,7 @@ Partial Public Class pEdit
     Private Sub SetActivationState()
         Dim Lock() As Integer = {1}
         Dim objLic As New License.LKey(1, Lock)
-        objLic.GDS_RemainingTime(GDE_Activated)
+        objLic.GDS_RemainingTime(GDE_Activated, False)
         ' Zero locks the application. Every top-level menu and the toolbar are disabled and all
         ' tool windows are hidden. Then only Help and product activation are enabled again. Minus
         ' one and any other value leave the UI unchanged.

@@ -18,7 +18,7 @@ Imports ActiproSoftware.DockableWindow
 Imports ActiproSoftware.UIStudio
 Imports GPL
 Imports Tcpgogpl
-Imports gpo = GplMotionObjectEdit
+Imports gpo = PEdit.GplMotionObjectEdit
 
 Partial Public Class pEdit
     Inherits System.Windows.Forms.Form
@@ -442,7 +442,7 @@ Partial Public Class pEdit
                         motLoc.Yaw = GplParseEvalStr(EvalReturn, ".Yaw", 2)
                         motLoc.Pitch = GplParseEvalStr(EvalReturn, ".Pitch", 2)
                         motLoc.Roll = GplParseEvalStr(EvalReturn, ".Roll", 2)
-                    ElseIf LocationType = gpo.LocationType.Joint Then
+                    ElseIf LocationType = gpo.LocationType.Angles Then
                         Dim strMember(0) As String
                         ' For a name such as "loc.Pos", the angles are read from "loc", the part
                         ' before the first dot. Other names are used whole.

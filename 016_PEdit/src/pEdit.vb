@@ -137,15 +137,15 @@ Partial Public Class pEdit
     ''' </summary>
     Dim plFileManager As Pftp.fileManager
     Private plProject As Pproject.PreciseProject
-    Dim plOutput As Pedit.GplOutput
-    Dim plThreads As Pedit.GplThreading
-    Dim plConsole As Pedit.GplConsole
-    Dim plPendant As Pedit.JogControl
+    Dim plOutput As Global.PEdit.GplOutput
+    Dim plThreads As Global.PEdit.GplThreading
+    Dim plConsole As Global.PEdit.GplConsole
+    Dim plPendant As Global.PEdit.JogControl
     Dim plObjectBrowser As GPL.ObjectBrowser
-    Dim plRobotControl As Pedit.GplRobot
-    Dim plStack As Pedit.GplStack
+    Dim plRobotControl As Global.PEdit.GplRobot
+    Dim plStack As Global.PEdit.GplStack
 
-    Dim plDebugEval As Pedit.dlgEvaluate
+    Dim plDebugEval As Global.PEdit.dlgEvaluate
     Private twFileManager As DWToolWindow
     Private twProject As DWToolWindow
     Private twOutput As DWToolWindow
@@ -169,14 +169,13 @@ Partial Public Class pEdit
     ''' The same applies to gComm and evComm. Setting either to Nothing detaches its handlers, and
     ''' its events stop reaching this form even if the object stays alive elsewhere.
     ''' </summary>
-    Private WithEvents gComm As TcpGplEdit.Communications
     Private WithEvents evComm As TcpGplEdit.EventClientClass
     Dim did464 As Integer
     ''' <summary>
     ''' A new dlgJogTo assigned here is hooked up automatically, and the previous instance stops
     ''' delivering events to this form.
     ''' </summary>
-    Private WithEvents JogTo As dlgJogTo
+    Private WithEvents JogTo As New dlgJogTo
     ''' <summary>
     ''' These are Public fields, so any code holding the form can read or replace them without this
     ''' class being told.

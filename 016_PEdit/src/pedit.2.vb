@@ -149,7 +149,7 @@ Partial Public Class pEdit
     ' Any constants used thought the entire project
     ' ============================================================================
 
-    Public gComm As GPLCom = GPLCOMM
+    Public WithEvents gComm As TcpGplEdit.Communications = GPLCOMM
 
     Private lblHeartbeat As New System.Windows.Forms.Label 'To display radio status
 
@@ -179,7 +179,6 @@ Partial Public Class pEdit
 #End Region    'End of edit controls stuff
 
     '************************************************************************
-    Private JogTo As New dlgJogTo
     ''' <summary>
     ''' Created when the field is initialized, before the constructor body runs, so the constructor
     ''' can assign its Owner.

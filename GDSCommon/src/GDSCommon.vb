@@ -26,6 +26,8 @@ Namespace GDSCommon
         Public LogFileName As String = "GplComm.log"
         Public WinLastHeight As Integer = 0
         Public WinLastWidth As Integer = 0
+        Public WinDefHeight As Integer = 700
+        Public WinDefWidth As Integer = 1000
         Public WinIgnoreSize As Boolean = False
         Public SoftEstopActive As Boolean = False
         Public UseWebPrompts As Boolean = False
@@ -64,20 +66,21 @@ Namespace GDSCommon
     End Module
 
     ''' <summary>
-    ''' Settings of the configuration program.
+    ''' Settings of the configuration program (a class, so that importing the namespace does not
+    ''' make its names clash with the editor's).
     ''' </summary>
-    Public Module GCUPreferences
-        Public IpAddress As String = ""
-        Public LibraryFolder As String = ""
-        Public RemoteFtpLibrary As String = ""
-        Public projectFolderHistory() As String = {"", "", "", "", ""}
-        Public MaximizeOnStart As Boolean = False
-        Public AutoPrompt As Boolean = True
-        Public LogComEnabled As Boolean = False
-        Public LogFileName As String = "GplComm.log"
-        Public WinLastHeight As Integer = 0
-        Public WinLastWidth As Integer = 0
-    End Module
+    Public NotInheritable Class GCUPreferences
+        Public Shared IpAddress As String = ""
+        Public Shared LibraryFolder As String = ""
+        Public Shared RemoteFtpLibrary As String = ""
+        Public Shared projectFolderHistory() As String = {"", "", "", "", ""}
+        Public Shared MaximizeOnStart As Boolean = False
+        Public Shared AutoPrompt As Boolean = True
+        Public Shared LogComEnabled As Boolean = False
+        Public Shared LogFileName As String = "GplComm.log"
+        Public Shared WinLastHeight As Integer = 0
+        Public Shared WinLastWidth As Integer = 0
+    End Class
 
     ''' <summary>
     ''' The program's log: one file in the program's folder, each line stamped with the time.
