@@ -83,6 +83,7 @@ Partial Public Class PrecisePacManager
         ' connection state.
         PcProjectPath = pcPrPath
         PcProjectHistory = pcPrHistory
+        ReDim Preserve PcProjectHistory(5)
 
         PcAppDir = AppDir
         PcAppLibDir = AppLibDir
@@ -171,12 +172,12 @@ Partial Public Class PrecisePacManager
     End Sub
 
 
-    Public Sub GPLSaveFiles(ByVal Mode As ResourceDest, _
+    Public Sub GPLSaveFiles(ByVal Mode As Resource, _
          ByVal sPath As String, ByVal sFile As String, ByVal fData As String)
 
         ' Only remote saves need the live connection. PC saves go ahead while disconnected. File
         ' errors are shown to the user rather than passed to the caller.
-        If Mode = ResourceDest.RemoteConfig And Not GPLcomm.IsActive Then
+        If Mode = Resource.RemoteConfig And Not GPLcomm.IsActive Then
             MessageBox.Show("GDE is not able to save this file because it is not connected to the controller.", "Connection not available", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -1377,8 +1378,7 @@ Partial Public Class PrecisePacManager
             If Not dragNode Is Nothing Then
                 BuildTreeView(dragNode, CType(dragNode.Tag, ProjectModuleMain.Resource))
             Else
-                Dim NullNode As New TreeNode
-                BuildTreeView(NullNode, ProjectModuleMain.Resource.RemoteConfig)
+                InitTreeview()
                 RaiseEvent PlSelectProjectRequest(selFile)
             End If
 

@@ -5,7 +5,7 @@ Imports EnterpriseDT.Net.Ftp
 Imports System.String
 Imports System.Windows.Forms
 
-Module ProjectModuleMain
+Public Module ProjectModuleMain
     Public PCProjectPath As String = ""
     ''' <summary>
     ''' Upper bound 5, so the array holds six entries.

@@ -1284,6 +1284,7 @@ wexit:
             End If
         Catch ex As Exception
             ' Ignore data type mis-matches.
+            DrawGraph()     ' put the shown values back, so leaving the box after the message finds a number
             MessageBox.Show(ex.Message, "Invalid data entry", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -1302,6 +1303,7 @@ wexit:
                 DrawGraph()
             End If
         Catch ex As Exception
+            DrawGraph()     ' put the shown values back, so leaving the box after the message finds a number
             MessageBox.Show(ex.Message, "Invalid data entry", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -1319,6 +1321,7 @@ wexit:
                 DrawGraph()
             End If
         Catch ex As Exception
+            DrawGraph()     ' put the shown values back, so leaving the box after the message finds a number
             MessageBox.Show(ex.Message, "Invalid data entry", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -1339,6 +1342,7 @@ wexit:
             End If
         Catch ex As Exception
             ' Ignore data type mis-matches.
+            DrawGraph()     ' put the shown values back, so leaving the box after the message finds a number
             MessageBox.Show(ex.Message, "Invalid data entry", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub

@@ -134,10 +134,10 @@ Done:
         Dim projName As String
         Dim pSource As String
 
-        ' resTo defaults to RemoteMemory. When connected, ImportType PFileMemory forces memory.
+        ' resTo defaults to RemoteMemory. When connected, ImportType RemoteMemory forces memory.
         ' Otherwise the destination node's tag decides, and it stays memory when no node is given.
         If isConnected = True Then
-            If ImportType = Resource.PFileMemory Then
+            If ImportType = Resource.RemoteMemory Then
                 resTo = Resource.RemoteMemory
             ElseIf DestinationNode Is Nothing = False Then
                 resTo = CType(DestinationNode.Tag, Resource)
@@ -351,7 +351,7 @@ Done:
         End If
 
         '   see if file already exists
-        Dim filedata As String() = Nothing
+        Dim filedata As String = Nothing
         ' Only the project file is probed. A non-Nothing result means a project already exists at
         ' the destination.
         GetFile(resTo, pDestination & ProjectName & ProjectExtension, True, filedata)

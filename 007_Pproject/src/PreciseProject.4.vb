@@ -394,7 +394,7 @@ Partial Public Class PreciseProject
         End If
     End Sub
 
-    Private Sub FileSetProjectPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileSetProjectPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileSetProjectPath.Click
         If tvProjects.SelectedNode Is Nothing Then
             MessageBox.Show(Me, "Base node must be selected for operation.", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
@@ -402,7 +402,7 @@ Partial Public Class PreciseProject
         End If
     End Sub
 
-    Private Sub FileHistory1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileHistory1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileHistory1.Click
         If tvProjects.SelectedNode Is Nothing Then
             MessageBox.Show(Me, "Base node must be selected for operation.", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -413,7 +413,7 @@ Partial Public Class PreciseProject
         RaiseEvent PlProjectHistory(PCProjectPath(PcProjectHistoryIndex), PcProjectHistory, PcProjectHistoryIndex)
     End Sub
 
-    Private Sub FileHistory2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileHistory2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileHistory2.Click
         If tvProjects.SelectedNode Is Nothing Then
             MessageBox.Show(Me, "Base node must be selected for operation.", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -424,7 +424,7 @@ Partial Public Class PreciseProject
         RaiseEvent PlProjectHistory(PCProjectPath(PcProjectHistoryIndex), PcProjectHistory, PcProjectHistoryIndex)
     End Sub
 
-    Private Sub FileHistory3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileHistory3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileHistory3.Click
         If tvProjects.SelectedNode Is Nothing Then
             MessageBox.Show(Me, "Base node must be selected for operation.", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -435,7 +435,7 @@ Partial Public Class PreciseProject
         RaiseEvent PlProjectHistory(PCProjectPath(PcProjectHistoryIndex), PcProjectHistory, PcProjectHistoryIndex)
     End Sub
 
-    Private Sub FileHistory4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileHistory4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileHistory4.Click
         If tvProjects.SelectedNode Is Nothing Then
             MessageBox.Show(Me, "Base node must be selected for operation.", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -446,7 +446,7 @@ Partial Public Class PreciseProject
         RaiseEvent PlProjectHistory(PCProjectPath(PcProjectHistoryIndex), PcProjectHistory, PcProjectHistoryIndex)
     End Sub
 
-    Private Sub FileHistory5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileHistory5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileHistory5.Click
         If tvProjects.SelectedNode Is Nothing Then
             MessageBox.Show(Me, "Base node must be selected for operation.", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -457,23 +457,23 @@ Partial Public Class PreciseProject
         RaiseEvent PlProjectHistory(PCProjectPath(PcProjectHistoryIndex), PcProjectHistory, PcProjectHistoryIndex)
     End Sub
 
-    Private Sub FileImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileImport.Click
         ExecuteAppAction(AppAction.FileImport)
     End Sub
 
-    Private Sub FileExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileExport.Click
         ExecuteAppAction(AppAction.FileExport)
     End Sub
 
-    Private Sub FileRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileRename.Click
         ExecuteAppAction(AppAction.FileRename)
     End Sub
 
-    Private Sub FileProtect_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FileProtect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileProtect.Click
         ExecuteAppAction(AppAction.FileProtect)
     End Sub
 
-    Private Sub FileUnprotect_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FileUnprotect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileUnprotect.Click
         ExecuteAppAction(AppAction.FileUnProtect)
     End Sub
 

@@ -579,7 +579,7 @@ EatDelErr:
                 If FData Is Nothing = False Then
                     ' All trailing CR and LF characters are removed and exactly one CRLF is added
                     ' back. For example, "End Module" & CRLF & CRLF becomes "End Module" & CRLF.
-                    FData = FData.TrimEnd(vbCrLf & vbNewLine)
+                    FData = FData.TrimEnd(vbCr, vbLf)
                     FData = FData & vbCrLf
                 End If
                 sWriter.Write(FData)
@@ -671,7 +671,7 @@ EatDelErr:
         ' Trailing CR and LF are always trimmed from the result, so a read followed by PutFile
         ' keeps a single line end.
         If FData Is Nothing = False Then
-            FData = FData.TrimEnd(vbCrLf & vbNewLine)
+            FData = FData.TrimEnd(vbCr, vbLf)
         End If
 
     End Sub
@@ -972,7 +972,7 @@ TryConnect:
 
         Dim bFound As Boolean = False
         For ind = 0 To Proj.Length - 1
-            If Proj(ind).Trim(vbCr & " ").ToLower = ProjectObject.ProjectBegin.ToLower Then
+            If Proj(ind).Trim(vbCr, " "c).ToLower = ProjectObject.ProjectBegin.ToLower Then
                 bFound = True
                 Exit For
             End If
@@ -990,28 +990,28 @@ TryConnect:
                     ' Example: the line ProjectSource="Main.gpl" followed by CR gives the key
                     ' ProjectSource and, once quotes and spaces are trimmed, the value Main.gpl.
                     ' Keys are matched ignoring case and unknown keys are skipped.
-                    projData = Proj(ind).Trim(vbCr & " ").Split("=")
+                    projData = Proj(ind).Trim(vbCr, " "c).Split("=")
                     If ProjectObject.ProjectSource Is Nothing Then
                         ReDim ProjectObject.ProjectSource(0)
                     End If
                     Select Case projData(0).ToLower
                         Case "projectlibrary"
                             ReDim Preserve ProjectObject.ProjectReference(LibraryInd)
-                            ProjectObject.ProjectReference(LibraryInd) = projData(1).Trim(" " & Chr(34))
+                            ProjectObject.ProjectReference(LibraryInd) = projData(1).Trim(" "c, Chr(34))
                             LibraryInd += 1
                         Case "projectsource"
                             ReDim Preserve ProjectObject.ProjectSource(SourceInd)
-                            ProjectObject.ProjectSource(SourceInd) = projData(1).Trim(" " & Chr(34))
+                            ProjectObject.ProjectSource(SourceInd) = projData(1).Trim(" "c, Chr(34))
                             SourceInd += 1
                         Case "projectname"
-                            ProjectObject.ProjectName = projData(1).Trim(" " & Chr(34))
+                            ProjectObject.ProjectName = projData(1).Trim(" "c, Chr(34))
                         Case "projectstart"
-                            ProjectObject.ProjectStart = projData(1).Trim(" " & Chr(34))
+                            ProjectObject.ProjectStart = projData(1).Trim(" "c, Chr(34))
                         Case "projectdate"
-                            ProjectObject.ProjectDate = projData(1).Trim(" " & Chr(34))
+                            ProjectObject.ProjectDate = projData(1).Trim(" "c, Chr(34))
                     End Select
                 End If
-                If Proj(ind).Trim(vbCr & " ").ToLower = ProjectObject.ProjectEnd.ToLower Then
+                If Proj(ind).Trim(vbCr, " "c).ToLower = ProjectObject.ProjectEnd.ToLower Then
                     Exit For
                 End If
             Next
@@ -1250,7 +1250,7 @@ DoOperation:
             vdr = System.IO.File.OpenText("gpl.tmp")
             line = vdr.ReadToEnd
             vdr.Close()
-            line = line.TrimEnd(vbCrLf & vbNewLine)
+            line = line.TrimEnd(vbCr, vbLf)
             Return line
 
         Catch ex As FTPException
@@ -1521,7 +1521,7 @@ FileOperation:
                 sWriter = New StreamWriter(AppDir & "\gpl.tmp", False)
             End If
 
-            FileData = FileData.TrimEnd(vbCrLf & vbNewLine)
+            FileData = FileData.TrimEnd(vbCr, vbLf)
             sWriter.WriteLine(FileData)
             sWriter.Close()
 

@@ -282,7 +282,7 @@ cleanup:
     ''' NewLine False lets a later call finish the same line, as in "Backing up: x" followed by " -
     ''' Success". Clear resets both the text box and LogGlobal.
     ''' </summary>
-    Public Function LogOperation(ByVal information As String, NewLine As Boolean, Clear As Boolean) As Integer
+    Public Function LogOperation(ByVal information As String, NewLine As Boolean, Optional Clear As Boolean = False) As Integer
         If Clear = True Then
             txtFileData.Clear()
             LogGlobal = ""
@@ -704,7 +704,7 @@ cleanup:
     Private Function GetGPLTime() As String
         Dim temp As Date = Now()
         Dim time As String = Month(temp).ToString + "-"
-        time += Day(temp).ToString + "-"
+        time += DateAndTime.Day(temp).ToString + "-"
         time += Year(temp).ToString + " "
         time += Hour(temp).ToString + ":"
         time += Minute(temp).ToString + ":"

@@ -64,7 +64,7 @@ Module Globals
     Public GplMinVersion As Single = 2.07
 
     'GPL a properly formed heartbeat
-    Public GPLheartbeatTime As Double = Timer
+    Public GPLheartbeatTime As Double = DateAndTime.Timer
     Public GPLtoggle As Integer = 0
 
     ''' <summary>

@@ -2,15 +2,18 @@ Module ModuleFTP
 
 
     Public ReadCommand As Boolean = True
+#If False Then ' ProjectModuleMain holds the copy of these members that is built.
 #If DEBUG Then
     Public IsDebugOn As Boolean = True
 #Else
     Public IsDebugOn As Boolean = True
 #End If
+#End If
     Public dlgStt As New dlgStatus
 
     Public isInstallOk As Boolean = False
     Public isInstallCancel As Boolean = False
+#If False Then ' ProjectModuleMain holds the copy of these members that is built.
    
     ''' <summary>
     ''' Every operation here treats each Local, Flash and Memory triple alike. No Select Case in
@@ -119,6 +122,7 @@ Module ModuleFTP
         End If
 
     End Sub
+#End If
 
     ''' <summary>
     ''' On error this returns a one-element array holding Nothing, so callers see Length 1.
@@ -165,6 +169,7 @@ Module ModuleFTP
         Return FileList
 
     End Function
+#If False Then ' ProjectModuleMain holds the copy of these members that is built.
 
     ''' <summary>
     ''' Trailing backslashes, then trailing slashes, are trimmed first, so "C:\prj\cfg\" gives
@@ -185,6 +190,7 @@ Module ModuleFTP
         Return objectName(objectName.Length - 1)
 
     End Function
+#End If
     ''' <summary>
     ''' Returns every part before the last one, rejoined with "\" and ending in "\". For example,
     ''' "/flash/a.gpl" gives "\flash\", "a.gpl" gives "", and forward slashes come back as
@@ -211,6 +217,7 @@ Module ModuleFTP
         End If
         Return Dir_Path
     End Function
+#If False Then ' ProjectModuleMain holds the copy of these members that is built.
 
     ''' <summary>
     ''' Returns file names only, skipping folders. When login fails or nothing qualifies, the result
@@ -293,6 +300,7 @@ Module ModuleFTP
         Return files
 
     End Function
+#End If
 
 
     ''' <summary>
@@ -333,6 +341,7 @@ Module ModuleFTP
         End Try
 
     End Sub
+#If False Then ' ProjectModuleMain holds the copy of these members that is built.
     ''' <summary>
     ''' Login failures are ignored and the listing is tried anyway. Any error during listing returns
     ''' the entries gathered so far, possibly none, without a message.
@@ -567,6 +576,7 @@ Module ModuleFTP
             MessageBox.Show(ex.Message, "Error Removing Folder", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
+#End If
 
     ''' <summary>
     ''' Trailing separators are removed before MkDir. Because retries is already 1 when tested, a
@@ -612,6 +622,7 @@ Module ModuleFTP
         End While
         Return False
     End Function
+#If False Then ' ProjectModuleMain holds the copy of these members that is built.
 
     ''' <summary>
     ''' A 550 reply gets three attempts 500 ms apart and is then rethrown, which RemoveFolder turns
@@ -733,6 +744,7 @@ TryAgain:
         End While
 
     End Sub
+#End If
     ''' <summary>
     ''' Returns 0 on success and -1 after an FTP error. A 550 reply is not retried, because retries
     ''' is already 1 when tested.
@@ -880,6 +892,7 @@ TryAgain:
         End While
 
     End Sub
+#If False Then ' ProjectModuleMain holds the copy of these members that is built.
 
     ''' <summary>
     ''' Retry runs the whole step again, including the confirmation. Abort and Ignore both end
@@ -976,5 +989,6 @@ TryAgain:
         End While
 
     End Sub
+#End If
 
 End Module

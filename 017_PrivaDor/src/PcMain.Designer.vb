@@ -512,7 +512,7 @@ Partial Class PcMain
         'tbNewConfig
         '
         Me.tbNewConfig.ImageIndex = 0
-        Me.tbNewConfig.Tag = "FileNewConfig"
+        Me.tbNewConfig.Tag = "FileNew"
         Me.tbNewConfig.ToolTipText = "New Configuration"
         Me.tbNewConfig.Visible = False
         '

@@ -1,6 +1,5 @@
 Imports GDSCommon
 Imports GDSCommon.GCUPreferences
-Imports GDSCommon.GDSCommon
 
 Public Class PcMain
 
@@ -212,7 +211,7 @@ Public Class PcMain
                 ' and the model come from GPLFPGAVersion and GPLModel(0), which GetFPGAVersion
                 ' and GetControllerVersion fill, so those must have run on this connection
                 ' first.
-                ControllerFirmwareAll = ReadDataIdStr(103).Split(CType(",", Char))
+                ControllerFirmwareAll = ReadDataIdStr(103, 0, 0, 0, 0).Split(CType(",", Char))
                 Me.GplVersion.Text = "Firmware: " & ControllerFirmwareAll(0) & "" & " , FPGA " & GPLFPGAVersion
                 Me.ControllerModel.Text = "Model: " & GPLModel(0)
             Catch

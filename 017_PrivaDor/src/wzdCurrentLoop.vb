@@ -15,6 +15,10 @@ Partial Public Class wzdCurrentLoop
     Event GplBackupConfiguration As GplBackupConfigurationEventHandler 'Command - ConfigStix 4.0
     Event GpDisconnect As GpDisconnectEventHandler 'Command - ConfigStix 4.0
     Event GplGetFtpFile As GplGetFtpFileEventHandler 'Command - ConfigStix 4.0
+    Public Delegate Sub GplBackupConfigurationEventHandler()
+    Public Delegate Sub GpDisconnectEventHandler()
+    Public Delegate Sub GplGetFtpFileEventHandler(ByVal FromFtpFile As String, ByVal ToPcFile As String)
+    Public Delegate Sub GPLCreateWebDocumentEventHandler(ByVal URL As String)
 
 #End Region
 #Region "Public Variables"
@@ -139,9 +143,9 @@ Partial Public Class wzdCurrentLoop
     Friend WithEvents lbl_Ch3_s4 As System.Windows.Forms.Label
     Friend WithEvents lblSelAxis As System.Windows.Forms.Label
     Friend WithEvents cbAxisSel6 As System.Windows.Forms.ComboBox
-    Friend WithEvents HighPowerControl1 As DatalogControl.HighPowerControl
-    Friend WithEvents WizDataID10650 As DatalogControl.WizDataID
-    Friend WithEvents CurrentStepControl1 As DatalogControl.CurrentStepControl
+    Friend WithEvents HighPowerControl1 As HighPowerControl
+    Friend WithEvents WizDataID10650 As WizDataID
+    Friend WithEvents CurrentStepControl1 As CurrentStepControl
     Friend WithEvents gbRobotAxis As System.Windows.Forms.GroupBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
     ''' <summary>
@@ -149,15 +153,15 @@ Partial Public Class wzdCurrentLoop
     ''' separate controls of different types, and the same holds for WizDataID10652_s6 and
     ''' WizDataID10652.
     ''' </summary>
-    Friend WithEvents WizDataID10651_s6 As DatalogControl.WizDataID
-    Friend WithEvents WizDataID10652_s6 As DatalogControl.WizDataID
+    Friend WithEvents WizDataID10651_s6 As WizDataID
+    Friend WithEvents WizDataID10652_s6 As WizDataID
     Friend WithEvents lblManualAdjustS6 As System.Windows.Forms.Label
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label17 As System.Windows.Forms.Label
-    Friend WithEvents HighPowerControl2 As DatalogControl.HighPowerControl
-    Friend WithEvents TwangRefControl1 As DatalogControl.TwangRefControl
-    Friend WithEvents OpenLoopControl1 As DatalogControl.OpenLoopControl
+    Friend WithEvents HighPowerControl2 As HighPowerControl
+    Friend WithEvents TwangRefControl1 As TwangRefControl
+    Friend WithEvents OpenLoopControl1 As OpenLoopControl
     Friend WithEvents DescribeOpenLoop As ActiproSoftware.Wizard.WizardPage
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents Label13 As System.Windows.Forms.Label
@@ -177,8 +181,8 @@ Partial Public Class wzdCurrentLoop
     Friend WithEvents Label27 As System.Windows.Forms.Label
     Friend WithEvents Label28 As System.Windows.Forms.Label
     Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents HighPowerControl3 As DatalogControl.HighPowerControl
-    Friend WithEvents IloopControl1 As DatalogControl.IloopControl
+    Friend WithEvents HighPowerControl3 As HighPowerControl
+    Friend WithEvents IloopControl1 As IloopControl
     Friend WithEvents RobotAxisSelect1 As RobotAxisSelect
     Friend WithEvents gbIloop As System.Windows.Forms.GroupBox
     Friend WithEvents lblTwang As System.Windows.Forms.Label
@@ -203,20 +207,20 @@ Partial Public Class wzdCurrentLoop
     Friend WithEvents RobotAxisSelect2 As PrivaDor.RobotAxisSelect
     Friend WithEvents lblMajor As System.Windows.Forms.Label
     Friend WithEvents lblMinor As System.Windows.Forms.Label
-    Friend WithEvents WizDataID10611 As DatalogControl.WizDataID12
-    Friend WithEvents WizDataID10613 As DatalogControl.WizDataID12
+    Friend WithEvents WizDataID10611 As WizDataID12
+    Friend WithEvents WizDataID10613 As WizDataID12
     Friend WithEvents lblCh5 As System.Windows.Forms.Label
     Friend WithEvents lblCh6 As System.Windows.Forms.Label
-    Friend WithEvents WizDataID10651 As DatalogControl.WizDataID12
-    Friend WithEvents WizDataID10652 As DatalogControl.WizDataID12
+    Friend WithEvents WizDataID10651 As WizDataID12
+    Friend WithEvents WizDataID10652 As WizDataID12
     Friend WithEvents lbl_Ch5_s4 As System.Windows.Forms.Label
     Friend WithEvents lbl_Ch6_s4 As System.Windows.Forms.Label
-    Friend WithEvents WizDataID10610 As DatalogControl.WizDataID12
+    Friend WithEvents WizDataID10610 As WizDataID12
     Friend WithEvents BrakeConfig As ActiproSoftware.Wizard.WizardPage
     Friend WithEvents Label30 As System.Windows.Forms.Label
     Friend WithEvents Label31 As System.Windows.Forms.Label
     Friend WithEvents RobotOnlySelect1 As RobotOnlySelect
-    Friend WithEvents WizDataID10625 As DatalogControl.WizDataID12
+    Friend WithEvents WizDataID10625 As WizDataID12
     Friend WithEvents Label32 As System.Windows.Forms.Label
     Friend WithEvents Label33 As System.Windows.Forms.Label
     Friend WithEvents Label34 As System.Windows.Forms.Label
@@ -238,36 +242,36 @@ Partial Public Class wzdCurrentLoop
     Friend WithEvents Label39 As System.Windows.Forms.Label
     Friend WithEvents DualLoopSlip As ActiproSoftware.Wizard.WizardPage
     Friend WithEvents Label40 As System.Windows.Forms.Label
-    Friend WithEvents WizDataID10211 As DatalogControl.WizDataID12
+    Friend WithEvents WizDataID10211 As WizDataID12
     Friend WithEvents Label41 As System.Windows.Forms.Label
     Friend WithEvents Label42 As System.Windows.Forms.Label
-    Friend WithEvents WizDataID10216 As DatalogControl.WizDataID12
-    Friend WithEvents WizDataID10212 As DatalogControl.WizDataID12
+    Friend WithEvents WizDataID10216 As WizDataID12
+    Friend WithEvents WizDataID10212 As WizDataID12
     Friend WithEvents Label43 As System.Windows.Forms.Label
     Friend WithEvents Label44 As System.Windows.Forms.Label
     Friend WithEvents Label45 As System.Windows.Forms.Label
     Friend WithEvents Label46 As System.Windows.Forms.Label
     Friend WithEvents RobotOnlySelect2 As PrivaDor.RobotOnlySelect
-    Friend WithEvents WizDataID10213 As DatalogControl.WizDataID12
+    Friend WithEvents WizDataID10213 As WizDataID12
     Friend WithEvents btnDualLoopHelp As System.Windows.Forms.Button
     Friend WithEvents Label47 As System.Windows.Forms.Label
     Friend WithEvents lblAutoDetect As System.Windows.Forms.Label
     Friend WithEvents EncoderDiagnostics As ActiproSoftware.Wizard.WizardPage
     Friend WithEvents Label48 As System.Windows.Forms.Label
     Friend WithEvents RobotAxisSelect3 As PrivaDor.RobotAxisSelect
-    Friend WithEvents BreakRelease1 As DatalogControl.BreakRelease
+    Friend WithEvents BreakRelease1 As BreakRelease
     Friend WithEvents pnlEncDiag As System.Windows.Forms.Panel
-    Friend WithEvents WizDataIDRefresh12202 As DatalogControl.WizDataIDRefresh
-    Friend WithEvents WizDataIDRefresh12253 As DatalogControl.WizDataIDRefresh
-    Friend WithEvents WizDataIDRefresh12254 As DatalogControl.WizDataIDRefresh
-    Friend WithEvents WizDataIDRefresh12267 As DatalogControl.WizDataIDRefresh
-    Friend WithEvents EncoderStatus1 As DatalogControl.EncoderStatus
-    Friend WithEvents WizDataID10251 As DatalogControl.WizDataIDSingle2
+    Friend WithEvents WizDataIDRefresh12202 As WizDataIDRefresh
+    Friend WithEvents WizDataIDRefresh12253 As WizDataIDRefresh
+    Friend WithEvents WizDataIDRefresh12254 As WizDataIDRefresh
+    Friend WithEvents WizDataIDRefresh12267 As WizDataIDRefresh
+    Friend WithEvents EncoderStatus1 As EncoderStatus
+    Friend WithEvents WizDataID10251 As WizDataIDSingle2
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
-    Friend WithEvents EncoderSetup1 As DatalogControl.EncoderSetup
-    Friend WithEvents EncoderSetup2 As DatalogControl.EncoderSetup
+    Friend WithEvents EncoderSetup1 As EncoderSetup
+    Friend WithEvents EncoderSetup2 As EncoderSetup
     Friend WithEvents btnSetDatalog As System.Windows.Forms.Button
 
 End Class

@@ -654,7 +654,7 @@ Partial Public Class wzdQuickHomeLimit
                 lblHomeOrderInfo2.Visible = True
                 lblCustom.Enabled = True
                 txt2810.Enabled = True
-                txt2810.Text = ReadDataIdString(2810, SelectedRobot, 0, 0)
+                txt2810.Text = ReadDataIdString(2810, SelectedRobot, 0, 0, 0)
             Else
                 txt2810.Text = ""
                 txt2810.Enabled = False

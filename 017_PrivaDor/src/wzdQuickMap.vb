@@ -338,7 +338,7 @@ SkipSave:
         Dim d As DialogResult
         ' Node 1 is the master and is not checked here. Serials are stored at index node - 1.
         For NodeCtr As Integer = 2 To NumberOfNodes
-            If CdObject.controllerPAC.GetPdbNumSArray(151, NodeCtr - 1).Length = 0 Then
+            If CdObject.controllerPAC.GetPdbNumSArray(151, NodeCtr - 1, 0).Length = 0 Then
                 If bPopUp Then
                     d = MessageBox.Show("Node " & NodeCtr & " has no serial number defined." & vbCrLf & _
                                    "Press 'OK' to ignore, or 'Cancel' to stay on this page.", _
@@ -379,9 +379,9 @@ SkipSave:
             For Each rd In CdObject.RobotPacArray
                 For RobotCtr = 0 To rd.NumberOfAxes - 1
                     bOK = True
-                    iAxis = CType(rd.RobotPAC.GetPdbNum(2010, RobotCtr), Integer)
-                    jAxis = CType(rd.RobotPAC.GetPdbNum(10026, RobotCtr), Integer)
-                    kAxis = CType(rd.RobotPAC.GetPdbNum(10028, RobotCtr), Integer)
+                    iAxis = CType(rd.RobotPAC.GetPdbNum(2010, RobotCtr, 0), Integer)
+                    jAxis = CType(rd.RobotPAC.GetPdbNum(10026, RobotCtr, 0), Integer)
+                    kAxis = CType(rd.RobotPAC.GetPdbNum(10028, RobotCtr, 0), Integer)
                     ' The range test must run before the table lookups. The tables are sized 0..6
                     ' by 0..MaxEnc and 0..6 by 0..4, so an out-of-range value would index past
                     ' them.
@@ -454,7 +454,7 @@ PopupWarning:
         Dim discover As New DalreVan.GuidanceDiscover
         For nodeCtr = 1 To NumberOfNodes
             Dim NodeControlCtr As NodeInfoControl = NodeInfoArr(nodeCtr - 1)
-            Dim sn As String = CdObject.controllerPAC.GetPdbNumSArray(151, nodeCtr - 1)
+            Dim sn As String = CdObject.controllerPAC.GetPdbNumSArray(151, nodeCtr - 1, 0)
             Dim ip As String = ""
             Dim model As String = ""
             If nodeCtr = 1 Then
@@ -476,11 +476,11 @@ PopupWarning:
                     If sn.Length = 0 Then
                         ' An empty master serial is read from the connected controller and stored
                         ' back into the configuration.
-                        sn = ReadDataIdStr(110, 0, 0, 1)
+                        sn = ReadDataIdStr(110, 0, 0, 1, 0)
                         CdObject.controllerPAC.SetPdbNumS(151, 0, sn)
                     End If
-                    ip = ReadDataIdStr(420, 0, 0, 1)
-                    model = ReadDataIdStr(101, 0, 0, 1)
+                    ip = ReadDataIdStr(420, 0, 0, 1, 0)
+                    model = ReadDataIdStr(101, 0, 0, 1, 0)
 
                 End If
             Else
@@ -534,7 +534,7 @@ PopupWarning:
         Dim s As String
         Dim n As Integer
         For n = 1 To NumberOfNodes
-            s = CdObject.controllerPAC.GetPdbNumSArray(151, n - 1)
+            s = CdObject.controllerPAC.GetPdbNumSArray(151, n - 1, 0)
             NodeForm.NodeList.GplSetNodeSerial(n, s, GPLModel(n - 1))
         Next n
 
@@ -547,9 +547,9 @@ PopupWarning:
         ' n is the robot number, counted from 1 in RobotPacArray order.
         For Each rd In CdObject.RobotPacArray
             For i = 1 To rd.NumberOfAxes
-                si = CType(rd.RobotPAC.GetPdbNum(2010, i - 1), Integer)
-                ei = CType(rd.RobotPAC.GetPdbNum(10026, i - 1), Integer)
-                ej = CType(rd.RobotPAC.GetPdbNum(10028, i - 1), Integer)
+                si = CType(rd.RobotPAC.GetPdbNum(2010, i - 1, 0), Integer)
+                ei = CType(rd.RobotPAC.GetPdbNum(10026, i - 1, 0), Integer)
+                ej = CType(rd.RobotPAC.GetPdbNum(10028, i - 1, 0), Integer)
                 ' Argument order is node, robot, axis, amplifier channel, encoder channel.
                 NodeForm.NodeList.GplSetNode(si, n, i, ej, ei)
             Next i

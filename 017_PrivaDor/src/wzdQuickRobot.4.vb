@@ -10,6 +10,10 @@ Imports System.IO
 Partial Public Class wzdQuickRobot
     Inherits System.Windows.Forms.Form
 
+    Public Delegate Sub GpDisconnectEventHandler()
+    Public Delegate Sub GplBackupConfigurationEventHandler()
+    Public Delegate Sub GplGetMotorListEventHandler(ByRef MotorList() As String, ByRef MotorPath() As String, ByRef MotorDesc() As String)
+
     Private Sub btnBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackup.Click
         RaiseEvent GplBackupConfiguration()
         ' Return to the first page after the backup request.
@@ -749,6 +753,24 @@ Error1:
 
         ' This page is complete exactly when the module definition page is.
         ScaFacCompleteFlag.Complete = ModDefCompleteFlag.Complete
+        NoUpdate = False
+    End Sub
+
+    Private Sub updateSpeedPage()
+        cbSpeedRobot.Items.Clear()
+        cbSpeedRobot.Items.AddRange(CdObject.RobotNameArray(True))
+        cbSpeedRobot.SelectedIndex = SelectedRobot - 1
+        ' The speeds follow from the modules, so this page is complete when the scale factors are.
+        SpeedCompleteFlag.Complete = ScaFacCompleteFlag.Complete
+        NoUpdate = False
+    End Sub
+
+    Private Sub updateStoreConfigPage()
+        ' The warning stays up until every earlier page is complete.
+        Dim allConfigured As Boolean = ControlSelectCompleteFlag.Complete AndAlso KineSelCompleteFlag.Complete AndAlso _
+            AxisSelCompleteFlag.Complete AndAlso ModDefCompleteFlag.Complete AndAlso ScaFacCompleteFlag.Complete
+        lblStoreConfigWarning.Visible = Not allConfigured
+        lblStoreConfigWarning2.Visible = Not allConfigured
         NoUpdate = False
     End Sub
 

@@ -99,33 +99,33 @@ Partial Public Class wzdRobotConfig
                             Else
                                 Select Case i
                                     Case 1
-                                        Rd.RobotName = Me.RobotDefinition1.RobName
+                                        Rd.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, Me.RobotDefinition1.RobName)
                                     Case 2
-                                        Rd.RobotName = Me.RobotDefinition2.RobName
-                                        Rd.NumberOfAxes = Me.RobotDefinition2.NumAxis
+                                        Rd.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, Me.RobotDefinition2.RobName)
+                                        Rd.RobotPAC.SetPdbNum(PacManager.pdb.NumberOfAxes, 0, Me.RobotDefinition2.NumAxis)
                                         ' Controller parameter 116 holds one kinematic module per
                                         ' robot at a 0-based position. For example, robot 3 writes
                                         ' element 2.
                                         CdObject.controllerPAC.SetPdbNum(116, i - 1, Me.RobotDefinition2.RobotKModule)
                                         Rd.KineType = Me.RobotDefinition2.RobotKModule
                                     Case 3
-                                        Rd.RobotName = Me.RobotDefinition3.RobName
-                                        Rd.NumberOfAxes = Me.RobotDefinition3.NumAxis
+                                        Rd.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, Me.RobotDefinition3.RobName)
+                                        Rd.RobotPAC.SetPdbNum(PacManager.pdb.NumberOfAxes, 0, Me.RobotDefinition3.NumAxis)
                                         CdObject.controllerPAC.SetPdbNum(116, i - 1, Me.RobotDefinition3.RobotKModule)
                                         Rd.KineType = Me.RobotDefinition3.RobotKModule
                                     Case 4
-                                        Rd.RobotName = Me.RobotDefinition4.RobName
-                                        Rd.NumberOfAxes = Me.RobotDefinition4.NumAxis
+                                        Rd.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, Me.RobotDefinition4.RobName)
+                                        Rd.RobotPAC.SetPdbNum(PacManager.pdb.NumberOfAxes, 0, Me.RobotDefinition4.NumAxis)
                                         CdObject.controllerPAC.SetPdbNum(116, i - 1, Me.RobotDefinition4.RobotKModule)
                                         Rd.KineType = Me.RobotDefinition4.RobotKModule
                                     Case 5
-                                        Rd.RobotName = Me.RobotDefinition5.RobName
-                                        Rd.NumberOfAxes = Me.RobotDefinition5.NumAxis
+                                        Rd.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, Me.RobotDefinition5.RobName)
+                                        Rd.RobotPAC.SetPdbNum(PacManager.pdb.NumberOfAxes, 0, Me.RobotDefinition5.NumAxis)
                                         CdObject.controllerPAC.SetPdbNum(116, i - 1, Me.RobotDefinition5.RobotKModule)
                                         Rd.KineType = Me.RobotDefinition5.RobotKModule
                                     Case 6
-                                        Rd.RobotName = Me.RobotDefinition6.RobName
-                                        Rd.NumberOfAxes = Me.RobotDefinition6.NumAxis
+                                        Rd.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, Me.RobotDefinition6.RobName)
+                                        Rd.RobotPAC.SetPdbNum(PacManager.pdb.NumberOfAxes, 0, Me.RobotDefinition6.NumAxis)
                                         CdObject.controllerPAC.SetPdbNum(116, i - 1, Me.RobotDefinition6.RobotKModule)
                                         Rd.KineType = Me.RobotDefinition6.RobotKModule
                                 End Select
@@ -183,7 +183,7 @@ Partial Public Class wzdRobotConfig
                 End Select
                 Dim rd As PacManager.RobotDef = CdObject.RobotPacArray(i - 1)
                 If ModuleNumAxs <> rd.NumberOfAxes Then
-                    rd.NumberOfAxes = ModuleNumAxs
+                    rd.RobotPAC.SetPdbNum(PacManager.pdb.NumberOfAxes, 0, ModuleNumAxs)
 
                 End If
             Next
@@ -295,7 +295,7 @@ Partial Public Class wzdRobotConfig
         Dim i As Integer = ID - 1
         Dim Rd As PacManager.RobotDef = CdObject.RobotPacArray(i)
         'Update values in ControllerDef to pass the new information 
-        Rd.RobotName = Name
+        Rd.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, Name)
         ' Keeps parameter 116 and the robot's KineType in step, since both store the same module.
         CdObject.controllerPAC.SetPdbNum(116, ID - 1, KModule)
         Rd.KineType = KModule

@@ -125,7 +125,7 @@ Namespace ActiproSoftware.DockableWindow
         Friend Tabs As New TabControl
         Friend Header As New Label
         Friend Splitter As New Splitter
-        Private closeButton As New Button
+        Private closeButton As New Label
 
         Public Sub New(side As DockStyle, size As Integer)
             Dock = side
@@ -137,9 +137,9 @@ Namespace ActiproSoftware.DockableWindow
             Header.Height = 18
             Header.BackColor = SystemColors.ActiveCaption
             Header.ForeColor = SystemColors.ActiveCaptionText
-            closeButton.Text = "x"
-            closeButton.FlatStyle = FlatStyle.Flat
-            closeButton.Size = New Size(18, 16)
+            closeButton.Text = "X"
+            closeButton.TextAlign = ContentAlignment.MiddleCenter
+            closeButton.Width = 18
             closeButton.Dock = DockStyle.Right
             Header.Controls.Add(closeButton)
             Controls.Add(Tabs)
@@ -165,7 +165,7 @@ Namespace ActiproSoftware.DockableWindow
         Private ReadOnly _docs As New DWDocumentWindowCollection
         Private ReadOnly workspace As New Panel
         Private ReadOnly docTabs As New TabControl
-        Private ReadOnly docClose As New Button
+        Private ReadOnly docClose As New Label
         Private ReadOnly areas As New Dictionary(Of DockStyle, DockArea)
         Private _imageList As ImageList
         Private _activeDoc As DWDocumentWindow
@@ -186,8 +186,9 @@ Namespace ActiproSoftware.DockableWindow
             workspace.BackgroundImageLayout = ImageLayout.Center
             docTabs.Dock = DockStyle.Fill
             docTabs.Visible = False
-            docClose.Text = "x"
-            docClose.FlatStyle = FlatStyle.Flat
+            docClose.Text = "X"
+            docClose.TextAlign = ContentAlignment.MiddleCenter
+            docClose.BorderStyle = BorderStyle.FixedSingle
             docClose.Size = New Size(18, 18)
             docClose.Anchor = AnchorStyles.Top Or AnchorStyles.Right
             docClose.Visible = False
@@ -279,6 +280,9 @@ Namespace ActiproSoftware.DockableWindow
         Friend Sub HideToolWindow(tw As DWToolWindow)
             For Each a As DockArea In areas.Values
                 If a.Tabs.TabPages.Contains(tw.Page) Then
+                    ' Another page is selected first, as a click on its tab would, so that it shows.
+                    Dim i As Integer = a.Tabs.TabPages.IndexOf(tw.Page)
+                    If a.Tabs.SelectedIndex = i AndAlso a.Tabs.TabPages.Count > 1 Then a.Tabs.SelectedIndex = If(i = 0, 1, i - 1)
                     a.Tabs.TabPages.Remove(tw.Page)
                     a.UpdateHeader()
                 End If
@@ -368,22 +372,32 @@ Namespace ActiproSoftware.DockableWindow
                     If side = DockStyle.Bottom Then areas(side).Height = CInt(n.GetAttribute("Size")) Else areas(side).Width = CInt(n.GetAttribute("Size"))
                 End If
             Next
+            Dim closed As New List(Of DWToolWindow)
             For Each n As XmlElement In xml.DocumentElement.SelectNodes("ToolWindow")
                 Dim key As String = n.GetAttribute("Key")
                 Dim i As Integer = _tools.IndexOf(key)
                 Dim tw As DWToolWindow
                 If i >= 0 Then
                     tw = _tools(i)
-                    tw.Hide()
                 Else
                     Dim e As New DWGetChildEventArgs(key)
                     RaiseEvent GetToolWindowChild(Me, e)
                     tw = CreateToolWindow(key, n.GetAttribute("Text"), CInt(n.GetAttribute("ImageIndex")), e.Control)
                 End If
-                tw.DockSide = CType([Enum].Parse(GetType(DockStyle), n.GetAttribute("Side")), DockStyle)
-                If CBool(n.GetAttribute("Open")) Then
-                    areas(tw.DockSide).Tabs.TabPages.Add(tw.Page)
-                    opened.Add(tw)
+                Dim side As DockStyle = CType([Enum].Parse(GetType(DockStyle), n.GetAttribute("Side")), DockStyle)
+                Dim open As Boolean = CBool(n.GetAttribute("Open"))
+                ' A window that stays open where it is keeps its page; others are moved.
+                If Not (open AndAlso side = tw.DockSide AndAlso areas(side).Tabs.TabPages.Contains(tw.Page)) Then
+                    For Each a As DockArea In areas.Values
+                        a.Tabs.TabPages.Remove(tw.Page)
+                    Next
+                    If open Then areas(side).Tabs.TabPages.Add(tw.Page)
+                End If
+                tw.DockSide = side
+                If open Then
+                    If Not tw.Active Then opened.Add(tw)
+                ElseIf tw.Active Then
+                    closed.Add(tw)
                 End If
             Next
             For Each a As DockArea In areas.Values
@@ -391,9 +405,15 @@ Namespace ActiproSoftware.DockableWindow
                 a.UpdateHeader()
             Next
             ResumeLayout()
+            ' Windows that the layout opens or closes are activated or deactivated; those that
+            ' stay open are left as they are.
             For Each tw As DWToolWindow In opened
                 tw.Active = True
                 RaiseEvent ToolWindowActivated(Me, New DWToolWindowEventArgs(tw))
+            Next
+            For Each tw As DWToolWindow In closed
+                tw.Active = False
+                RaiseEvent ToolWindowDeactivated(Me, New DWToolWindowEventArgs(tw))
             Next
             RaiseEvent LayoutLoaded(Me, EventArgs.Empty)
         End Sub

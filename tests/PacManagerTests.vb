@@ -1,0 +1,103 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports PacManager
+Imports TcpGplEdit
+Imports Xunit
+
+Public Class PacManagerTests
+
+    Private Shared ReadOnly SampleDir As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "PacConfig"))
+
+    Private Shared Function Norm(ByVal s As String) As String
+        Return s.Replace(vbCr, "")
+    End Function
+
+    <Fact>
+    Public Sub PacFile_DecodeEncode_RoundTrip()
+        Dim text As String = File.ReadAllText(Path.Combine(SampleDir, "robot01.pac"))
+        Dim pac As New PacFileObject
+        Assert.True(pac.DecodeData(text))
+        Dim code As Integer
+        Assert.Equal(2.0, pac.GetPdbNum(pdb.NumberOfAxes, 0, code))
+        Assert.Equal("X,Y", pac(pdb.AxisName))
+        Assert.Equal(Norm(text), Norm(pac.EncodeData(Nothing)))
+
+        ' A value set past the end adds values; a missing ID or index is reported.
+        Assert.True(pac.SetPdbNumS(2012, 2, "Z") >= 0)
+        Assert.Equal("""X"",""Y"",""Z""", pac.pdbNumS(2012))
+        Assert.Equal(-1, pac.SetPdbNum(9999, 0, 1))
+        pac.GetPdbNum(2010, 5, code)
+        Assert.True(code < 0)
+        Assert.False(New PacFileObject().DecodeData("2000 int single = 2"))
+    End Sub
+
+    <Fact>
+    Public Sub RobotDef_GearRatioConvert()
+        Assert.Equal(3.0, RobotDef.GearRatioConvert("3:1"))
+        Assert.Equal(0.4, RobotDef.GearRatioConvert("1:2.5"), 6)
+        Assert.Equal(1.0, RobotDef.GearRatioConvert("3"))
+        Assert.Equal(1.0, RobotDef.GearRatioConvert("3:0"))
+        Assert.Equal(1.0, RobotDef.GearRatioConvert("a:b"))
+    End Sub
+
+    <Fact>
+    Public Sub BackupAndRestore_ThroughFtp()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "pacmgr" & Guid.NewGuid().ToString("N"))
+        Dim flash As String = Path.Combine(root, "ftp", "flash", "config")
+        Dim backup As String = Path.Combine(root, "backup")
+        Directory.CreateDirectory(flash)
+        Directory.CreateDirectory(backup)
+        For Each f As String In Directory.GetFiles(SampleDir, "*.pac")
+            File.Copy(f, Path.Combine(flash, Path.GetFileName(f)))
+        Next
+
+        Dim free As New TcpListener(IPAddress.Loopback, 0)
+        free.Start()
+        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
+        free.Stop()
+        Dim server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3",
+            String.Format("-m pyftpdlib -i 127.0.0.1 -p {0} -w -d ""{1}"" -u {2} -P ""{3}""", port, Path.Combine(root, "ftp"),
+                          ProjectModuleMain.userName, ProjectModuleMain.userPassword)) With {.UseShellExecute = False, .RedirectStandardError = True})
+        Try
+            Dim ftp As New EnterpriseDT.Net.Ftp.FTPClient With {.RemoteHost = "127.0.0.1", .ControlPort = port}
+            For i As Integer = 1 To 50
+                Try
+                    ftp.Connect()
+                    Exit For
+                Catch ex As Exception
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+            Using fake As New FakeController(Function(line) FakeController.Reply(""))
+                Dim comm As New Communications
+                Assert.True(comm.Connect("127.0.0.1", fake.Port))
+                Dim mgr As New PrecisePacManager
+                mgr.GPLActivate(root, root & Path.DirectorySeparatorChar, backup, New String(4) {}, "127.0.0.1", comm, ftp, True)
+                Assert.Equal(New String() {"Lab Controller"}, mgr.GPLGetLoadedProjects())
+
+                ' Backup: every .pac of the flash lands in the folder as it was.
+                mgr.GPLBackupConfig(backup)
+                For Each f As String In Directory.GetFiles(SampleDir, "*.pac")
+                    Assert.Equal(Norm(File.ReadAllText(f)), Norm(File.ReadAllText(Path.Combine(backup, Path.GetFileName(f)))))
+                Next
+
+                ' Restore: the flash's .pac files are replaced by the folder's.
+                File.WriteAllText(Path.Combine(flash, "robot02.pac"), "2000 int single ""Number of axes"" = 1")
+                Dim ctrl As String = Path.Combine(backup, "controller.pac")
+                File.WriteAllText(ctrl, File.ReadAllText(ctrl).Replace("Lab Controller", "Cell 2"))
+                mgr.GPLRestoreConfig(backup)
+                Assert.False(File.Exists(Path.Combine(flash, "robot02.pac")))
+                Assert.Equal(Norm(File.ReadAllText(ctrl)), Norm(File.ReadAllText(Path.Combine(flash, "controller.pac"))))
+                Assert.Equal(New String() {"Cell 2"}, mgr.GPLGetLoadedProjects())
+                mgr.GPLDeactivate()
+                comm.DisConnect()
+            End Using
+        Finally
+            server.Kill()
+            server.WaitForExit()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+End Class
