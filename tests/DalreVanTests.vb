@@ -95,7 +95,7 @@ Public Class DalreVanTests
             Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
             AddHandler timer.Tick, Sub()
                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                           If f IsNot dlg AndAlso f.Visible Then
+                                           If f IsNot dlg AndAlso f.Modal Then
                                                shown.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & f.Text)
                                                f.DialogResult = DialogResult.Yes
                                            End If

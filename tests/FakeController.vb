@@ -3,6 +3,9 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
 
+' The parts' forms and modules share state (open forms, message boxes, settings): one test at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' A command-channel listener for tests: each line received is handed to Answer, and whatever
 ''' it returns is written back as is (Nothing sends no reply).

@@ -19,7 +19,7 @@ Public Class Keyword
 End Class
 
 ''' <summary>
-''' Reads the keyword list from GPLKeywords.txt beside this library: one keyword a line, the
+''' Reads the keyword list from GPLKeywords.txt in the program's folder: one keyword a line, the
 ''' fields separated by tabs in the order Name, MemberOf, Output, Display, Description, HelpLink,
 ''' Hidden, User, Image. Empty lines and lines starting with an apostrophe are skipped.
 ''' </summary>
@@ -29,7 +29,7 @@ Public Class KeywordBrowser
     Private ReadOnly filePath As String
 
     Public Sub New()
-        Me.New(Path.Combine(Path.GetDirectoryName(GetType(KeywordBrowser).Assembly.Location), KeywordFile))
+        Me.New(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, KeywordFile))
     End Sub
 
     Public Sub New(ByVal KeywordFilePath As String)

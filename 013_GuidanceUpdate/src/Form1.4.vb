@@ -904,6 +904,7 @@ NextControllerEnd:
             ftp.RemoteHost = ipAddr
 
             ftp.Connect()
+            ftp.Login(userName, userPassword)
             ' Passive mode and binary type take effect for the transfers that follow, so setting
             ' them after Connect is enough.
             ftp.ConnectMode = FTPConnectMode.PASV

@@ -67,19 +67,76 @@ Namespace GDSCommon
 
     ''' <summary>
     ''' Settings of the configuration program (a class, so that importing the namespace does not
-    ''' make its names clash with the editor's).
+    ''' make its names clash with the editor's). Those that the editor has too are the same
+    ''' settings, so that the shared dialogs and the preference file agree.
     ''' </summary>
     Public NotInheritable Class GCUPreferences
-        Public Shared IpAddress As String = ""
         Public Shared LibraryFolder As String = ""
         Public Shared RemoteFtpLibrary As String = ""
-        Public Shared projectFolderHistory() As String = {"", "", "", "", ""}
-        Public Shared MaximizeOnStart As Boolean = False
-        Public Shared AutoPrompt As Boolean = True
-        Public Shared LogComEnabled As Boolean = False
-        Public Shared LogFileName As String = "GplComm.log"
-        Public Shared WinLastHeight As Integer = 0
-        Public Shared WinLastWidth As Integer = 0
+        Public Shared Property IpAddress() As String
+            Get
+                Return GDSCommon.IpAddress
+            End Get
+            Set(ByVal value As String)
+                GDSCommon.IpAddress = value
+            End Set
+        End Property
+        Public Shared Property projectFolderHistory() As String()
+            Get
+                Return GDSCommon.projectFolderHistory
+            End Get
+            Set(ByVal value As String())
+                GDSCommon.projectFolderHistory = value
+            End Set
+        End Property
+        Public Shared Property MaximizeOnStart() As Boolean
+            Get
+                Return GDSCommon.MaximizeOnStart
+            End Get
+            Set(ByVal value As Boolean)
+                GDSCommon.MaximizeOnStart = value
+            End Set
+        End Property
+        Public Shared Property AutoPrompt() As Boolean
+            Get
+                Return GDSCommon.AutoPrompt
+            End Get
+            Set(ByVal value As Boolean)
+                GDSCommon.AutoPrompt = value
+            End Set
+        End Property
+        Public Shared Property LogComEnabled() As Boolean
+            Get
+                Return GDSCommon.LogComEnabled
+            End Get
+            Set(ByVal value As Boolean)
+                GDSCommon.LogComEnabled = value
+            End Set
+        End Property
+        Public Shared Property LogFileName() As String
+            Get
+                Return GDSCommon.LogFileName
+            End Get
+            Set(ByVal value As String)
+                GDSCommon.LogFileName = value
+            End Set
+        End Property
+        Public Shared Property WinLastHeight() As Integer
+            Get
+                Return GDSCommon.WinLastHeight
+            End Get
+            Set(ByVal value As Integer)
+                GDSCommon.WinLastHeight = value
+            End Set
+        End Property
+        Public Shared Property WinLastWidth() As Integer
+            Get
+                Return GDSCommon.WinLastWidth
+            End Get
+            Set(ByVal value As Integer)
+                GDSCommon.WinLastWidth = value
+            End Set
+        End Property
     End Class
 
     ''' <summary>

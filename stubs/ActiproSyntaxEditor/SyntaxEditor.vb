@@ -50,9 +50,8 @@ Namespace ActiproSoftware.SyntaxEditor
 
         Public Sub New()
             Box = New EditorTextBox(Me) With {.Multiline = True, .WordWrap = False, .ScrollBars = ScrollBars.Both, .AcceptsTab = True, .AcceptsReturn = True, .HideSelection = False, .BorderStyle = BorderStyle.None, .AllowDrop = True}
-            margin = New MarginPanel(Me) With {.Dock = DockStyle.Left}
+            margin = New MarginPanel(Me)
             memberBox = New ListBox() With {.Visible = False, .DrawMode = DrawMode.OwnerDrawFixed, .IntegralHeight = False, .Size = New Size(260, 150)}
-            Box.Dock = DockStyle.Fill
             Controls.Add(memberBox)
             Controls.Add(Box)
             Controls.Add(margin)
@@ -79,6 +78,7 @@ Namespace ActiproSoftware.SyntaxEditor
             AddHandler memberBox.DoubleClick, Sub(s, e) CommitMemberList()
             AddHandler memberBox.SelectedIndexChanged, AddressOf MemberBox_SelectedIndexChanged
             AddHandler poll.Tick, AddressOf Poll_Tick
+            AddHandler Box.SizeChanged, Sub(s, e) If Box.Height <> ClientSize.Height AndAlso Not inLayout Then PerformLayout()
             poll.Start()
         End Sub
 
@@ -243,12 +243,27 @@ Namespace ActiproSoftware.SyntaxEditor
             End Get
         End Property
 
+        Private inLayout As Boolean
+
+        ''' <summary>The margin at the left, the text box in the rest (the text box can resize itself on a font change).</summary>
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            inLayout = True
+            Try
+                margin.SetBounds(0, 0, margin.Width, ClientSize.Height)
+                Box.SetBounds(margin.Width, 0, Math.Max(0, ClientSize.Width - margin.Width), ClientSize.Height)
+            Finally
+                inLayout = False
+            End Try
+        End Sub
+
         Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
             MyBase.OnFontChanged(e)
             Box.Font = Font
             memberBox.Font = Font
             memberBox.ItemHeight = Math.Max(Font.Height, 17)
             margin.Relayout()
+            PerformLayout()
         End Sub
 
         Protected Overrides Sub OnBackColorChanged(ByVal e As EventArgs)
@@ -549,9 +564,10 @@ Namespace ActiproSoftware.SyntaxEditor
             Document.UndoRedo.Seal()
             ' A right click outside the selection moves the caret there, so the context menu acts on the clicked word.
             If e.Button = MouseButtons.Right Then
-                Dim at As Integer = Box.GetCharIndexFromPosition(e.Location)
+                Dim at As Integer = CharIndexAt(e.Location)
                 Dim sel As Selection = SelectedView.Selection
-                If at >= 0 AndAlso (at < sel.FirstOffset OrElse at > sel.LastOffset) Then SelectRange(at, at)
+                ' (after the text box has handled the click itself)
+                If at >= 0 AndAlso (at < sel.FirstOffset OrElse at > sel.LastOffset) Then BeginInvoke(New Action(Sub() SelectRange(at, at)))
             End If
             OnMouseDown(e)
         End Sub
@@ -607,7 +623,7 @@ Namespace ActiproSoftware.SyntaxEditor
             If Not hoverDone AndAlso Not inQuickInfo AndAlso (DateTime.Now - hoverSince).TotalMilliseconds > 600 AndAlso
                Box.ClientRectangle.Contains(hoverPoint) AndAlso Box.ClientRectangle.Contains(Box.PointToClient(MousePosition)) Then
                 hoverDone = True
-                Dim at As Integer = Box.GetCharIndexFromPosition(hoverPoint)
+                Dim at As Integer = CharIndexAt(hoverPoint)
                 If at < 0 OrElse at >= _document.Text.Length Then Return
                 Dim tk As Token = _document.Tokens.GetTokenAtOffset(at)
                 If tk.Key = "WhitespaceToken" OrElse tk.Key = "LineTerminatorToken" OrElse tk.Length = 0 Then Return
@@ -623,6 +639,16 @@ Namespace ActiproSoftware.SyntaxEditor
                 End If
             End If
         End Sub
+
+        ''' <summary>The offset of the character under a point of the text box (not the nearest gap between characters).</summary>
+        Private Function CharIndexAt(ByVal pt As Point) As Integer
+            Dim at As Integer = Box.GetCharIndexFromPosition(pt)
+            If at > 0 AndAlso at <= _document.Text.Length AndAlso Box.GetPositionFromCharIndex(at).X > pt.X Then
+                Dim c As Char = _document.Text(at - 1)
+                If c <> ControlChars.Lf AndAlso c <> ControlChars.Cr Then at -= 1
+            End If
+            Return at
+        End Function
 
         ''' <summary>The text of tip markup: line breaks kept, tags dropped, entities decoded.</summary>
         Friend Shared Function PlainText(ByVal markup As String) As String
@@ -843,7 +869,7 @@ Namespace ActiproSoftware.SyntaxEditor
             Public Sub Relayout()
                 If owner.Document Is Nothing Then Return
                 Dim w As Integer = If(owner._indicatorMargin, IndicatorWidth, 0) + NumberWidth + If(owner.Document.LineModificationMarkingEnabled, 4, 0) + owner._selectionMargin
-                If Width <> w Then Width = w
+                If Width <> w Then Width = w : owner.PerformLayout()
                 Invalidate()
             End Sub
 

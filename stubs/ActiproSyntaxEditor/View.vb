@@ -5,7 +5,8 @@ Imports System.Text.RegularExpressions
 
 Namespace ActiproSoftware.SyntaxEditor
 
-    ''' <summary>The selection of a view: from StartOffset (anchor) to EndOffset (caret).</summary>
+    ''' <summary>The selection of a view: from StartOffset (anchor) to EndOffset (caret). Setting
+    ''' StartOffset moves the caret there with nothing selected; setting EndOffset then extends the selection.</summary>
     Public Class Selection
         Private ReadOnly owner As SyntaxEditor
         Friend Sub New(ByVal owner As SyntaxEditor)
@@ -19,7 +20,8 @@ Namespace ActiproSoftware.SyntaxEditor
                 Return a
             End Get
             Set(ByVal value As Integer)
-                owner.SelectRange(value, EndOffset)
+                owner.SelectRange(value, value)
+                If Not owner.InvokeRequired Then owner.Box.ScrollToCaret()
             End Set
         End Property
 

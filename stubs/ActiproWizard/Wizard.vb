@@ -198,6 +198,7 @@ Namespace ActiproSoftware.Wizard
         Private _selected As WizardPage
         Private _nextEnabled As Boolean = True
         Private _cancelEnabled As Boolean = True
+        Private _initializing As Boolean
         Private ReadOnly btnBack As New Button With {.Text = "< Back"}
         Private ReadOnly btnNext As New Button With {.Text = "Next >"}
         Private ReadOnly btnFinish As New Button With {.Text = "Finish"}
@@ -331,6 +332,9 @@ Namespace ActiproSoftware.Wizard
         End Sub
 
         Private Sub LayoutPages()
+            ' While the designer code runs, pages keep the size it gives them, so that their
+            ' anchored controls are placed against that size before the wizard sizes the pages.
+            If _initializing Then Return
             Dim area As Integer = Math.Max(0, Height - ButtonRowHeight)
             For Each pg As WizardPage In _pages
                 If pg.IsInteriorPage Then
@@ -373,9 +377,17 @@ Namespace ActiproSoftware.Wizard
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            _initializing = True
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            RefreshPage()
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            ' The pages resume their layout after EndInit; they are sized once the wizard is shown.
+            _initializing = False
+            MyBase.OnHandleCreated(e)
             RefreshPage()
         End Sub
     End Class

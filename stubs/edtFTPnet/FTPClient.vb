@@ -115,7 +115,7 @@ Namespace EnterpriseDT.Net.Ftp
         ''' <summary>The names in a folder, or with full the server's listing lines as they come.</summary>
         Public Function Dir(ByVal dirname As String, ByVal full As Boolean) As String()
             Dim cmd As String = If(full, "LIST", "NLST")
-            If Not String.IsNullOrEmpty(dirname) Then cmd &= " " & dirname
+            If Not String.IsNullOrEmpty(dirname) Then cmd &= " " & dirname.Replace("\"c, "/"c)
             Dim lines As String() = Nothing
             Run(Sub()
                     SetMode()
@@ -169,7 +169,8 @@ Namespace EnterpriseDT.Net.Ftp
 
         Private Sub Command(ByVal line As String)
             Dim reply As FtpReply
-            Run(Sub() reply = Open().Execute(line))
+            ' The controller takes \ or / in paths; the server here takes /, as FluentFTP sends file paths.
+            Run(Sub() reply = Open().Execute(line.Replace("\"c, "/"c)))
             CheckReply(reply)
         End Sub
 

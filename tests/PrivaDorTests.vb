@@ -1,0 +1,60 @@
+Imports PrivaDor
+Imports TcpGplEdit
+Imports Xunit
+
+Public Class PrivaDorTests
+
+    Private Shared Function Connect(ByVal fake As FakeController) As Communications
+        Dim comm As New Communications
+        Assert.True(comm.Connect("127.0.0.1", fake.Port))
+        Globals.GPLCOMM = comm
+        Return comm
+    End Function
+
+    <Fact>
+    Public Sub FpgaEncoderTableListsEachReportedEncoderOnce()
+        Using fake As New FakeController(Function(line) FakeController.Reply("132,0,0,1,""FPGA options""=20, 41,20 x"))
+            Dim comm As Communications = Connect(fake)
+            Dim errorCode As Integer
+            ' As View > FPGA Encoder Table does it.
+            Dim fpga As New FPGAobj
+            fpga.DecodeOptions(ProjectModuleMain.ReadDataId(132, 0, 0, 1, errorCode))
+            Dim dlg As New dlgFPGAInfo
+            dlg.GPLupdateInfo(fpga)
+            Assert.Equal("PD 132,0,0,1", fake.Received(0))
+            Assert.Equal(0, errorCode)
+            Assert.Equal("20, 41,20 x", dlg.lblOptions.Text)
+            Assert.Equal(2, dlg.lvFeatures.Items.Count)
+            Assert.Equal("20", dlg.lvFeatures.Items(0).Text)
+            Assert.Equal("41", dlg.lvFeatures.Items(1).Text)
+            Assert.Equal("Serial incremental encoder with Hall signals", dlg.lvFeatures.Items(1).SubItems(1).Text)
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ErrorLogShowsTheControllersEntriesAndClearEmptiesIt()
+        Dim log As String = "2026/12/15 10:00:02|main|-3109|*Joint out-of-range*" & vbLf & "2026/12/15 10:00:01|msg|Robot homed"
+        Using fake As New FakeController(
+            Function(line)
+                If line.StartsWith("ErrorLog -clear") Then log = ""
+                Return FakeController.Reply(log)
+            End Function)
+            Dim comm As Communications = Connect(fake)
+            Globals.GPLControllerVersion = "3.169"
+            Dim dlg As New dlgShowError
+            dlg.Show() ' reads the log as it loads
+            Assert.Equal("ErrorLog -web ,100", fake.Received(0))
+            Assert.Equal(2, dlg.lvErrors.Items.Count)
+            Assert.Equal("-3109", dlg.lvErrors.Items(0).SubItems(2).Text)
+            Assert.Equal("*Joint out-of-range*", dlg.lvErrors.Items(0).SubItems(3).Text)
+            Assert.Equal("", dlg.lvErrors.Items(1).SubItems(2).Text)
+            Assert.Equal("Robot homed", dlg.lvErrors.Items(1).SubItems(3).Text)
+            dlg.btnClear.PerformClick()
+            Assert.Contains("ErrorLog -clear,-1", fake.Received)
+            Assert.Empty(dlg.lvErrors.Items)
+            dlg.Close()
+            comm.DisConnect()
+        End Using
+    End Sub
+End Class
