@@ -57,4 +57,25 @@ Public Class PrivaDorTests
             comm.DisConnect()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PreferencesSetInTheSharedDialogAreSavedAndLoadedAgain()
+        Dim file As String = "PrivaDorPrefsRoundTrip.gpr"
+        Dim keepIp As String = GDSCommon.GDSCommon.IpAddress
+        Try
+            ' As 016's dlgPreferences leaves them before File > Preferences saves.
+            GDSCommon.GDSCommon.IpAddress = "127.0.0.5"
+            GDSCommon.GDSCommon.ShowToolBar = False
+            ProjectModuleMain.SavePreferences(file)
+            GDSCommon.GDSCommon.IpAddress = ""
+            GDSCommon.GDSCommon.ShowToolBar = True
+            ProjectModuleMain.LoadPreferences(file) ' as PcMain does at start
+            Assert.Equal("127.0.0.5", GDSCommon.GCUPreferences.IpAddress)
+            Assert.False(GDSCommon.GDSCommon.ShowToolBar)
+        Finally
+            GDSCommon.GDSCommon.IpAddress = keepIp
+            GDSCommon.GDSCommon.ShowToolBar = True
+            IO.File.Delete(Globals.AppDir & "\" & file)
+        End Try
+    End Sub
 End Class

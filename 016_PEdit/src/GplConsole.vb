@@ -46,7 +46,15 @@ Public Class GplConsole
             ' Wrapping is turned off so the line index counts hard line breaks, matching the
             ' entries in Lines rather than wrapped display rows.
             reConsole.WordWrap = False
-            LineNum = reConsole.GetLineFromCharIndex(reConsole.SelectionStart) - 1
+            ' The typed line is the one before the caret once the control has put in the line
+            ' break, or the caret's own line while the break is still to come.
+            Dim pos As Integer = reConsole.SelectionStart
+            Dim broken As Boolean = pos > 0 AndAlso reConsole.Text(pos - 1) = vbLf
+            LineNum = reConsole.GetLineFromCharIndex(pos) - If(broken, 1, 0)
+            If Not broken Then
+                reConsole.AppendText(vbLf)
+                e.Handled = True
+            End If
             reConsole.WordWrap = OldWordWrap
             Dim data As String = reConsole.Lines(LineNum)
 

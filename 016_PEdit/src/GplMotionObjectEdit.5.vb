@@ -236,6 +236,7 @@ case_object_motionlocationroot:
                     ' Checked before anything is added, so a refused name leaves the lists and
                     ' tree unchanged.
                     If CheckNameExists(dlg.GplAskUser) Then Exit Sub
+                    tvObjects.SelectedNode.Expand() ' the root rebuilds its children on expanding: before the new node joins
 
                     Dim x As Integer
                     If dlg.GplIsArray Then
@@ -280,6 +281,7 @@ case_object_motionframeroot:
                 dlg.GplSetTitle = "Enter Motion Frame name:"
                 If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                     If CheckNameExists(dlg.GplAskUser) Then Exit Sub
+                    tvObjects.SelectedNode.Expand() ' the root rebuilds its children on expanding: before the new node joins
                     Dim x As Integer
                     If dlg.GplIsArray Then
                         For x = 0 To dlg.GplArrayDepth
@@ -316,6 +318,7 @@ case_object_motionprofileroot:
                 dlg.GplSetTitle = "Enter Motion Profile name:"
                 If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                     If CheckNameExists(dlg.GplAskUser) Then Exit Sub
+                    tvObjects.SelectedNode.Expand() ' the root rebuilds its children on expanding: before the new node joins
                     Dim x As Integer
                     If dlg.GplIsArray Then
                         For x = 0 To dlg.GplArrayDepth

@@ -314,6 +314,27 @@ Partial Class GplMotionObjectEdit : Inherits UserControl
 
     End Sub
 
+    ''' <summary>
+    ''' Set Memory: writes the value selected in the grid into the GPL global of the same name on
+    ''' the controller, a variable element through SetGlobalVar, a property of a location, profile
+    ''' or frame through SetGlobal.
+    ''' </summary>
+    Private Sub btnSetMemory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetMemory.Click
+        Dim obj As Object = PropertyGrid1.SelectedObject
+        Dim item As GridItem = PropertyGrid1.SelectedGridItem
+        Try
+            If TypeOf obj Is MotionVariableDefinition Then
+                SetGlobalVar(obj.VariableName, obj.Value)
+            ElseIf obj IsNot Nothing AndAlso item IsNot Nothing AndAlso item.PropertyDescriptor IsNot Nothing Then
+                Dim value As Object = item.Value
+                If TypeOf value Is [Enum] Then value = CInt(value)
+                SetGlobal(obj.Name, item.PropertyDescriptor.Name, CStr(value))
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Set Memory", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
     Public Sub SetGlobal(ByVal ObjName As String, ByVal PropertyName As String, ByVal PropertyValue As String)
 
         Dim project As String

@@ -494,7 +494,7 @@ Superstar:
                 If threads.Length > 0 Then
                     Dim i As Integer
                     For i = 0 To threads.Length - 1
-                        If states(i) <> TcpGplEdit.Communications.ThreadStatusObj.ThreadState.THREAD_IDLE Then
+                        If states(i) <> TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Idle Then
                             SelectComboBoxName(cbLoadedProject, threads(i))
                             ' Skips the fallback to the first project name. The label sits before
                             ' EndUpdate, so BeginUpdate is always closed.
@@ -533,7 +533,7 @@ ProjectSelected:
     End Sub
 
     ''' <summary>
-    ''' Shown only for a selected thread whose state is neither THREAD_INVALID nor THREAD_IDLE.
+    ''' Shown only for a selected thread whose state is neither THREAD_INVALID nor Idle.
     ''' Being offline, having no selection or an empty name all hide it.
     ''' </summary>
     Private Sub UpdateDebugToolBar()
@@ -556,7 +556,7 @@ ProjectSelected:
 
         Select Case GetSelectedState(currentThreadName)
             Case TcpGplEdit.Communications.ThreadStatusObj.ThreadState.THREAD_INVALID, _
-                 TcpGplEdit.Communications.ThreadStatusObj.ThreadState.THREAD_IDLE
+                 TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Idle
                 SetDebugToolBar(False)
             Case Else
                 SetDebugToolBar(True)
@@ -718,11 +718,11 @@ ProjectSelected:
 
                 If Not selectedThread Is Nothing Then SelectComboBoxName(cbThreads, selectedThread)
 
-                ' If the old name is no longer listed, the first thread not in THREAD_IDLE is
+                ' If the old name is no longer listed, the first thread not Idle is
                 ' selected. When all threads are idle nothing is selected.
                 If cbThreads.SelectedItem Is Nothing Then
                     For Each Thread As TcpGplEdit.Communications.ThreadStatusObj In tmpThreadInfo
-                        If Thread.objThreadState <> TcpGplEdit.Communications.ThreadStatusObj.ThreadState.THREAD_IDLE Then
+                        If Thread.objThreadState <> TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Idle Then
                             SelectComboBoxName(cbThreads, Thread.objThreadName)
                             Exit For
                         End If
@@ -734,12 +734,12 @@ ProjectSelected:
 
                         ' An idle or unknown selection is also replaced by the first thread that
                         ' is not idle.
-                        If state = TcpGplEdit.Communications.ThreadStatusObj.ThreadState.THREAD_IDLE Or _
+                        If state = TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Idle Or _
                                state = TcpGplEdit.Communications.ThreadStatusObj.ThreadState.THREAD_INVALID Then
 
 
                             For Each Thread As TcpGplEdit.Communications.ThreadStatusObj In tmpThreadInfo
-                                If Thread.objThreadState <> TcpGplEdit.Communications.ThreadStatusObj.ThreadState.THREAD_IDLE Then
+                                If Thread.objThreadState <> TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Idle Then
                                     SelectComboBoxName(cbThreads, Thread.objThreadName)
                                     Exit For
                                 End If

@@ -223,7 +223,10 @@ Partial Public Class pEdit
 	''' <summary>
 	''' Opens a file that the project manager or the controller resource window hands on: an
 	''' object file (.gpo) in the object editor, any other in a text editor, or brings its tab to
-	''' the front when the same file from the same origin is open already.
+	''' the front when the same file from the same origin is open already. The track item keeps
+	''' the origin and path that GplSaveDocument writes back to. A protected file (.gpp) is
+	''' read-only on LightYellow; a file opened for debugging is locked on LightGray, as the
+	''' debugger marks it. The new file, and the project files in projectList, go into the cache.
 	''' </summary>
 	Private Sub plFileEditEvent(ByVal fPath As String, ByVal fData As String, ByVal origin As Integer, ByVal isDebug As Boolean, ByVal projectList() As String, ByVal SkipLoadIfModified As Boolean)
 		Dim found As Boolean
@@ -233,9 +236,30 @@ Partial Public Class pEdit
 			If Not found Then objectEditor(GetModuleName(fileTitle)) = fData
 		Else
 			gplNewEditor(fileTitle, fPath, CType(origin, Resource), found)
-			If Not found Then editor.Text = fData
+			If Not found Then
+				editor.Document.Text = fData
+				If GPLTrackCurrent.TagName.StartsWith(EPrefixProtect) Then
+					editor.Document.ReadOnly = True
+					editor.BackColor = Color.LightYellow
+				End If
+			End If
+			If isDebug AndAlso Not editor.Document.ReadOnly Then
+				editor.Document.ReadOnly = True
+				editor.BackColor = Color.LightGray
+			End If
 		End If
-		If Not found Then GPLTrackCurrent.IsModified = False
+		If Not found Then
+			GPLTrackCurrent.IsModified = False
+			Dim cacheItem As New CacheObjectList
+			cacheItem.FileName = GPLTrackCurrent.FileName
+			cacheItem.ControlType = GPLTrackCurrent.ControlType
+			cacheItem.OriginIs = GPLTrackCurrent.OriginIs
+			cacheItem.Path = GPLTrackCurrent.Path
+			cacheItem.TagName = GPLTrackCurrent.TagName
+			cacheItem.GPLObject = CacheReturnPublicObjects(fData)
+			CacheAddFile(cacheItem, GPLTrackCurrent, projectList)
+			BreakPointsUpdate(GPLTrackCurrent.FileName, GPLTrackCurrent.Path, GPLTrackCurrent.OriginIs)
+		End If
 		UpdateStatusBar()
 	End Sub
 

@@ -502,7 +502,7 @@ SearchCache:
                         ' Only a thread stopped at a cycle stop or breakpoint is picked. The first
                         ' such thread in the project is selected, the debugger is opened for it,
                         ' and the search stops.
-                        If tobj.objThreadState = TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Cycle_Stop Or tobj.objThreadState = TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Break_Point Then
+                        If tobj.objThreadState = TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Cycle_Stop Or tobj.objThreadState = TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Paused Then
                             UpdateDebugToolBar()
                             SelectComboBoxName(cbThreads, tobj.objThreadName)
                             Dim selThreadname As String = GetSelectedName(cbThreads.SelectedItem)

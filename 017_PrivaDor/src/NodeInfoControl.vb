@@ -81,10 +81,45 @@ Public Class NodeInfoControl
         End Set
     End Property
 
+    Private typed As Boolean
+
     Private Sub txtSerial_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtSerial.TextChanged
-        If noUpdate Then Exit Sub
-        Dim model As String = lblModel.Text
-        RaiseEvent GPLDataChanged(controlID, txtSerial.Text, lblIP.Text, model)
+        If Not noUpdate Then typed = True
+    End Sub
+
+    Private Sub txtSerial_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtSerial.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True
+            LookUpNode()
+        End If
+    End Sub
+
+    Private Sub txtSerial_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtSerial.Leave
+        LookUpNode()
+    End Sub
+
+    ''' <summary>Finds the typed serial number on the network and reports the node.</summary>
+    Private Sub LookUpNode()
+        If Not typed Then Exit Sub
+        typed = False
+        Dim serial As String = txtSerial.Text.Trim()
+        Dim ip As String = ""
+        Dim model As String = ""
+        lblIP.ForeColor = ForeColor
+        If serial.Length > 0 Then
+            Cursor = Cursors.WaitCursor
+            Dim node As DalreVan.NodeID = New DalreVan.GuidanceDiscover().GD_FindNode(serial)
+            Cursor = Cursors.Default
+            ip = node.IPAddress
+            model = node.ModelNumber
+        End If
+        If serial.Length > 0 AndAlso ip.Length = 0 Then
+            lblIP.Text = "Node not found"
+            lblIP.ForeColor = Color.Red
+        Else
+            lblIP.Text = ip
+        End If
+        RaiseEvent GPLDataChanged(controlID, serial, ip, model)
         lblModel.Text = model
     End Sub
 End Class

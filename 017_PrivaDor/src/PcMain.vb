@@ -128,6 +128,8 @@ Public Class PcMain
         Dim ctrl As New WizSelect()
         AddHandler ctrl.GPLLaunchWizard, AddressOf OpenWizard
         Dim c As New WizQuickSelect()
+        AddHandler c.GPLLaunchWizard, AddressOf OpenWizard
+        DWM.CreateDocumentWindow("qck", "Quick Wizard Select", 9, c)
         Dim doc As ActiproSoftware.DockableWindow.DWDocumentWindow = _
             DWM.CreateDocumentWindow("wiz", "Wizard Select", 9, ctrl)
         doc.Activate()
@@ -654,6 +656,10 @@ FirstConnect:
 
     Private Sub ViewPropertyEditMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewPropertyEditMenuItem.Click
         twInitialize(twType.PropertyControl, True)
+    End Sub
+
+    Private Sub ViewLoadDefaultMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewLoadDefaultMenuItem.Click
+        LoadLayout(PcuAppPath & PculayoutFolder & PculayoutDefault)
     End Sub
 
     Private Sub PcMain_Closing(ByVal sender As Object, _

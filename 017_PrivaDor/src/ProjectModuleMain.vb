@@ -119,8 +119,8 @@ Module ProjectModuleMain
                 prefFile.WriteLine("*projectfolderhistory" & projHist & "," & GCUPreferences.projectFolderHistory(projHist))
             Next projHist
             ' Concatenating a Boolean gives "True" or "False", which CBool reads back on load.
-            prefFile.WriteLine("*showstatus," & Globals.ShowStatusBar)
-            prefFile.WriteLine("*showtoolbar," & Globals.ShowToolBar.ToString)
+            prefFile.WriteLine("*showstatus," & GDSCommon.GDSCommon.ShowStatusBar)
+            prefFile.WriteLine("*showtoolbar," & GDSCommon.GDSCommon.ShowToolBar.ToString)
             prefFile.WriteLine("*maximizeonstart," & GCUPreferences.MaximizeOnStart.ToString)
             prefFile.WriteLine("*autoprompt," & GCUPreferences.AutoPrompt.ToString)
             prefFile.WriteLine("*logenable," & GCUPreferences.LogComEnabled.ToString)
@@ -170,9 +170,9 @@ Module ProjectModuleMain
                             Case "projectfolderhistory4"
                                 GCUPreferences.projectFolderHistory(4) = BufSplit(1)
                             Case "showstatus"
-                                Globals.ShowStatusBar = CBool(BufSplit(1))
+                                GDSCommon.GDSCommon.ShowStatusBar = CBool(BufSplit(1))
                             Case "showtoolbar"
-                                Globals.ShowToolBar = CBool(BufSplit(1))
+                                GDSCommon.GDSCommon.ShowToolBar = CBool(BufSplit(1))
                             Case "maximizeonstart"
                                 GCUPreferences.MaximizeOnStart = CBool(BufSplit(1))
                             Case "autoprompt"

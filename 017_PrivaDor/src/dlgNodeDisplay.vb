@@ -13,7 +13,7 @@ Public Class dlgNodeDisplay
         ShowInTaskbar = False
         AutoScroll = True
         NodeList.Location = New Point(0, 0)
-        ClientSize = New Size(NodeList.Width, Math.Min(NodeList.Height, 600))
+        ClientSize = New Size(NodeList.Width + SystemInformation.VerticalScrollBarWidth, Math.Min(NodeList.Height, 600))
         Controls.Add(NodeList)
     End Sub
 

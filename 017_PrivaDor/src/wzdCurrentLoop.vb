@@ -274,4 +274,273 @@ Partial Public Class wzdCurrentLoop
     Friend WithEvents EncoderSetup2 As EncoderSetup
     Friend WithEvents btnSetDatalog As System.Windows.Forms.Button
 
+    Public Sub New()
+        InitializeComponent()
+        cbSample.SelectedIndex = 0
+        cbAngle.SelectedIndex = 0
+        If Not IsConnected Then Exit Sub
+        Try
+            Dim MyDlgLog As New dlgLogSetup
+            LoopLog = MyDlgLog.SetDefaultLog()
+            LoopIds = MyDlgLog.GetIdMap
+            LoopCustom = ""
+            NumberOfRobots = ReadDataIdInt(111, 0, 0, 0, 0)
+            ReDim RobotNames(NumberOfRobots)
+            Dim combos() As ComboBox = {cbRobotSel3, cbRobotSel4, cbRobotSel6, cbRobotSel7}
+            For Each cb As ComboBox In combos
+                cb.Items.Clear()
+            Next
+            For x As Integer = 1 To NumberOfRobots
+                RobotNames(x) = ReadDataIdStr(2002, x, 0, 0, 0)
+                For Each cb As ComboBox In combos
+                    cb.Items.Add(RobotNames(x))
+                Next
+            Next
+            SelectedRobot = 1
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Wizard Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub btnBackup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBackup.Click
+        RaiseEvent GplBackupConfiguration()
+    End Sub
+
+    Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCommSign.Click, btnEncoderRes.Click, btnMotorCurrent.Click, btnMotorPoles.Click, Button1.Click
+        HelpOpenLink(HelpCurrentLoop)
+    End Sub
+
+    Private Sub btnHelpCurrentTune_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnHelpCurrentTune.Click, btnDualLoopHelp.Click
+        HelpOpenLink(HelpCurrentTune)
+    End Sub
+
+    Private Sub btnSaveSettings_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSaveSettings.Click
+        SaveSettings(Me)
+    End Sub
+
+    Private Sub btnDisk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDisk.Click
+        CopyGraph()
+    End Sub
+
+    ''' <summary>Counts per electrical cycle for every axis of the robot chosen on the page.</summary>
+    Private Sub btnCalc10652_1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCalc10652_1.Click
+        Dim robot As Integer = Math.Max(1, cbRobotSel4.SelectedIndex + 1)
+        Dim axes As Integer = ReadDataIdInt(2000, robot, 0, 0, 0)
+        For axis As Integer = 1 To axes
+            If ComputeCountsPerCycle(robot, axis) = 0 Then Exit For
+        Next
+        WizDataID10652.GPLSetDataID(10652, robot, axes)
+    End Sub
+
+    Private Sub cbRobotSel3_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbRobotSel3.SelectedIndexChanged
+        Dim robot As Integer = cbRobotSel3.SelectedIndex + 1
+        Dim axes As Integer = ReadDataIdInt(2000, robot, 0, 0, 0)
+        WizDataID10610.GPLSetDataID(10610, robot, axes)
+        WizDataID10611.GPLSetDataID(10611, robot, axes)
+        WizDataID10613.GPLSetDataID(10613, robot, axes)
+    End Sub
+
+    Private Sub cbRobotSel4_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbRobotSel4.SelectedIndexChanged
+        Dim robot As Integer = cbRobotSel4.SelectedIndex + 1
+        Dim axes As Integer = ReadDataIdInt(2000, robot, 0, 0, 0)
+        WizDataID10651.GPLSetDataID(10651, robot, axes)
+        WizDataID10652.GPLSetDataID(10652, robot, axes)
+    End Sub
+
+    ''' <summary>Robot and axis combo pairs of the commutation and open-loop pages.</summary>
+    Private Sub cbRobotAxis_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbRobotSel6.SelectedIndexChanged, cbRobotSel7.SelectedIndexChanged, cbAxisSel6.SelectedIndexChanged, cbAxisSelect7.SelectedIndexChanged
+        If noUpdate Then Exit Sub
+        Dim cbRobot As ComboBox = If(sender Is cbRobotSel6 OrElse sender Is cbAxisSel6, cbRobotSel6, cbRobotSel7)
+        Dim cbAxis As ComboBox = If(cbRobot Is cbRobotSel6, cbAxisSel6, cbAxisSelect7)
+        SelectedRobot = cbRobot.SelectedIndex + 1
+        If sender Is cbRobot Then
+            noUpdate = True
+            cbAxis.Items.Clear()
+            For a As Integer = 1 To ReadDataIdInt(2000, SelectedRobot, 0, 0, 0)
+                cbAxis.Items.Add("Axis " & a)
+            Next
+            If cbAxis.Items.Count > 0 Then cbAxis.SelectedIndex = 0
+            noUpdate = False
+        End If
+        SelectedAxis = cbAxis.SelectedIndex + 1
+        SelectedAxisIsValid = SelectedAxis > 0
+        If cbRobot Is cbRobotSel6 Then
+            CurrentStepControl1.GPLSelectedRobot = SelectedRobot
+            CurrentStepControl1.GPLSelectedAxis = SelectedAxis
+            HighPowerControl1.GplActivate(SelectedRobot, SelectedAxis, True)
+            For Each w As WizDataID In New WizDataID() {WizDataID10650, WizDataID10651_s6, WizDataID10652_s6}
+                w.GplAxesSelect = SelectedAxis
+            Next
+            WizDataID10650.GPLSetDataID(10650, SelectedRobot, 1)
+            WizDataID10651_s6.GPLSetDataID(10651, SelectedRobot, 1)
+            WizDataID10652_s6.GPLSetDataID(10652, SelectedRobot, 1)
+        Else
+            HighPowerControl2.GplActivate(SelectedRobot, SelectedAxis, True)
+            TwangRefControl1.GPLSelectedRobot = SelectedRobot
+            TwangRefControl1.GPLSelectedAxis = SelectedAxis
+            TwangRefControl1.GPLupdateDisplay()
+            OpenLoopControl1.GPLSelectedRobot = SelectedRobot
+            OpenLoopControl1.GPLSelectedAxis = SelectedAxis
+        End If
+    End Sub
+
+    Private Sub CurrentStepControl1_GplValuesUpdated() Handles CurrentStepControl1.GplValuesUpdated
+        If cbAxisSel6.SelectedIndex >= 0 Then cbRobotAxis_SelectedIndexChanged(cbAxisSel6, EventArgs.Empty)
+    End Sub
+
+    Private Sub robotAxisSelectEvent(ByVal Robot As Integer, ByVal Axis As Integer, ByVal Id As Integer)
+        SelectedRobot = Robot
+        SelectedAxis = Axis
+        If Wizard1.SelectedPage Is EncoderDiagnostics Then
+            BreakRelease1.Robot = Robot
+            BreakRelease1.Axis = Axis
+            EncoderStatus1.GplSetRobotAxis(Robot, Axis)
+            For Each w As WizDataIDRefresh In New WizDataIDRefresh() {WizDataIDRefresh12202, WizDataIDRefresh12253, WizDataIDRefresh12254, WizDataIDRefresh12267}
+                w.GplActivate(Robot, Axis)
+            Next
+        ElseIf Wizard1.SelectedPage Is CurrentLoopTuneMain Then
+            SelectedAxisIsValid = RobotAxisSelect1.GplAxisIsValid
+            IloopControl1.Enabled = SelectedAxisIsValid
+            gbIloop.Enabled = SelectedAxisIsValid
+            HighPowerControl3.GplActivate(Robot, Axis, True)
+            IloopControl1.GPLSelectedRobot = Robot
+            IloopControl1.GPLSelectedAxis = Axis
+            IloopControl1.UpdateDisplay()
+        End If
+    End Sub
+
+    Private Sub robotOnlySelectEvent(ByVal Robot As Integer, ByVal Axis As Integer, ByVal Id As Integer)
+        SelectedRobot = Robot
+        Dim axes As Integer = ReadDataIdInt(2000, Robot, 0, 0, 0)
+        If Wizard1.SelectedPage Is BrakeConfig Then
+            WizDataID10625.GPLSetDataID(10625, Robot, axes)
+        Else
+            For Each w As WizDataID12 In New WizDataID12() {WizDataID10211, WizDataID10212, WizDataID10213, WizDataID10216}
+                w.GPLSetDataID(CInt(w.Name.Substring(9)), Robot, axes)
+            Next
+        End If
+    End Sub
+
+    ''' <summary>Each page readies its controls when it is shown; the power controls of the others stop.</summary>
+    Private Sub Wizard1_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Wizard1.SelectionChanged
+        If Wizard1.SelectedPage Is Nothing OrElse NumberOfRobots = 0 Then Exit Sub
+        Dim page As WizardPage = Wizard1.SelectedPage
+        If page IsNot EncoderDiagnostics Then
+            EncoderStatus1.GplDeactivate()
+            For Each w As WizDataIDRefresh In New WizDataIDRefresh() {WizDataIDRefresh12202, WizDataIDRefresh12253, WizDataIDRefresh12254, WizDataIDRefresh12267}
+                w.GPLDeactivate()
+            Next
+        End If
+        If page IsNot CommutationSign Then HighPowerControl1.GplActivate(0, 0, False)
+        If page IsNot OpenLoopTorque Then HighPowerControl2.GplActivate(0, 0, False)
+        If page IsNot CurrentLoopTuneMain Then HighPowerControl3.GplActivate(0, 0, False)
+        If page Is BrakeConfig OrElse page Is DualLoopSlip Then
+            Dim sel As RobotOnlySelect = If(page Is BrakeConfig, RobotOnlySelect1, RobotOnlySelect2)
+            RemoveHandler sel.GPLSelectionChanged, AddressOf robotOnlySelectEvent
+            AddHandler sel.GPLSelectionChanged, AddressOf robotOnlySelectEvent
+            sel.GplActivate()
+            robotOnlySelectEvent(Math.Max(1, SelectedRobot), 1, 0)
+        ElseIf page Is EncoderDiagnostics OrElse page Is EncoderConfig OrElse page Is CurrentLoopTuneMain Then
+            Dim sel As RobotAxisSelect = If(page Is EncoderDiagnostics, RobotAxisSelect3, If(page Is EncoderConfig, RobotAxisSelect2, RobotAxisSelect1))
+            RemoveHandler sel.GPLSelectionChanged, AddressOf robotAxisSelectEvent
+            AddHandler sel.GPLSelectionChanged, AddressOf robotAxisSelectEvent
+            sel.GplActivate()
+            robotAxisSelectEvent(sel.GplSelectRobot, sel.GplSelectAxis, sel.GplControlID)
+        ElseIf page Is MotorCurrent AndAlso cbRobotSel3.Items.Count > 0 Then
+            If cbRobotSel3.SelectedIndex < 0 Then cbRobotSel3.SelectedIndex = 0 Else cbRobotSel3_SelectedIndexChanged(cbRobotSel3, EventArgs.Empty)
+        ElseIf page Is MotorPolePairs AndAlso cbRobotSel4.Items.Count > 0 Then
+            If cbRobotSel4.SelectedIndex < 0 Then cbRobotSel4.SelectedIndex = 0 Else cbRobotSel4_SelectedIndexChanged(cbRobotSel4, EventArgs.Empty)
+        ElseIf page Is CommutationSign AndAlso cbRobotSel6.Items.Count > 0 Then
+            If cbRobotSel6.SelectedIndex < 0 Then cbRobotSel6.SelectedIndex = 0 Else cbRobotAxis_SelectedIndexChanged(cbRobotSel6, EventArgs.Empty)
+        ElseIf page Is OpenLoopTorque AndAlso cbRobotSel7.Items.Count > 0 Then
+            If cbRobotSel7.SelectedIndex < 0 Then cbRobotSel7.SelectedIndex = 0 Else cbRobotAxis_SelectedIndexChanged(cbRobotSel7, EventArgs.Empty)
+        End If
+    End Sub
+
+    ''' <summary>Power must be off before leaving a page that turns it on; No keeps the page.</summary>
+    Private Sub Wizard1_NextBackButtonClick(ByVal sender As Object, ByVal e As WizardPageCancelEventArgs) Handles Wizard1.NextButtonClick, Wizard1.BackButtonClick
+        Dim page As WizardPage = Wizard1.SelectedPage
+        If (page Is CommutationSign OrElse page Is OpenLoopTorque OrElse page Is CurrentLoopTuneMain) AndAlso GPLCOMM.IsActive Then
+            If TimerCurrentLoop.Enabled Then isRequestStop = True
+            If ReadDataIdInt(14000, 0, 0, 0, 0) <> 0 Then
+                If MessageBox.Show("Power must be disabled before continuing.", "Disable High Power?", MessageBoxButtons.YesNo) = DialogResult.No Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
+                WriteDataID(14000, 0, 0, 0, 0)
+            End If
+        End If
+    End Sub
+
+    Private Sub Wizard1_FinishCancel(ByVal sender As Object, ByVal e As EventArgs) Handles Wizard1.FinishButtonClick, Wizard1.CancelButtonClick
+        Close()
+    End Sub
+
+    Private Sub wzdCurrentLoop_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        TimerCurrentLoop.Enabled = False
+        If GPLCOMM.IsActive Then DisableHighPower(True)
+    End Sub
+
+    Private Sub btnSetDatalog_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSetDatalog.Click
+        Dim MyDlgLog As New dlgLogSetup
+        MyDlgLog.SetLog(LoopLog, LoopCustom)
+        MyDlgLog.GplSetDescription("Current Loop Data Log Values")
+        MyDlgLog.GplSetSampleRate(cbSample.Text)
+        MyDlgLog.ShowDialog()
+        LoopLog = MyDlgLog.GetLog(LoopCustom)
+        cbSample.Text = MyDlgLog.GplGetSampleRate()
+    End Sub
+
+    Private Sub btnRun_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRun.Click
+        If TimerCurrentLoop.Enabled Then
+            isRequestStop = True
+            btnRun.Text = "Stand by..."
+        Else
+            btnRun.Text = "Stop Test"
+            btnRun.BackColor = Color.Yellow
+            isRequestStop = False
+            TimerCurrentLoop.Enabled = True
+        End If
+    End Sub
+
+    Private Sub btnRunOnce_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRunOnce.Click
+        If TimerCurrentLoop.Enabled Then
+            isRequestStop = True
+            btnRunOnce.Text = "Stand by..."
+        Else
+            btnRunOnce.BackColor = Color.Yellow
+            btnRunOnce.Text = "Stand by ..."
+            ' Set before the timer starts, so the first tick runs one twang and stops.
+            isRequestStop = True
+            TimerCurrentLoop.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>One twang a tick: run, fetch the log and plot it; stops when asked or when it cannot run.</summary>
+    Private Sub TimerCurrentLoop_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerCurrentLoop.Tick
+        If isBusy Then Exit Sub
+        isBusy = True
+        Try
+            If Not RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping) Then
+                isRequestStop = True
+            Else
+                RaiseEvent GplGetFtpFile("ROMDISK/" & LogFile, PcuAppPath & LogFile)
+                If dlgView Is Nothing OrElse dlgView.IsDisposed Then dlgView = New dlgDataLogView
+                dlgView.Owner = Me.Owner
+                dlgView.Show()
+                dlgView.GplPlotFile(PcuAppPath & LogFile)
+            End If
+        Catch ex As Exception
+            isRequestStop = True
+        End Try
+        If isRequestStop Then
+            TimerCurrentLoop.Enabled = False
+            btnRun.Text = "Run Continous"
+            btnRunOnce.Text = "Run Once"
+            btnRun.BackColor = Color.LightGray
+            btnRunOnce.BackColor = Color.LightGray
+        End If
+        isBusy = False
+    End Sub
+
 End Class

@@ -1585,7 +1585,7 @@ Partial Public Class wzdQuickRobot
         Me.ConfigComplete.Controls.Add(Me.lblConfigComplete1)
         Me.ConfigComplete.Controls.Add(Me.lblConfigComplete)
         Me.ConfigComplete.Controls.Add(Me.lblConfigComplete3)
-        Me.ConfigComplete.FinishButtonEnabled = ActiproSoftware.Wizard.WizardButtonEnabledDefault.False
+        Me.ConfigComplete.FinishButtonEnabled = ActiproSoftware.Wizard.WizardButtonEnabledDefault.True
         Me.ConfigComplete.HelpButtonVisible = False
         Me.ConfigComplete.InteriorPageHeaderImage = CType(Resources.GetObject("ConfigComplete.InteriorPageHeaderImage"), System.Drawing.Image)
         Me.ConfigComplete.Location = New System.Drawing.Point(16, 76)

@@ -275,6 +275,8 @@ Error1:
         Dim page As WizardPage
         page = Wizard1.SelectedPage
         Dim firstPage As WizardPage = SelectOptionPage
+        ' One of the options is always checked, so Next may go on from the option page.
+        If page Is SelectOptionPage Then Wizard1.NextButtonEnabled = True
         If Wizard1.SelectedPage Is ControllerName Then
             updateControllerNamePage()
         End If
@@ -760,6 +762,19 @@ Error1:
         cbSpeedRobot.Items.Clear()
         cbSpeedRobot.Items.AddRange(CdObject.RobotNameArray(True))
         cbSpeedRobot.SelectedIndex = SelectedRobot - 1
+        ' Each grid shows one value per axis: the robot file's maximum speed (2700) and maximum
+        ' acceleration (2701), which the motor definitions fill in.
+        Dim rDef As RobotDef = CType(CdObject.RobotPacArray(SelectedRobot - 1), RobotDef)
+        Dim axiscount As Integer = CInt(Val(rDef.NumberOfAxes))
+        Dim speeds As String = ""
+        Dim accels As String = ""
+        Dim nInt As Integer
+        For ii As Integer = 0 To axiscount - 1
+            speeds &= rDef.RobotPAC.GetPdbNumS(2700, ii, nInt) & ","
+            accels &= rDef.RobotPAC.GetPdbNumS(2701, ii, nInt) & ","
+        Next
+        gridSpeedAxisSpeed.GPLSetData(axiscount, speeds)
+        gridSpeedAxisAccel.GPLSetData(axiscount, accels)
         ' The speeds follow from the modules, so this page is complete when the scale factors are.
         SpeedCompleteFlag.Complete = ScaFacCompleteFlag.Complete
         NoUpdate = False
@@ -771,7 +786,327 @@ Error1:
             AxisSelCompleteFlag.Complete AndAlso ModDefCompleteFlag.Complete AndAlso ScaFacCompleteFlag.Complete
         lblStoreConfigWarning.Visible = Not allConfigured
         lblStoreConfigWarning2.Visible = Not allConfigured
+        ' Next leads to the last page once the configuration is installed or saved to a folder.
+        Wizard1.NextButtonEnabled = bConfigSavedToController
         NoUpdate = False
+    End Sub
+
+    Private Function CurrentRobot() As RobotDef
+        Return CType(CdObject.RobotPacArray(SelectedRobot - 1), RobotDef)
+    End Function
+
+    Private Sub RobotKineSelect_GPLControlChanged(ByVal ID As Integer, ByVal RobotName As String, ByVal RobotKModule As Integer) Handles RobotKineSelect1.GPLControlChanged, RobotKineSelect2.GPLControlChanged, RobotKineSelect3.GPLControlChanged, RobotKineSelect4.GPLControlChanged, RobotKineSelect5.GPLControlChanged, RobotKineSelect6.GPLControlChanged
+        If NoUpdate OrElse CdObject Is Nothing Then Exit Sub
+        ' Robots past those loaded get their name and module when Next creates them.
+        If ID <= CdObject.RobotPacArray.Count Then
+            Dim rDef As RobotDef = CType(CdObject.RobotPacArray(ID - 1), RobotDef)
+            If RobotName IsNot Nothing Then rDef.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, RobotName)
+            If RobotKModule >= 0 Then
+                CdObject.controllerPAC.SetPdbNum(116, ID - 1, RobotKModule)
+                rDef.KineType = RobotKModule
+            End If
+        End If
+        updaterobotSelect4()
+        ' updaterobotSelect4 reads the names back from CdObject, so keep what was typed.
+        If RobotName IsNot Nothing Then RobotKineSelectArr(ID - 1).RobName = RobotName
+    End Sub
+
+    ''' <summary>Adds robots from the default robot files, or drops them, to match NumberOfRobots.</summary>
+    Private Sub SetRobotCount()
+        Dim ii As Integer
+        For ii = CdObject.RobotPacArray.Count + 1 To NumberOfRobots
+            Dim rDef As New RobotDef(ii, RobotKineSelectArr(ii - 1).RobotKModule)
+            Dim sRobot As String = ""
+            Dim sCalib As String = ""
+            GetFile(Resource.PClocal, GDSLibPath() & "QuickDefaultConfig\robot01.pac", sRobot)
+            GetFile(Resource.PClocal, GDSLibPath() & "QuickDefaultConfig\calib01.pac", sCalib)
+            rDef.RobotPAC.DecodeData(sRobot)
+            rDef.CalibPAC.DecodeData(sCalib)
+            rDef.AddDataID2009()
+            rDef.RobotPAC.SetPdbNumS(PacManager.pdb.RobotName, 0, RobotKineSelectArr(ii - 1).RobName)
+            CdObject.RobotPacArray.Add(rDef)
+            axisNumNumberOfAxes(ii - 1) = CInt(Val(rDef.NumberOfAxes))
+        Next
+        While CdObject.RobotPacArray.Count > NumberOfRobots
+            CdObject.RobotPacArray.RemoveAt(CdObject.RobotPacArray.Count - 1)
+        End While
+        ' 116 holds one module per robot; the list ends at the first 0.
+        For ii = 0 To 5
+            If ii < NumberOfRobots Then
+                CdObject.controllerPAC.SetPdbNum(116, ii, RobotKineSelectArr(ii).RobotKModule)
+            ElseIf ii <= CdObject.NumOfRobots Then
+                CdObject.controllerPAC.SetPdbNum(116, ii, 0)
+            End If
+        Next
+        If SelectedRobot > NumberOfRobots Then SelectedRobot = 1
+    End Sub
+
+    Private Sub Wizard1_NextButtonClick(ByVal sender As Object, ByVal e As WizardPageCancelEventArgs) Handles Wizard1.NextButtonClick
+        If Wizard1.SelectedPage Is SelectOptionPage Then
+            If rbExistingConfig.Checked Then
+                If Not Globals.IsConnected Then
+                    MessageBox.Show("No connection to the controller.", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    e.Cancel = True
+                    Exit Sub
+                End If
+                WizMode = OperationMode.ExistingConfiguration
+            ElseIf rbLoadFiles.Checked Then
+                fbFolder.Description = "Select the folder where the configuration files are found."
+                fbFolder.ShowNewFolderButton = False
+                If fbFolder.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
+                WizMode = OperationMode.SpecifiedConfiguration
+                SpecifiedLoadFilePath = fbFolder.SelectedPath & "\"
+            Else
+                WizMode = OperationMode.NewConfiguration
+            End If
+            GPLGetConfiguration(WizMode, SpecifiedLoadFilePath)
+            If CdObject Is Nothing OrElse CdObject.controllerPAC.DataIDs.Count = 0 Then
+                MessageBox.Show("Failed to load configuration files.", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                e.Cancel = True
+                Exit Sub
+            End If
+            SelectedRobot = 1
+            For ii As Integer = 0 To CdObject.RobotPacArray.Count - 1
+                axisNumNumberOfAxes(ii) = CInt(Val(CType(CdObject.RobotPacArray(ii), RobotDef).NumberOfAxes))
+                SelectedAxis(ii) = 1
+            Next
+            bConfigSavedToController = False
+        ElseIf Wizard1.SelectedPage Is ControllerName Then
+            CdObject.ControllerName = txtControllerName.Text
+            If txtControllerName.Text.Length = 0 Then warnMissingValue(e)
+        ElseIf Wizard1.SelectedPage Is RobotDef Then
+            If Not KineSelCompleteFlag.Complete Then
+                MessageBox.Show("Each robot needs a name and a kinematic module.", "Warning!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                e.Cancel = True
+                Exit Sub
+            End If
+            SetRobotCount()
+        ElseIf Wizard1.SelectedPage Is AxisNumPage Then
+            Dim names() As String = Nothing
+            If Not updateAxisNumConfigFlags(names) Then warnMissingValue(e)
+            If Not e.Cancel Then autoMapNodes()
+        ElseIf Wizard1.SelectedPage Is ModDefPage Then
+            If Not updateModDefConfigFlags() Then warnMissingValue(e)
+            If Not e.Cancel Then
+                computeScaleFactors()
+                setupLimits()
+            End If
+        End If
+        If Not e.Cancel Then NoUpdate = True
+    End Sub
+
+    Private Sub Wizard1_BackButtonClick(ByVal sender As Object, ByVal e As WizardPageCancelEventArgs) Handles Wizard1.BackButtonClick
+        ' The page that shows next refills its controls; their change events wait until it is done.
+        NoUpdate = True
+    End Sub
+
+    Private Sub Wizard1_FinishButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wizard1.FinishButtonClick
+        Me.Close()
+    End Sub
+
+    Private Sub Wizard1_CancelButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wizard1.CancelButtonClick
+        Me.Close()
+    End Sub
+
+    ''' <summary>Writes the configuration files into Folder (ending in a separator); False when one fails.</summary>
+    Friend Function SaveConfigToFolder(ByVal Folder As String) As Boolean
+        Dim s As String = CdObject.controllerPAC.EncodeData(Nothing)
+        If Not PutFile(Resource.PClocalPrompt, Folder, "controller.pac", s) Then Return False
+        For ii As Integer = 0 To CdObject.NumOfRobots - 1
+            Dim rd As RobotDef = CType(CdObject.RobotPacArray(ii), RobotDef)
+            rd.RobotPAC.SetHeaderField("Controller", rd.RobotName)
+            If Not PutFile(Resource.PClocalPrompt, Folder, "robot0" & CStr(ii + 1) & ".pac", rd.RobotPAC.EncodeData(rd)) Then Return False
+            rd.CalibPAC.SetHeaderField("Controller", rd.RobotName)
+            If Not PutFile(Resource.PClocalPrompt, Folder, "calib0" & CStr(ii + 1) & ".pac", rd.CalibPAC.EncodeData(rd)) Then Return False
+        Next
+        ' Only new and folder-loaded configurations have a PC copy of these two files.
+        Dim srcPath As String = ""
+        If WizMode = OperationMode.NewConfiguration Then
+            srcPath = GDSLibPath() & "QuickDefaultConfig\"
+        ElseIf WizMode = OperationMode.SpecifiedConfiguration Then
+            srcPath = SpecifiedLoadFilePath
+        End If
+        If srcPath.Length > 0 Then
+            For Each f As String In New String() {"diomotion01.pac", "gpl_vars.pac"}
+                s = ""
+                GetFile(Resource.PClocal, srcPath & f, s)
+                If Not PutFile(Resource.PClocalPrompt, Folder, f, s) Then Return False
+            Next
+        End If
+        Return True
+    End Function
+
+    Private Sub btnSaveToFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveToFolder.Click
+        fbFolder.Description = "Select the folder where the configuration files will be written."
+        fbFolder.ShowNewFolderButton = True
+        If fbFolder.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If SaveConfigToFolder(fbFolder.SelectedPath & "\") Then
+                bConfigSavedToController = False
+                Wizard1.NextButtonEnabled = True
+            End If
+        End If
+    End Sub
+
+    Private Sub btnModDefRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModDefRename.Click
+        Dim rDef As RobotDef = CurrentRobot()
+        Dim ax As Integer = SelectedAxis(SelectedRobot - 1)
+        Dim code As Integer
+        Dim name As String = InputBox("New name for axis " & ax & ":", "Rename Axis", rDef.RobotPAC.GetPdbNumS(2012, ax - 1, code).Trim(""""c))
+        If name.Length = 0 Then Exit Sub
+        rDef.RobotPAC.SetPdbNumS(2012, ax - 1, name)
+        NoUpdate = True
+        updateModDefPage()
+    End Sub
+
+    Private Sub cbRobot_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAxisNumRobot.SelectedIndexChanged, cbModDefRobot.SelectedIndexChanged, cbScaFacRobot.SelectedIndexChanged, cbSpeedRobot.SelectedIndexChanged
+        If NoUpdate Then Exit Sub
+        Dim cb As ComboBox = CType(sender, ComboBox)
+        If cb.SelectedIndex < 0 Then Exit Sub
+        SelectedRobot = cb.SelectedIndex + 1
+        NoUpdate = True
+        If sender Is cbAxisNumRobot Then updateAxisNumPage()
+        If sender Is cbModDefRobot Then updateModDefPage()
+        If sender Is cbScaFacRobot Then updateScaFacPage()
+        If sender Is cbSpeedRobot Then updateSpeedPage()
+    End Sub
+
+    ''' <summary>Stores the selected robot's axis count (2000) and axis mask (2003).</summary>
+    Private Sub SetAxes(ByVal mask As Integer)
+        Dim n As Integer = 0
+        For bit As Integer = 0 To 11
+            If (mask And (1 << bit)) <> 0 Then n += 1
+        Next
+        Dim rDef As RobotDef = CurrentRobot()
+        ' Each per-axis value list grows to n values by repeating its last value.
+        For Each pac As PacFileObject In New PacFileObject() {rDef.RobotPAC, rDef.CalibPAC}
+            For Each did As DataID In pac.DataIDs
+                If did.DataDepthKey.StartsWith("motor") Then
+                    Dim vals As New List(Of String)(did.IdData.Split(","c))
+                    While vals.Count < n
+                        vals.Add(vals(vals.Count - 1))
+                    End While
+                    did.IdData = String.Join(",", vals)
+                End If
+            Next
+        Next
+        rDef.RobotPAC.SetPdbNum(2000, 0, n)
+        rDef.RobotPAC.SetPdbNum(2003, 0, mask)
+        axisNumNumberOfAxes(SelectedRobot - 1) = n
+        If SelectedAxis(SelectedRobot - 1) > n Then SelectedAxis(SelectedRobot - 1) = 1
+        NoUpdate = True
+        updateAxisNumPage()
+    End Sub
+
+    Private Sub cbJointOnlyNumber_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbJointOnlyNumber.SelectedIndexChanged
+        If NoUpdate OrElse cbJointOnlyNumber.SelectedIndex < 0 Then Exit Sub
+        SetAxes((1 << cbJointOnlyNumber.SelectedIndex) - 1)
+    End Sub
+
+    Private Sub chbXYZT_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbXYZT_X.CheckedChanged, chbXYZT_Y.CheckedChanged, chbXYZT_Z.CheckedChanged, chbXYZT_Theta.CheckedChanged
+        If NoUpdate Then Exit Sub
+        SetAxes(If(chbXYZT_X.Checked, 1, 0) Or If(chbXYZT_Y.Checked, 2, 0) Or If(chbXYZT_Z.Checked, 4, 0) Or If(chbXYZT_Theta.Checked, 8, 0))
+    End Sub
+
+    Private Sub cbModDefAxis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbModDefAxis.SelectedIndexChanged
+        If NoUpdate OrElse cbModDefAxis.SelectedIndex < 0 Then Exit Sub
+        SelectedAxis(SelectedRobot - 1) = cbModDefAxis.SelectedIndex + 1
+        NoUpdate = True
+        updateModDefPage()
+    End Sub
+
+    ''' <summary>Stores the model number typed or chosen; a new model takes its own pitch and stroke.</summary>
+    Private Sub SetModel()
+        If NoUpdate Then Exit Sub
+        Dim rDef As RobotDef = CurrentRobot()
+        Dim ax As Integer = SelectedAxis(SelectedRobot - 1) - 1
+        If rDef.AxisModelName(ax) = cbModDefModel.Text Then Exit Sub
+        rDef.AxisModelName(ax) = cbModDefModel.Text
+        rDef.AxisPitch(ax) = ""
+        rDef.AxisStroke(ax) = ""
+        rDef.AxisFlagLimits(ax) = False
+        NoUpdate = True
+        updateModDefPage()
+    End Sub
+
+    Private Sub cbModDefModel_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbModDefModel.DropDown
+        If cbModDefModel.Items.Count = 0 Then Parser.LoadPatternFile("Models.pat", cbModDefModel.Items)
+    End Sub
+
+    Private Sub cbModDefModel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cbModDefModel.KeyDown
+        If e.KeyCode = Keys.Return Then SetModel()
+    End Sub
+
+    Private Sub cbModDefModel_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbModDefModel.Leave
+        SetModel()
+    End Sub
+
+    Private Sub cbModDefModel_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbModDefModel.SelectedIndexChanged
+        If cbModDefModel.SelectedIndex >= 0 Then SetModel()
+    End Sub
+
+    Private Sub cbModDefModel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbModDefModel.TextChanged
+        If NoUpdate OrElse Parser Is Nothing Then Exit Sub
+        ' Red until the text is a model number that the pattern file knows.
+        Dim data As New ModelParserData
+        Parser.Parse(15, cbModDefModel.Text, "", "", data)
+        cbModDefModel.ForeColor = If(data.bSuccess, System.Drawing.SystemColors.WindowText, System.Drawing.Color.Red)
+    End Sub
+
+    Private Sub SetControllerName()
+        If NoUpdate OrElse CdObject Is Nothing Then Exit Sub
+        CdObject.ControllerName = txtControllerName.Text
+        ControlSelectCompleteFlag.Complete = (txtControllerName.Text.Length > 0)
+    End Sub
+
+    Private Sub txtControllerName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtControllerName.KeyDown
+        If e.KeyCode = Keys.Return Then SetControllerName()
+    End Sub
+
+    Private Sub txtControllerName_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtControllerName.Leave
+        SetControllerName()
+    End Sub
+
+    Private Sub txtModDefGearRatio_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtModDefGearRatio.Leave
+        If NoUpdate Then Exit Sub
+        CurrentRobot().AxisGearRatio(SelectedAxis(SelectedRobot - 1) - 1) = txtModDefGearRatio.Text
+        NoUpdate = True
+        updateModDefPage()
+    End Sub
+
+    Private Sub SetStroke()
+        If NoUpdate Then Exit Sub
+        Dim ax As Integer = SelectedAxis(SelectedRobot - 1) - 1
+        CurrentRobot().AxisStroke(ax) = txtModDefLimit.Text
+        ' The limits follow the new stroke.
+        CurrentRobot().AxisFlagLimits(ax) = False
+        NoUpdate = True
+        updateModDefPage()
+    End Sub
+
+    Private Sub txtModDefLimit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtModDefLimit.KeyDown
+        If e.KeyCode = Keys.Return Then SetStroke()
+    End Sub
+
+    Private Sub txtModDefLimit_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtModDefLimit.Leave
+        SetStroke()
+    End Sub
+
+    Private Sub SetPitch()
+        If NoUpdate Then Exit Sub
+        CurrentRobot().AxisPitch(SelectedAxis(SelectedRobot - 1) - 1) = txtModDefScale.Text
+        NoUpdate = True
+        updateModDefPage()
+    End Sub
+
+    Private Sub txtModDefScale_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtModDefScale.KeyDown
+        If e.KeyCode = Keys.Return Then SetPitch()
+    End Sub
+
+    Private Sub txtModDefScale_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtModDefScale.Leave
+        SetPitch()
     End Sub
 
 End Class

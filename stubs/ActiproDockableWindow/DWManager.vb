@@ -42,6 +42,9 @@ Namespace ActiproSoftware.DockableWindow
                 If _child IsNot Nothing Then Page.Controls.Remove(_child)
                 _child = value
                 If value IsNot Nothing Then
+                    ' Never laid out below its designed size: anchored children keep their places.
+                    value.MinimumSize = value.Size
+                    Page.AutoScroll = True
                     value.Dock = DockStyle.Fill
                     Page.Controls.Add(value)
                 End If

@@ -242,6 +242,7 @@ Namespace ActiproSoftware.Wizard
             End Get
             Set(value As Boolean)
                 _nextEnabled = value : RefreshPage()
+                If _selected IsNot Nothing AndAlso SelectedIndex < _pages.Count - 1 Then btnNext.Enabled = value ' the code's choice holds on this page over the page's own setting
             End Set
         End Property
 

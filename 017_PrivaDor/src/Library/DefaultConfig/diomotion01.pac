@@ -1,0 +1,1 @@
+! Digital I/O and motion configuration

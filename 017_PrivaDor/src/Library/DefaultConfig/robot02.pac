@@ -1,0 +1,19 @@
+! Robot configuration
+2000 int single "Number of axes" = 2
+2002 string single "Robot name" = "Robot"
+2003 int single "Axis mask" = 3
+2004 int single "Number of extra axes" = 0
+2009 string motorex "GCU_Info" = "",""
+2010 int motorex "Axis map nodes" = 1,1
+2012 string motor "Axis name" = "",""
+10008 int single "Servo board configuration code" = 0
+10012 int single "Amplifier auto detection" = 0
+10026 int motor "Encoder channel number" = 1,2
+10027 int motor "Encoder type" = 0,0
+10028 int motor "Amplifier channel" = 1,2
+10029 int motor "Amplifier type" = 0,0
+10030 int motor "Motor commutation method" = 1,1
+10203 float motor "Encoder counts per motor turn" = 0,0
+10331 float motor "Position loop proportional gain" = 0,0
+10332 float motor "Position loop integral gain" = 0,0
+10333 float motor "Position loop derivative gain" = 0,0

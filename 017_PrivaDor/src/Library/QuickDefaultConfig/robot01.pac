@@ -1,0 +1,19 @@
+! Robot configuration
+2000 int single "Number of axes" = 1
+2002 string single "Robot name" = "Robot"
+2003 int single "Axis mask" = 1
+2004 int single "Number of extra axes" = 0
+2009 string motorex "GCU_Info" = ""
+2010 int motorex "Axis map nodes" = 1
+2012 string motor "Axis name" = ""
+2300 float motor "Scale factor" = 1
+2700 float motor "Maximum speed" = 0
+2701 float motor "Maximum acceleration" = 0
+10026 int motor "Encoder channel number" = 1
+10027 int motor "Encoder type" = 0
+10028 int motor "Amplifier channel" = 1
+10122 float motor "Position error warning" = 0
+10124 float motor "Position error limit" = 0
+10203 float motor "Encoder counts per motor turn" = 0
+10204 float motor "Motor turns per encoder turn" = 1
+10206 float motor "Encoder count multiplier" = 1

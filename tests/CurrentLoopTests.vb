@@ -1,0 +1,95 @@
+Imports PrivaDor
+Imports TcpGplEdit
+Imports Xunit
+
+Public Class CurrentLoopTests
+
+    Private Shared Function Connect(ByVal fake As FakeController) As Communications
+        Dim comm As New Communications
+        Assert.True(comm.Connect("127.0.0.1", fake.Port))
+        Globals.GPLCOMM = comm
+        Return comm
+    End Function
+
+    ''' <summary>A data-ID controller: PD answers from the table (0 when absent), PC stores.</summary>
+    Private Shared Function Answer(ByVal ids As Dictionary(Of String, String), ByVal line As String) As String
+        Dim m = Text.RegularExpressions.Regex.Match(line, "^PC\((.*)\)=(.*)$")
+        If m.Success Then
+            ids(m.Groups(1).Value) = m.Groups(2).Value.Trim(""""c)
+            Return FakeController.Reply("")
+        End If
+        Dim key As String = line.Substring(3).Replace(" ", "")
+        Return FakeController.Reply(key & ",""""=" & If(ids.ContainsKey(key), ids(key), "0"))
+    End Function
+
+    <Fact>
+    Public Sub CountsPerElectricalCycleIsCountsPerRevOverPolePairsAndWrittenToTheAxis()
+        Dim ids As New Dictionary(Of String, String) From {{"10203,1,0,2", "8000"}, {"10651,1,0,2", "4"}}
+        Using fake As New FakeController(Function(line) Answer(ids, line))
+            Dim comm As Communications = Connect(fake)
+            Assert.Equal(2000.0, CurrentLoopWizard.ComputeCountsPerCycle(1, 2))
+            Assert.Equal("2000", ids("10652,1,0,2"))
+            comm.DisConnect()
+        End Using
+        Assert.Equal(1024.0, CurrentLoopWizard.CountsPerElectricalCycle(-4096, 4))
+        Assert.Throws(Of ArgumentException)(Function() CurrentLoopWizard.CountsPerElectricalCycle(4096, 0))
+    End Sub
+
+    <Fact>
+    Public Sub PastingFromThePidBufferSetsTheGains()
+        Dim ids As New Dictionary(Of String, String)
+        Using fake As New FakeController(Function(line) Answer(ids, line))
+            Dim comm As Communications = Connect(fake)
+            Dim host As New Form
+            Dim pid As New PIDControl With {.SelectedRobot = 1, .SelectedAxis = 3}
+            host.Controls.Add(pid)
+            host.Show()
+            pid.UpdateDisplay()
+            pid.ID10331.GplValue = 0.5 : pid.ID10332.GplValue = 0.01 : pid.ID10333.GplValue = 0.2
+            pid.ID10334.GplValue = 100 : pid.ID10335.GplValue = 10 : pid.ID10336.GplValue = 0
+            pid.btnCopy.PerformClick()
+            Dim buffer As dlgPIDBuffer = Application.OpenForms.OfType(Of dlgPIDBuffer).Last()
+            pid.ID10331.GplValue = 9 : pid.ID10332.GplValue = 9 : pid.ID10333.GplValue = 9
+            buffer.Controls.OfType(Of Button).First(Function(b) b.Text = "Paste").PerformClick()
+            Assert.Equal(0.5F, pid.ID10331.GplValue)
+            Assert.Equal(0.01F, pid.ID10332.GplValue)
+            Assert.Equal(0.2F, pid.ID10333.GplValue)
+            Assert.Equal("0.5", ids("10331,1,0,3"))
+            Assert.Equal("0.2", ids("10333,1,0,3"))
+            buffer.Dispose()
+            host.Dispose()
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FirmwareWizardCopiesTheChosenImageToBinAndStartsTheUpdate()
+        Dim ids As New Dictionary(Of String, String)
+        Dim image As String = IO.Path.GetTempFileName()
+        Dim started As String = Nothing
+        ' The controller reads 906 as 0 again once the update it started is done.
+        Using fake As New FakeController(
+            Function(line)
+                Dim r As String = Answer(ids, line)
+                If line.StartsWith("PC(906,") Then started = ids("906,0,0,0") : ids("906,0,0,0") = "0"
+                Return r
+            End Function)
+            Dim comm As Communications = Connect(fake)
+            Dim wiz As New wzdFirmwareUpdate
+            Dim copied As String = Nothing
+            Dim disconnected As Boolean = False
+            AddHandler wiz.GplCopyFileToBin, Sub(src, dest) copied = src & "|" & dest
+            AddHandler wiz.GplDisconnect, Sub() disconnected = True
+            wiz.rbFpga.Checked = True
+            wiz.txtImage.Text = image
+            Assert.True(wiz.GplUpdateFirmware())
+            Assert.Equal(image & "|/ROMDISK/bin/" & IO.Path.GetFileName(image), copied)
+            Assert.Equal("/ROMDISK/bin/" & IO.Path.GetFileName(image), ids("907,0,0,0"))
+            Assert.Equal("1", started)
+            Assert.True(disconnected)
+            wiz.Dispose()
+            comm.DisConnect()
+        End Using
+        IO.File.Delete(image)
+    End Sub
+End Class

@@ -1,0 +1,106 @@
+Imports System.IO
+Imports System.Reflection
+Imports ActiproSoftware.SyntaxEditor
+Imports TcpGplEdit
+Imports Xunit
+
+''' <summary>
+''' The editor's jobs on files and debugging: opening a file where the project manager hands it
+''' on, saving it back to its origin, compiler errors in the output, breakpoints from the margin.
+''' </summary>
+<Collection("PEdit")>
+Public Class PEditJobsTests
+
+    Private Const CFileLocal As Integer = 6
+    Private Const CFileMemory As Integer = 8
+
+    ''' <summary>Runs the job on a new main window, started from the program's own folder.</summary>
+    Private Shared Sub WithEditor(ByVal job As Action(Of PEdit.pEdit))
+        Dim cwd As String = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "016_PEdit", "src"))
+        Dim editor As PEdit.pEdit = Nothing
+        Try
+            editor = New PEdit.pEdit
+            editor.Show()
+            job(editor)
+        Finally
+            Directory.SetCurrentDirectory(cwd)
+            If editor IsNot Nothing Then
+                If editor.gComm.IsActive Then editor.gComm.DisConnect()
+                editor.StopHoverThread()
+                editor.Dispose()
+            End If
+        End Try
+    End Sub
+
+    Private Shared Function Run(ByVal editor As PEdit.pEdit, ByVal name As String, ParamArray args() As Object) As Object
+        Return GetType(PEdit.pEdit).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(editor, args)
+    End Function
+
+    Private Shared Function TextEditor(ByVal editor As PEdit.pEdit) As SyntaxEditor
+        Return CType(GetType(PEdit.pEdit).GetProperty("editor", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(editor), SyntaxEditor)
+    End Function
+
+    <Fact>
+    Public Sub AFileOpenedFromThePcIsSavedBackThereWithTheBom()
+        Dim file As String = Path.GetTempFileName()
+        Dim bom As Boolean = GDSCommon.GDSCommon.SaveWithUTF8BOM
+        Try
+            WithEditor(Sub(editor)
+                           GDSCommon.GDSCommon.SaveWithUTF8BOM = True
+                           Run(editor, "plFileEditEvent", file, "Module A" & vbCrLf & "End Module", CFileLocal, False, Nothing, False)
+                           Dim text As SyntaxEditor = TextEditor(editor)
+                           Assert.Equal("Module A" & vbCrLf & "End Module", text.Document.Text)
+                           text.Document.Text = "Module B" & vbCrLf & "End Module"
+                           Run(editor, "GplSaveDocument", False)
+                       End Sub)
+            Dim bytes() As Byte = IO.File.ReadAllBytes(file)
+            Assert.Equal(New Byte() {&HEF, &HBB, &HBF}, bytes.Take(3).ToArray())
+            Assert.Equal("Module B" & vbCrLf & "End Module" & vbCrLf, IO.File.ReadAllText(file))
+        Finally
+            GDSCommon.GDSCommon.SaveWithUTF8BOM = bom
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AFileOpenedForDebuggingIsLockedAndAMarginClickSetsAndClearsItsBreakpoint()
+        Using fake As New FakeController(Function(line) FakeController.Reply(""))
+            WithEditor(Sub(editor)
+                           Assert.True(editor.gComm.Connect("127.0.0.1", fake.Port))
+                           Run(editor, "plFileEditEvent", "/GPL/Demo/Module1.gpl", "Module M" & vbCrLf & "  i = 1" & vbCrLf & "End Module", CFileMemory, True, Nothing, True)
+                           Dim text As SyntaxEditor = TextEditor(editor)
+                           Assert.True(text.Document.ReadOnly)
+                           Run(editor, "BreakPointToggle", 1)
+                           Assert.Equal(1, text.Document.Indicators.Count)
+                           Run(editor, "BreakPointToggle", 1)
+                           Assert.Equal(0, text.Document.Indicators.Count)
+                       End Sub)
+            SyncLock fake.Received
+                Assert.Equal(New String() {"Set Break Demo ""Module1.gpl""2", "Set Nobreak Demo ""Module1.gpl""2"},
+                             fake.Received.Where(Function(l) l.StartsWith("Set ")).ToArray())
+            End SyncLock
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ACompileErrorReplyIsListedInTheOutputWindow()
+        Dim reply As String = FakeController.Reply("Demo/Module1.gpl:6:(-1110):*Unterminated string*", "-1111,""*Compilation errors*""")
+        Using fake As New FakeController(Function(line) reply)
+            Dim comm As New Communications
+            Assert.True(comm.Connect("127.0.0.1", fake.Port))
+            Dim output As New PEdit.GplOutput
+            Try
+                output.GPLCompilerError(comm.CompileProject("Demo"))
+                Dim list As ListView = CType(GetType(PEdit.GplOutput).GetProperty("lvCompileResults", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(output), ListView)
+                Assert.Equal("Demo/Module1.gpl", list.Items(0).Text)
+                Assert.Equal("6", list.Items(0).SubItems(1).Text)
+                Assert.Equal("COMPILE Demo", fake.Received.Single())
+            Finally
+                comm.DisConnect()
+                output.Dispose()
+            End Try
+        End Using
+    End Sub
+
+End Class

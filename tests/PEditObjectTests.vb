@@ -1,0 +1,97 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The editor's object editor (.gpo files) and Jog To window against a fake controller.
+''' </summary>
+<Collection("PEdit")>
+Public Class PEditObjectTests
+
+    Private Const Sample As String =
+        "Module arm" & vbCrLf & "  Public Pick As Location" & vbCrLf & "  Public Names(1) As String" & vbCrLf & "  Public Init" & vbCrLf &
+        "    '<StringVariable>Names,1" & vbCrLf & "    Names(0) = ""left""" & vbCrLf & "    Names(1) = ""right""" & vbCrLf & "    '</StringVariable>" & vbCrLf &
+        "    '<IntegerVariable>Count" & vbCrLf & "    Count = 7" & vbCrLf & "    '</IntegerVariable>" & vbCrLf
+
+    ''' <summary>The editor's controller connection (module Globals, within the program).</summary>
+    Private Shared ReadOnly Comm As TcpGplEdit.Communications =
+        GetType(PEdit.pEdit).Assembly.GetType("PEdit.Globals").GetProperty("GPLCOMM").GetValue(Nothing)
+
+    ''' <summary>The generated text without its timestamp line.</summary>
+    Private Shared Function Body(ByVal text As String) As String
+        Return String.Join(vbLf, text.Split(CChar(vbLf)).Where(Function(l) Not l.StartsWith("'Created:")))
+    End Function
+
+    ''' <summary>Text read into the object editor and written out again comes back unchanged.</summary>
+    <Fact>
+    Public Sub ObjectTextDecodesAndEncodesBackUnchanged()
+        Using edit As New PEdit.GplMotionObjectEdit
+            edit("arm") = Sample
+            Dim first As String = edit("arm")
+            Assert.Contains("Names(1) = ""right""", first)
+            Assert.Contains("Public Count As Integer", first)
+            edit("arm") = first
+            Assert.Equal(Body(first), Body(edit("arm")))
+        End Using
+    End Sub
+
+    ''' <summary>Set Memory writes the selected variable element into the controller's global.</summary>
+    <Fact>
+    Public Sub SetMemorySendsTheSelectedVariableAsAGlobal()
+        ' The editor asks for the number of robots (data ID 111): one.
+        Using fake As New FakeController(Function(l) If(l.StartsWith("Set Global"), Nothing,
+                                             FakeController.Reply(If(l.StartsWith("PD "), l.Substring(3) & ",""Robots""=1", "0"))))
+            Assert.True(Comm.Connect("127.0.0.1", fake.Port))
+            Try
+                Using form As New Form, edit As New PEdit.GplMotionObjectEdit
+                    form.Controls.Add(edit)
+                    form.Show()
+                    edit("arm") = Sample
+                    Dim tree As TreeView = edit.Controls.Find("tvObjects", True).OfType(Of TreeView)().Single()
+                    tree.ExpandAll()
+                    ' The user's click on the element in the tree.
+                    tree.SelectedNode = AllNodes(tree.Nodes).First(Function(n) n.Text = "Names(1)")
+                    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {EventArgs.Empty})
+                    edit.Controls.Find("btnSetMemory", True).OfType(Of Button)().Single().PerformClick()
+                    SyncLock fake.Received
+                        Assert.Contains("Set Global Names(1) ", fake.Received)
+                        Assert.Contains("right" & Chr(26), fake.Received)
+                    End SyncLock
+                End Using
+            Finally
+                Comm.DisConnect()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function AllNodes(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
+    ''' <summary>
+    ''' Jog To hands the helper program its start point and destination through its globals, and
+    ''' the helper program it loads ships beside the editor as a project.
+    ''' </summary>
+    <Fact>
+    Public Sub JogToStartsTheHelperProgramThroughItsGlobals()
+        Dim proj As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Gde_jogto", "Project.gpr")
+        Assert.Contains("ProjectSource=""Gde_jogto.gpl""", IO.File.ReadAllText(proj))
+        Using fake As New FakeController(Function(l) If(l.StartsWith("Set Global"), Nothing, FakeController.Reply("0")))
+            Assert.True(Comm.Connect("127.0.0.1", fake.Port))
+            Try
+                Using dlg As New PEdit.dlgJogTo
+                    Dim loc As New PEdit.GplMotionObjectEdit.MotionLocationDefinition With {.LocationName = "Pick", .X = 12.5}
+                    dlg.GplActivate(loc, 1)
+                    SyncLock fake.Received
+                        Assert.Equal(New String() {"Set Global JtLoc.x Gde_jogto", "12.5" & Chr(26)},
+                                     fake.Received.SkipWhile(Function(l) Not l.StartsWith("Set Global JtLoc.x")).Take(2))
+                        Assert.Contains("Set Global JtCmd Gde_jogto", fake.Received)
+                        Assert.Contains("SetBack" & Chr(26), fake.Received)
+                    End SyncLock
+                End Using
+            Finally
+                Comm.DisConnect()
+            End Try
+        End Using
+    End Sub
+
+End Class

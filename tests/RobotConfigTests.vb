@@ -1,0 +1,117 @@
+Imports System.IO
+Imports PrivaDor
+Imports TcpGplEdit
+Imports Xunit
+
+Public Class RobotConfigTests
+
+    ''' <summary>The configuration as text: every entry of controller.pac and of each robot's files.</summary>
+    Private Shared Function Dump(ByVal cd As PacManager.ControllerDef) As String
+        Dim text As String = cd.controllerPAC.EncodeData(Nothing)
+        For Each rd As PacManager.RobotDef In cd.RobotPacArray
+            text &= rd.RobotPAC.EncodeData(rd) & rd.CalibPAC.EncodeData(rd)
+        Next
+        Return text
+    End Function
+
+    <Fact>
+    Public Sub InstalledPacFilesReadBackIntoTheSameConfiguration()
+        Dim saved As String = GDSCommon.GDSCommon.AppDir
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "RobotConfigTests")
+        Try
+            ' A new configuration from the library's DefaultConfig, changed as the wizard's steps do.
+            GDSCommon.GDSCommon.AppDir = Path.GetDirectoryName(New Uri(GetType(RobotConfigTests).Assembly.CodeBase).LocalPath)
+            Dim wzd As New wzdRobotConfig
+            wzd.GPLGetConfiguration(wzdRobotConfig.OperationMode.NewConfiguration)
+            Dim cd As PacManager.ControllerDef = wzd.CdObject
+            Assert.Equal(1, cd.NumOfRobots)
+            cd.ControllerName = "Cell 7"
+            cd.NumOfNodes = 2
+            cd.controllerPAC.SetPdbNumS(151, 1, "G3400-0002")
+            Dim robot As PacManager.RobotDef = CType(cd.RobotPacArray(0), PacManager.RobotDef)
+            robot.RobotPAC.SetPdbNumS(2012, 1, "BL-200")
+            robot.RobotPAC.SetPdbNum(10203, 1, 10000)
+
+            ' The files as Install writes them (controller.pac, robot01.pac, calib01.pac), read back
+            ' by the wizard from a library folder.
+            Directory.CreateDirectory(Path.Combine(dir, "Library", "DefaultConfig"))
+            File.WriteAllText(Path.Combine(dir, "Library", "DefaultConfig", "controller.pac"), cd.controllerPAC.EncodeData(Nothing))
+            File.WriteAllText(Path.Combine(dir, "Library", "DefaultConfig", "robot01.pac"), robot.RobotPAC.EncodeData(robot))
+            File.WriteAllText(Path.Combine(dir, "Library", "DefaultConfig", "calib01.pac"), robot.CalibPAC.EncodeData(robot))
+            GDSCommon.GDSCommon.AppDir = dir
+            Dim wzd2 As New wzdRobotConfig
+            wzd2.GPLGetConfiguration(wzdRobotConfig.OperationMode.NewConfiguration)
+
+            Assert.Equal(Dump(cd), Dump(wzd2.CdObject))
+            Assert.Equal("Cell 7", wzd2.CdObject.ControllerName)
+            Assert.Equal(2, wzd2.CdObject.NumOfNodes)
+            Assert.Equal("BL-200", CType(wzd2.CdObject.RobotPacArray(0), PacManager.RobotDef).RobotPAC.GetPdbNumSArray(2012, 1, 0))
+        Finally
+            GDSCommon.GDSCommon.AppDir = saved
+            If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WaveTestPostsTheLogItemsAndTheSineCommandsForTheSelectedAxis()
+        Using fake As New FakeController(Function(line) As String
+                                             If line.StartsWith("PD 111") Then Return FakeController.Reply("111,0,0,0,""""=1")
+                                             If line.StartsWith("PD 2002") Then Return FakeController.Reply("2002,1,0,0,""""=""Gantry""")
+                                             Return FakeController.Reply("0,0,0,0,""""=0")
+                                         End Function)
+            Dim comm As New Communications
+            Assert.True(comm.Connect("127.0.0.1", fake.Port))
+            Globals.GPLCOMM = comm
+            Globals.IsConnected = True
+            Try
+                Dim wzd As New wzdPosLoop
+                wzd.SelectedRobot = 1
+                wzd.SelectedAxis = 2
+                wzd.txtMag.Text = "200"
+                wzd.txtFreq.Text = "2"
+                wzd.rbSine.Checked = True
+                SyncLock fake.Received
+                    fake.Received.Clear()
+                End SyncLock
+                GetType(wzdPosLoop).GetMethod("WaveTest", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wzd, New Object() {True})
+
+                Dim posts As List(Of String)
+                SyncLock fake.Received
+                    posts = fake.Received.FindAll(Function(l) l.StartsWith("PC("))
+                End SyncLock
+                ' The default log items (position 12202 and current 12607) for robot 1, axis 2.
+                Assert.Equal(New String() {
+                    "PC(701,1,0,0)=12202,1,0,2",
+                    "PC(702,1,0,0)=12607,1,0,2",
+                    "PC(703,1,0,0)=0",
+                    "PC(741,1,0,0)=1, 0, 0, 0, 1, 0, 2, 0, 0, 0, 0",
+                    "PC(756,1,0,0)=20",
+                    "PC(751,1,0,0)=.016",
+                    "PC(11000,1,0,0)=""15000 2 1""",
+                    "PC(11000,1,0,0)=""15051 2 200 2 1"""}, posts.ToArray())
+                wzd.Dispose()
+            Finally
+                Globals.IsConnected = False
+                comm.DisConnect()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LogSetupGivesBackTheFlagsAndCustomIdsItWasSet()
+        Dim dlg As New dlgLogSetup
+        Dim defaults() As Boolean = dlg.SetDefaultLog()
+        Dim ids() As Integer = dlg.GetIdMap()
+        Assert.Equal(dlgLogSetup.NumLogItems, ids.Length)
+        Assert.DoesNotContain(0, ids)
+        Assert.Equal(New Boolean() {True, True}, defaults.Take(2).ToArray())
+
+        Dim flags(dlgLogSetup.NumLogItems - 1) As Boolean
+        flags(4) = True
+        flags(12) = True
+        dlg.SetLog(flags, " 10331,10332 ")
+        Dim custom As String = Nothing
+        Assert.Equal(flags, dlg.GetLog(custom))
+        Assert.Equal("10331,10332", custom)
+    End Sub
+End Class
