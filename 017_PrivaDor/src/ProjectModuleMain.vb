@@ -532,6 +532,7 @@ FldProjListExit:
             End Try
             ftp.RemoteHost = host
             ftp.Connect()
+            ftp.Login(userName, userPassword)
             ftp.ConnectMode = FTPConnectMode.PASV
             ftp.TransferType = FTPTransferType.BINARY
             Globals.IsConnected = True
