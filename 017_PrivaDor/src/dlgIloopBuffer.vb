@@ -1,10 +1,8 @@
 ''' <summary>
-''' The current-loop gains clipboard of IloopControl: Copy adds the shown gains as an entry, and
-''' Paste hands the selected entry back through GplPasteItem. Closing only hides the window, so
-''' the entries stay for the session.
+''' The current-loop gains clipboard of IloopControl (see GainsBuffer).
 ''' </summary>
 Public Class dlgIloopBuffer
-    Inherits Form
+    Inherits GainsBuffer
 
     Public Class GplIloopObj
         Public Kp As Single
@@ -17,43 +15,15 @@ Public Class dlgIloopBuffer
 
     Public Event GplPasteItem(ByVal item As GplIloopObj)
 
-    Private ReadOnly lbItems As New ListBox
-    Private WithEvents btnPaste As New Button
-    Private WithEvents btnRemove As New Button
-
     Public Sub New()
-        Text = "Current Loop Gains Buffer"
-        FormBorderStyle = FormBorderStyle.SizableToolWindow
-        ShowInTaskbar = False
-        ClientSize = New Size(420, 200)
-        lbItems.Bounds = New Rectangle(8, 8, 404, 150)
-        lbItems.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
-        btnPaste.Text = "Paste"
-        btnPaste.Bounds = New Rectangle(256, 166, 75, 25)
-        btnRemove.Text = "Remove"
-        btnRemove.Bounds = New Rectangle(337, 166, 75, 25)
-        btnPaste.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
-        btnRemove.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
-        Controls.AddRange(New Control() {lbItems, btnPaste, btnRemove})
+        MyBase.New("Current Loop Gains Buffer")
     End Sub
 
     Public Sub GplAddItem(ByVal item As GplIloopObj)
-        lbItems.SelectedIndex = lbItems.Items.Add(item)
+        AddItem(item)
     End Sub
 
-    Private Sub btnPaste_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPaste.Click
-        If lbItems.SelectedItem IsNot Nothing Then RaiseEvent GplPasteItem(CType(lbItems.SelectedItem, GplIloopObj))
-    End Sub
-
-    Private Sub btnRemove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRemove.Click
-        If lbItems.SelectedIndex >= 0 Then lbItems.Items.RemoveAt(lbItems.SelectedIndex)
-    End Sub
-
-    Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
-        MyBase.OnFormClosing(e)
+    Protected Overrides Sub OnPaste(ByVal item As Object)
+        RaiseEvent GplPasteItem(CType(item, GplIloopObj))
     End Sub
 End Class
