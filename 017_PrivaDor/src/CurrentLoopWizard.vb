@@ -106,4 +106,12 @@ Public Module CurrentLoopWizard
             Application.DoEvents()
         End While
     End Sub
+    ''' <summary>Turns high power off before a wizard leaves a page, once the user agrees; False
+    ''' when the user answers No and the page must stay.</summary>
+    Public Function PowerOffToContinue() As Boolean
+        If ReadDataIdInt(14000, 0, 0, 0, 0) = 0 Then Return True
+        If MessageBox.Show("Power must be disabled before continuing.", "Disable High Power?", MessageBoxButtons.YesNo) = DialogResult.No Then Return False
+        WriteDataID(14000, 0, 0, 0, 0)
+        Return True
+    End Function
 End Module

@@ -58,14 +58,7 @@ Public Class PageWizard
     End Sub
 
     Private Sub Wizard1_NextBackButtonClick(ByVal sender As Object, ByVal e As WizardPageCancelEventArgs) Handles Wizard1.NextButtonClick, Wizard1.BackButtonClick
-        If Not GPLCOMM.IsActive Then Exit Sub
-        If ReadDataIdInt(14000, 0, 0, 0, 0) <> 0 Then
-            If MessageBox.Show("Power must be disabled before continuing.", "Disable High Power?", MessageBoxButtons.YesNo) = DialogResult.No Then
-                e.Cancel = True
-                Exit Sub
-            End If
-            WriteDataID(14000, 0, 0, 0, 0)
-        End If
+        If GPLCOMM.IsActive AndAlso Not PowerOffToContinue() Then e.Cancel = True
     End Sub
 
     Private Sub Wizard1_FinishCancel(ByVal sender As Object, ByVal e As EventArgs) Handles Wizard1.FinishButtonClick, Wizard1.CancelButtonClick

@@ -462,13 +462,7 @@ Partial Public Class wzdCurrentLoop
         Dim page As WizardPage = Wizard1.SelectedPage
         If (page Is CommutationSign OrElse page Is OpenLoopTorque OrElse page Is CurrentLoopTuneMain) AndAlso GPLCOMM.IsActive Then
             If TimerCurrentLoop.Enabled Then isRequestStop = True
-            If ReadDataIdInt(14000, 0, 0, 0, 0) <> 0 Then
-                If MessageBox.Show("Power must be disabled before continuing.", "Disable High Power?", MessageBoxButtons.YesNo) = DialogResult.No Then
-                    e.Cancel = True
-                    Exit Sub
-                End If
-                WriteDataID(14000, 0, 0, 0, 0)
-            End If
+            If Not PowerOffToContinue() Then e.Cancel = True
         End If
     End Sub
 
