@@ -103,4 +103,40 @@ Public Class PEditJobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SaveAsHtmlWritesTheExportAndTheEditorGoesOnWhereNothingOpensIt()
+        Dim export As String = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "export.html")
+        Try
+            WithEditor(Sub(editor)
+                           Run(editor, "plFileEditEvent", "/GPL/Demo/Module1.gpl", "Module A" & vbCrLf & "End Module", CFileMemory, False, Nothing, False)
+                           Run(editor, "ExecuteAppAction", [Enum].Parse(GetType(PEdit.pEdit).GetNestedType("AppAction", BindingFlags.NonPublic), "FileSaveAsHtml"))
+                       End Sub)
+            Assert.Contains("Module", IO.File.ReadAllText(export))
+        Finally
+            IO.File.Delete(export)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheThreadsWindowColoursEachThreadByTheStateTheControllerReports()
+        Dim reply As String = FakeController.Reply("Run|Running|0|""No error""|Demo|Main|2|Module1.gpl|2" & vbCr & "Halt|Paused|0|""No error""|Demo|Main|2|Module1.gpl|2")
+        Using fake As New FakeController(Function(line) reply)
+            Dim comm As New Communications
+            Assert.True(comm.Connect("127.0.0.1", fake.Port))
+            Dim info As ArrayList = CType(GetType(PEdit.pEdit).Assembly.GetType("PEdit.Globals").GetField("ThreadInfo").GetValue(Nothing), ArrayList)
+            Dim threads As New PEdit.GplThreading
+            Try
+                info.Clear()
+                info.AddRange(comm.ThreadShowAll())
+                threads.GPLRefreshThreads()
+                Dim list As ListView = CType(GetType(PEdit.GplThreading).GetProperty("lvThreads", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(threads), ListView)
+                Assert.Equal({Color.LightGreen, Color.Yellow}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.BackColor).ToArray())
+            Finally
+                info.Clear()
+                comm.DisConnect()
+                threads.Dispose()
+            End Try
+        End Using
+    End Sub
+
 End Class

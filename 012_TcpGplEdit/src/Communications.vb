@@ -84,9 +84,6 @@ Public Class Communications
             Neg1_One
             Blank
             Ended
-            Halted
-            Runable
-            Off
             Cycle_Stop
             Break_Point
         End Enum

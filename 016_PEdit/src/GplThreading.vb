@@ -99,11 +99,11 @@ Public Class GplThreading
                 Select Case tObj.objThreadState
                     Case TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Idle
                         item.BackColor = Color.White
-                    Case TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Halted
+                    Case TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Paused
                         item.BackColor = Color.Yellow
-                    Case TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Runable
+                    Case TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Running
                         item.BackColor = Color.LightGreen
-                    Case TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Off
+                    Case TcpGplEdit.Communications.ThreadStatusObj.ThreadState.ThreadError
                         item.BackColor = Color.Red
                 End Select
             Next

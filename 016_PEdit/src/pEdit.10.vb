@@ -322,16 +322,22 @@ Partial Public Class pEdit
 
                 ' Each export goes to a fixed file next to the executable and overwrites the
                 ' previous one. Process.Start then opens that file with the shell's associated
-                ' program.
+                ' program; where none opens it, the export stays written and the editor goes on.
                 Dim exportFileName As String = Path.GetDirectoryName(Application.ExecutablePath) & "\export.html"
                 editor.Document.SaveFileAsHtml(exportFileName, HtmlExportType.Complete, LineEndStyle.CrLf)
-                Process.Start(exportFileName)
+                Try
+                    Process.Start(exportFileName)
+                Catch ex As System.ComponentModel.Win32Exception
+                End Try
             Case AppAction.FileSaveAsRtf
                 If editor Is Nothing Then Exit Sub
 
                 Dim exportFileName As String = Path.GetDirectoryName(Application.ExecutablePath) & "\export.rtf"
                 editor.Document.SaveFileAsRtf(exportFileName, editor.Font, LineEndStyle.CrLf)
-                Process.Start(exportFileName)
+                Try
+                    Process.Start(exportFileName)
+                Catch ex As System.ComponentModel.Win32Exception
+                End Try
             Case AppAction.OutliningHideSelection
                 Dim outliningNode As OutliningNode = editor.SelectedView.CreateOutliningNodeFromSelection(Nothing)
                 If Not outliningNode Is Nothing Then

@@ -124,6 +124,7 @@ Partial Public Class pEdit
 			' call with cleanup False makes each event fire twice.
 			If plFileManager Is Nothing Then plFileManager = New fileManager
 			AddHandler plFileManager.PlFileEditRequest, AddressOf plFileEditEvent
+			AddHandler plFileManager.PlFileRemoved, Sub(fPath As String) plFileCloseEvent(fPath, Resource.RemoteFTP, False, Nothing)
 			If plProject Is Nothing Then plProject = New PreciseProject
 			AddHandler plProject.PlFileEditRequest, AddressOf plFileEditEvent
 			AddHandler plProject.PlOutputInfo, AddressOf plProjectOutputEvent

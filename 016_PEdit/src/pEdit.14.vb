@@ -251,6 +251,7 @@ Partial Public Class pEdit
                 Dim x As Int32
                 If ThreadName2 Is Nothing = False Then
                     For x = 0 To ThreadName2.Length - 1
+                        If ThreadName2(x) Is Nothing Then Exit For
                         If State(x) = TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Idle Then
                             GPLCOMM.ThreadStop(ThreadName2(x))
                         End If
