@@ -63,6 +63,53 @@ Public Class PEditObjectTests
         End Using
     End Sub
 
+    ''' <summary>The editor on a form, with the user's click on the named node in its tree.</summary>
+    Private Shared Function ClickNode(ByVal edit As PEdit.GplMotionObjectEdit, ByVal text As String) As TreeView
+        Dim tree As TreeView = edit.Controls.Find("tvObjects", True).OfType(Of TreeView)().Single()
+        tree.ExpandAll()
+        tree.SelectedNode = AllNodes(tree.Nodes).First(Function(n) n.Text = text)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {EventArgs.Empty})
+        Return tree
+    End Function
+
+    ''' <summary>A deleted variable, once the user answers OK, leaves the tree and the text.</summary>
+    <Fact>
+    Public Sub DeletingAVariableTakesItOutOfTheTreeAndTheText()
+        Using form As New Form, edit As New PEdit.GplMotionObjectEdit
+            form.Controls.Add(edit)
+            form.Show()
+            edit("arm") = Sample
+            Dim tree As TreeView = ClickNode(edit, "Count")
+            Dim ok As New Timer With {.Interval = 100}
+            AddHandler ok.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f.Modal Then f.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+            ok.Start()
+            edit.Controls.Find("btnRemove", True).OfType(Of Button)().Single().PerformClick()
+            ok.Stop()
+            Assert.DoesNotContain(AllNodes(tree.Nodes), Function(n) n.Text = "Count")
+            Assert.DoesNotContain("Count", edit("arm"))
+        End Using
+    End Sub
+
+    ''' <summary>A selected variable's value stands in the property grid, under its category.</summary>
+    <Fact>
+    Public Sub TheVariablesValueStandsInThePropertyGrid()
+        Using form As New Form, edit As New PEdit.GplMotionObjectEdit
+            form.Controls.Add(edit)
+            form.Show()
+            edit("arm") = Sample
+            ClickNode(edit, "Count")
+            Dim grid As PropertyGrid = edit.Controls.Find("PropertyGrid1", True).OfType(Of PropertyGrid)().Single()
+            Dim root As GridItem = grid.SelectedGridItem
+            While root.Parent IsNot Nothing : root = root.Parent : End While
+            Dim items As IEnumerable(Of GridItem) = root.GridItems.Cast(Of GridItem)().SelectMany(Function(c) c.GridItems.Cast(Of GridItem)())
+            Assert.Equal("7", items.Single(Function(i) i.Label = "Value").Value)
+        End Using
+    End Sub
+
     Private Shared Function AllNodes(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function

@@ -496,9 +496,10 @@ Partial Public Class GplMotionObjectEdit
             End Set
         End Property
 
+        ' A category named like its property would hide the property in the categorized grid.
         <System.ComponentModel.Description("Value of variable."), _
          System.ComponentModel.DefaultValue(0), _
-         System.ComponentModel.Category("Value")> _
+         System.ComponentModel.Category("Variable Value")> _
          Public Overloads Property Value() As String
             Get
                 ' Reads the element at mvIndex. That index must stay within 0 to the array depth,

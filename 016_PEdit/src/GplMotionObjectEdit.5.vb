@@ -79,7 +79,7 @@ done3:
                             Else
                                 MotionLocations.Remove(X)
                             End If
-                            tvObjects.Nodes.Remove(objNode)
+                            objNode.Remove()
                             RaiseEvent GplObjectChanged()
                             ' Leaving at once also stops the For Each from moving on after the
                             ' list was changed.
@@ -94,7 +94,7 @@ done3:
                             Else
                                 MotionFrames.Remove(X)
                             End If
-                            tvObjects.Nodes.Remove(objNode)
+                            objNode.Remove()
                             RaiseEvent GplObjectChanged()
                             Exit Sub
                         End If
@@ -108,7 +108,7 @@ done3:
                                 MotionFrames.Remove(X)
                             End If
                             MotionProfiles.Remove(X)
-                            tvObjects.Nodes.Remove(objNode)
+                            objNode.Remove()
                             RaiseEvent GplObjectChanged()
                             Exit Sub
                         End If
@@ -120,7 +120,7 @@ done3:
                         ' Remove drops the whole variable.
                         If GetNameOnly(objNode.Text) = X.BaseName Then
                             MotionVariables.Remove(X)
-                            tvObjects.Nodes.Remove(objNode)
+                            objNode.Remove()
                             RaiseEvent GplObjectChanged()
                             Exit Sub
                         End If
