@@ -31,6 +31,15 @@ Public Class RobotConfigTests
             Dim robot As PacManager.RobotDef = CType(cd.RobotPacArray(0), PacManager.RobotDef)
             robot.RobotPAC.SetPdbNumS(2012, 1, "BL-200")
             robot.RobotPAC.SetPdbNum(10203, 1, 10000)
+            ' Motor 1 from the library's BL200 definition, as the motor step loads it: 0.01 stays 0.01.
+            wzd.SelectedRobot = 1
+            GetType(wzdRobotConfig).GetMethod("MotorSelectControl1_GplSelectionChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wzd,
+                New Object() {1, "BL-200", Path.Combine(GDSCommon.GDSCommon.AppDir, "Library", "MotorDefinitions", "BL200.mdef")})
+            Assert.Equal("0.01", robot.RobotPAC.GetPdbNumS(10332, 0, 0))
+            ' Amplifier auto detection off, as the amplifier step sets it: the int ID stays a number.
+            wzd.rbAutoOn.Checked = True
+            wzd.rbAutoOff.Checked = True
+            Assert.Equal("1", robot.RobotPAC.GetPdbNumS(10012, 0, 0))
 
             ' The files as Install writes them (controller.pac, robot01.pac, calib01.pac), read back
             ' by the wizard from a library folder.

@@ -191,12 +191,21 @@ Public Class PacFileObject
     ''' position, -1 when the ID is absent.
     ''' </summary>
     Public Function SetPdbNum(ByVal id As Integer, ByVal idx As Integer, ByVal value As Double) As Integer
+        ' A fraction that a Single holds exactly (e.g. CSng("0.01") passed in) is written as that
+        ' Single reads, 0.01 rather than 0.009999999776482582.
+        If value <> Math.Floor(value) AndAlso CDbl(CSng(value)) = value Then
+            Return SetValue(id, idx, CSng(value).ToString("R", CultureInfo.InvariantCulture), "0")
+        End If
         Return SetValue(id, idx, value.ToString("R", CultureInfo.InvariantCulture), "0")
     End Function
 
-    ''' <summary>As SetPdbNum for a string value, stored in double quotes.</summary>
+    ''' <summary>As SetPdbNum for a string value, stored in double quotes when the ID is a string.</summary>
     Public Function SetPdbNumS(ByVal id As Integer, ByVal idx As Integer, ByVal value As String) As Integer
         If value Is Nothing Then value = ""
+        ' A number ID (e.g. 10012 set to 1) keeps its value unquoted.
+        Dim pos As Integer
+        Dim did As DataID = Find(id, pos)
+        If did IsNot Nothing AndAlso did.DataType <> DataIDDef.PType.Pstring Then Return SetValue(id, idx, value.Trim(""""c), "0")
         If Not (value.Length >= 2 AndAlso value.StartsWith("""") AndAlso value.EndsWith("""")) Then
             value = """" & value & """"
         End If

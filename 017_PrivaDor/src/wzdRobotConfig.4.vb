@@ -335,7 +335,7 @@ Partial Public Class wzdRobotConfig
 
     End Sub
 
-    Private Sub DataGrid10029_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGrid10029_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid10029.MouseHover
         'show hover form 
         HoverForm = New dlgHoverInfo()
         'place it at the position of te gpldatagrid
@@ -345,7 +345,7 @@ Partial Public Class wzdRobotConfig
         HoverForm.Show()
     End Sub
 
-    Private Sub DataGrid10029_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGrid10029_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid10029.MouseLeave
         If Not HoverForm Is Nothing Then
             HoverForm.Close()
         End If
