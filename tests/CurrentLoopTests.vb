@@ -63,6 +63,36 @@ Public Class CurrentLoopTests
     End Sub
 
     <Fact>
+    Public Sub JointWizardsOpenConnectedAndReadTheSelectedRobotsAxes()
+        Dim ids As New Dictionary(Of String, String) From {{"111,0,0,0", "1"}, {"2000,1,0,0", "2"}, {"3504,1,0,0", "12.5,40"},
+            {"10105,1,0,1", "10001"}, {"10106,1,0,1", "10002"}, {"10107,1,0,1", "10003"}}
+        Using fake As New FakeController(Function(line) Answer(ids, line))
+            Dim comm As Communications = Connect(fake)
+            Globals.IsConnected = True
+            Dim joint As New wzdJointCartesian
+            joint.Show()
+            joint.Wizard1.SelectedPage = joint.Wizard1.Pages(2)
+            Assert.Equal("12.5", joint.WizDataID3504.txtCh1.Text)
+            Assert.Equal("40", joint.WizDataID3504.txtCh2.Text)
+            joint.Dispose()
+            ' The limit page watches the axis's home, positive and negative inputs.
+            Dim limits As New wzJointLimitStops
+            limits.Show()
+            limits.Wizard1.SelectedPage = limits.Wizard1.Pages(2)
+            Dim t As Date = Now
+            While (Now - t).TotalMilliseconds < 800
+                Application.DoEvents()
+            End While
+            For Each input As String In {"10001", "10002", "10003"}
+                Assert.Contains(fake.Received.ToArray(), Function(l) l.StartsWith("Show") AndAlso l.EndsWith(input))
+            Next
+            limits.Dispose()
+            Globals.IsConnected = False
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FirmwareWizardCopiesTheChosenImageToBinAndStartsTheUpdate()
         Dim ids As New Dictionary(Of String, String)
         Dim image As String = IO.Path.GetTempFileName()

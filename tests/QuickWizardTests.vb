@@ -26,7 +26,7 @@ Public Class QuickWizardTests
                 "2009 string motorex ""GCU_Info"" = ""(L)|LM-100-A|QM400|2:1||""" & vbLf & "2300 float motor ""Scale factor"" = 1" & vbLf & "10027 int motor ""Encoder type"" = 0" & vbLf &
                 "10122 float motor ""Position error warning"" = 0" & vbLf & "10124 float motor ""Position error limit"" = 0" & vbLf & "10203 float motor ""Encoder counts"" = 4096" & vbLf &
                 "10204 float motor ""Motor turns"" = 1" & vbLf & "10206 float motor ""Multiplier"" = 1" & vbLf},
-            New String() {"calib01.pac", "! Robot calibration" & vbLf & "16075 float motor ""Soft limit positive"" = 0" & vbLf},
+            New String() {"calib01.pac", "! Robot calibration" & vbLf & "16075 float motor ""Hard limit positive"" = 0" & vbLf},
             New String() {"diomotion01.pac", "! Digital I/O" & vbLf},
             New String() {"gpl_vars.pac", "! GPL variables" & vbLf}})
     End Function

@@ -63,12 +63,12 @@ Public Module CurrentLoopWizard
     End Sub
 
     ''' <summary>
-    ''' One twang of the current loop, logged: posts the log items, starts the log (752, 753), sets
+    ''' One twang of the current loop, logged: posts the log items, sets the sample rate (751), starts the log (752, 753), sets
     ''' the twang percent (14511) and angle (14504), turns the current on (14050) for a short pulse,
     ''' stops the log and asks for the file. Needs high power (14000). False when it did not run.
     ''' </summary>
     Public Function RunTwang(ByVal Robot As Integer, ByVal Axis As Integer, ByVal TwangPercent As String, ByVal Angle As String,
-                             ByVal LogFlags() As Boolean, ByVal LogIds() As Integer, ByVal Kp As String, ByVal Kv As String) As Boolean
+                             ByVal LogFlags() As Boolean, ByVal LogIds() As Integer, ByVal Kp As String, ByVal Kv As String, ByVal SampleRate As String) As Boolean
         If Not GPLCOMM.IsActive Then Return False
         If Not IsNumeric(TwangPercent) OrElse CSng(TwangPercent) <= 0 OrElse CSng(TwangPercent) > 100 Then
             MessageBox.Show("The twang current % must be a number from 1 to 100.", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -87,6 +87,7 @@ Public Module CurrentLoopWizard
             End If
         Next
         WriteDataID(755, 1, 0, 0, """Current Loop: Kp=" & Kp & " Kv=" & Kv & """")
+        WriteDataID(751, 1, 0, 0, SampleRate)
         WriteDataID(752, 1, 0, 0, 1)
         WriteDataID(753, 1, 0, 0, 1)
         WriteDataID(14511, 0, 0, 0, TwangPercent)

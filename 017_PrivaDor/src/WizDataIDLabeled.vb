@@ -296,6 +296,9 @@ Public Class WizDataIDLabeled
             Exit Sub
         End If
         If ValidateInput(tempBox.Text) = False Then
+            ' The box shows the controller's value again, so the next focus change does not
+            ' report the same entry once more.
+            UpdateDataIDDisplay()
             Exit Sub
         End If
         Dim index As Integer = GetChannelNumber(tempBox.Name)

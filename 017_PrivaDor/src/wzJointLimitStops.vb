@@ -9,7 +9,7 @@ Public Class wzJointLimitStops
     Public Event GPLOpenHelpLink(ByVal Topic As String)
     Friend WithEvents AxesOnlySelect1 As New AxesOnlySelect With {.Location = New Point(8, 0)}
     Friend ReadOnly LimitMethodSelect1 As New LimitMethodSelect With {.Location = New Point(8, 56)}
-    Friend ReadOnly DioArray1 As New DioArray With {.Location = New Point(8, 104), .GPLSetDescription = "Home, negative and positive limit inputs"}
+    Friend ReadOnly DioArray1 As New DioArray With {.Location = New Point(8, 104), .GPLSetDescription = "Home, positive and negative limit inputs", .GPLLabel1 = "Home", .GPLLabel2 = "Positive", .GPLLabel3 = "Negative"}
     Friend ReadOnly WizDataID16077 As New WizDataIDLabeled With {.Location = New Point(8, 0), .GPLSetDescription = "Joint max soft stop limit", .GPLDataIsSingle = True}
     Friend ReadOnly WizDataID16078 As New WizDataIDLabeled With {.Location = New Point(8, 40), .GPLSetDescription = "Joint min soft stop limit", .GPLDataIsSingle = True}
     Friend WithEvents btnHelp As New Button With {.Text = "Help", .Bounds = New Rectangle(8, 180, 75, 26)}
@@ -45,7 +45,7 @@ Public Class wzJointLimitStops
         LimitMethodSelect1.GplActivate(SelectedRobot, Axis)
         Dim inputs(2) As Integer
         For i As Integer = 0 To 2
-            inputs(i) = ReadDataIdInt(10122 + i, SelectedRobot, 0, Axis, 0)
+            inputs(i) = ReadDataIdInt(10105 + i, SelectedRobot, 0, Axis, 0)
         Next
         DioArray1.GPLSetIOAddr(SelectedRobot, inputs, 3)
     End Sub

@@ -406,7 +406,22 @@ Partial Public Class wzdCurrentLoop
             IloopControl1.GPLSelectedRobot = Robot
             IloopControl1.GPLSelectedAxis = Axis
             IloopControl1.UpdateDisplay()
+        ElseIf Wizard1.SelectedPage Is EncoderConfig Then
+            EncoderSetup1.GPLUpdateSettings(ReadDataIdInt(10203, Robot, 0, Axis, 0), ReadDataIdInt(10204, Robot, 0, Axis, 0), 0)
+            TimerEncoder.Enabled = True
         End If
+    End Sub
+
+    ''' <summary>Encoder resolution step: counts per rev (10203) and revs per index (10204) of the
+    ''' selected axis; its position (12202) and latched index (12220) are read while the page shows.</summary>
+    Private Sub EncoderSetup1_GPLSettingsChanges(ByVal EncRev As Integer, ByVal RevIdx As Integer, ByVal EncCof As Integer) Handles EncoderSetup1.GPLSettingsChanges
+        WriteDataID(10203, SelectedRobot, 0, SelectedAxis, CStr(EncRev))
+        WriteDataID(10204, SelectedRobot, 0, SelectedAxis, CStr(RevIdx))
+    End Sub
+
+    Private Sub TimerEncoder_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerEncoder.Tick
+        If Not GPLCOMM.IsActive Then Exit Sub
+        EncoderSetup1.GPLUpdatePosition(ReadDataIdInt(12202, SelectedRobot, 0, SelectedAxis, 0), ReadDataIdInt(12220, SelectedRobot, 0, SelectedAxis, 0))
     End Sub
 
     Private Sub robotOnlySelectEvent(ByVal Robot As Integer, ByVal Axis As Integer, ByVal Id As Integer)
@@ -431,6 +446,7 @@ Partial Public Class wzdCurrentLoop
                 w.GPLDeactivate()
             Next
         End If
+        If page IsNot EncoderConfig Then TimerEncoder.Enabled = False
         If page IsNot CommutationSign Then HighPowerControl1.GplActivate(0, 0, False)
         If page IsNot OpenLoopTorque Then HighPowerControl2.GplActivate(0, 0, False)
         If page IsNot CurrentLoopTuneMain Then HighPowerControl3.GplActivate(0, 0, False)
@@ -471,7 +487,7 @@ Partial Public Class wzdCurrentLoop
     End Sub
 
     Private Sub wzdCurrentLoop_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        TimerCurrentLoop.Enabled = False
+        TimerCurrentLoop.Enabled = False : TimerEncoder.Enabled = False
         If GPLCOMM.IsActive Then DisableHighPower(True)
     End Sub
 
@@ -515,7 +531,7 @@ Partial Public Class wzdCurrentLoop
         If isBusy Then Exit Sub
         isBusy = True
         Try
-            If Not RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping) Then
+            If Not RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping, cbSample.Text) Then
                 isRequestStop = True
             Else
                 RaiseEvent GplGetFtpFile("ROMDISK/" & LogFile, PcuAppPath & LogFile)

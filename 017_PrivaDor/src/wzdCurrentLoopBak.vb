@@ -92,7 +92,7 @@ Partial Public Class wzdCurrentLoopBak
         If isBusy Then Exit Sub
         isBusy = True
         Try
-            If RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping) Then
+            If RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping, cbSample.Text) Then
                 CopyGraph()
             Else
                 isRequestStop = True

@@ -19,7 +19,8 @@ Public Class wzdJointCartesian
     End Sub
 
     Private Sub Wizard1_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Wizard1.SelectionChanged
-        If Wizard1.SelectedPage Is JointPage AndAlso NumberOfRobots > 0 Then
+        If NumberOfRobots = 0 Then Exit Sub
+        If Wizard1.SelectedPage Is JointPage Then
             AxesOnlySelect1.GplActivate(1)
             ShowRobot(1, AxesOnlySelect1.GplSelectAxis, 0)
         Else
