@@ -141,4 +141,25 @@ Public Class PEditObjectTests
         End Using
     End Sub
 
+    ''' <summary>Teach Location takes the location's name under the caret, also where a ")" closes
+    ''' the call around it.</summary>
+    <Fact>
+    Public Sub TeachLocationTakesTheNameInsideACall()
+        Dim cwd As String = IO.Directory.GetCurrentDirectory()
+        IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "016_PEdit", "src"))
+        Try
+            Using edit As New PEdit.GEdit
+                edit.SyntaxEditor1.Document.LoadLanguageFromXml("GPL.xml", 0)
+                edit.SyntaxEditor1.Document.Text = "Move.Loc(Pick)" & vbCrLf
+                edit.SyntaxEditor1.SelectedView.Selection.StartOffset = 9
+                Dim taught As String = Nothing
+                AddHandler edit.GPLEditorTeachLoc, Sub(name As String, pos As Integer) taught = name
+                GetType(PEdit.GEdit).GetMethod("EditorTeachLocation_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(edit, {Nothing, EventArgs.Empty})
+                Assert.Equal("Pick", taught)
+            End Using
+        Finally
+            IO.Directory.SetCurrentDirectory(cwd)
+        End Try
+    End Sub
+
 End Class
