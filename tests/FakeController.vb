@@ -57,3 +57,30 @@ Public Class FakeController
         listener.Stop()
     End Sub
 End Class
+
+''' <summary>
+''' A served FTP server for tests: /usr/bin/python3 (python3-pyftpdlib) run with the given
+''' arguments, in which {port} stands for a free loopback port, and a client of the parts' FTP
+''' library connected to it.
+''' </summary>
+Public Module FtpTestServer
+    Public Function Start(ByVal pythonArgs As String, ByRef server As Process) As EnterpriseDT.Net.Ftp.FTPClient
+        Dim free As New TcpListener(IPAddress.Loopback, 0)
+        free.Start()
+        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
+        free.Stop()
+        server = Process.Start(New ProcessStartInfo("/usr/bin/python3", pythonArgs.Replace("{port}", port.ToString())) With {.UseShellExecute = False, .RedirectStandardError = True})
+        server.BeginErrorReadLine()
+        Dim ftp As New EnterpriseDT.Net.Ftp.FTPClient With {.RemoteHost = "127.0.0.1", .ControlPort = port}
+        For i As Integer = 1 To 100
+            Try
+                ftp.Connect()
+                Exit For
+            Catch ex As Exception
+                If i = 100 Then Throw
+                Thread.Sleep(100)
+            End Try
+        Next
+        Return ftp
+    End Function
+End Module

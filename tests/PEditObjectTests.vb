@@ -46,11 +46,7 @@ Public Class PEditObjectTests
                     form.Controls.Add(edit)
                     form.Show()
                     edit("arm") = Sample
-                    Dim tree As TreeView = edit.Controls.Find("tvObjects", True).OfType(Of TreeView)().Single()
-                    tree.ExpandAll()
-                    ' The user's click on the element in the tree.
-                    tree.SelectedNode = AllNodes(tree.Nodes).First(Function(n) n.Text = "Names(1)")
-                    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {EventArgs.Empty})
+                    ClickNode(edit, "Names(1)")
                     edit.Controls.Find("btnSetMemory", True).OfType(Of Button)().Single().PerformClick()
                     SyncLock fake.Received
                         Assert.Contains("Set Global Names(1) ", fake.Received)
@@ -145,21 +141,15 @@ Public Class PEditObjectTests
     ''' the call around it.</summary>
     <Fact>
     Public Sub TeachLocationTakesTheNameInsideACall()
-        Dim cwd As String = IO.Directory.GetCurrentDirectory()
-        IO.Directory.SetCurrentDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "016_PEdit", "src"))
-        Try
-            Using edit As New PEdit.GEdit
-                edit.SyntaxEditor1.Document.LoadLanguageFromXml("GPL.xml", 0)
-                edit.SyntaxEditor1.Document.Text = "Move.Loc(Pick)" & vbCrLf
-                edit.SyntaxEditor1.SelectedView.Selection.StartOffset = 9
-                Dim taught As String = Nothing
-                AddHandler edit.GPLEditorTeachLoc, Sub(name As String, pos As Integer) taught = name
-                GetType(PEdit.GEdit).GetMethod("EditorTeachLocation_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(edit, {Nothing, EventArgs.Empty})
-                Assert.Equal("Pick", taught)
-            End Using
-        Finally
-            IO.Directory.SetCurrentDirectory(cwd)
-        End Try
+        Using edit As New PEdit.GEdit
+            edit.SyntaxEditor1.Document.LoadLanguageFromXml(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "016_PEdit", "src", "GPL.xml"), 0)
+            edit.SyntaxEditor1.Document.Text = "Move.Loc(Pick)" & vbCrLf
+            edit.SyntaxEditor1.SelectedView.Selection.StartOffset = 9
+            Dim taught As String = Nothing
+            AddHandler edit.GPLEditorTeachLoc, Sub(name As String, pos As Integer) taught = name
+            GetType(PEdit.GEdit).GetMethod("EditorTeachLocation_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(edit, {Nothing, EventArgs.Empty})
+            Assert.Equal("Pick", taught)
+        End Using
     End Sub
 
 End Class

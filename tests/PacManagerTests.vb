@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports PacManager
 Imports TcpGplEdit
 Imports Xunit
@@ -52,23 +50,10 @@ Public Class PacManagerTests
             File.Copy(f, Path.Combine(flash, Path.GetFileName(f)))
         Next
 
-        Dim free As New TcpListener(IPAddress.Loopback, 0)
-        free.Start()
-        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
-        free.Stop()
-        Dim server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3",
-            String.Format("-m pyftpdlib -i 127.0.0.1 -p {0} -w -d ""{1}"" -u {2} -P ""{3}""", port, Path.Combine(root, "ftp"),
-                          ProjectModuleMain.userName, ProjectModuleMain.userPassword)) With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim server As Process = Nothing
+        Dim ftp As EnterpriseDT.Net.Ftp.FTPClient = FtpTestServer.Start(String.Format("-m pyftpdlib -i 127.0.0.1 -p {{port}} -w -d ""{0}"" -u {1} -P ""{2}""",
+            Path.Combine(root, "ftp"), ProjectModuleMain.userName, ProjectModuleMain.userPassword), server)
         Try
-            Dim ftp As New EnterpriseDT.Net.Ftp.FTPClient With {.RemoteHost = "127.0.0.1", .ControlPort = port}
-            For i As Integer = 1 To 50
-                Try
-                    ftp.Connect()
-                    Exit For
-                Catch ex As Exception
-                    Threading.Thread.Sleep(100)
-                End Try
-            Next
             Using fake As New FakeController(Function(line) FakeController.Reply(""))
                 Dim comm As New Communications
                 Assert.True(comm.Connect("127.0.0.1", fake.Port))

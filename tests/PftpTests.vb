@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports EnterpriseDT.Net.Ftp
 Imports Xunit
 
@@ -21,10 +19,6 @@ Public Class PftpTests
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(root, "flash"))
         File.WriteAllText(Path.Combine(root, "flash", "a.gpl"), "Module A" & vbLf)
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
         Dim script As String = String.Join(vbLf,
             "import sys",
             "from pyftpdlib.authorizers import DummyAuthorizer",
@@ -36,22 +30,7 @@ Public Class PftpTests
             "a = DummyAuthorizer(); a.add_user(sys.argv[2], sys.argv[3], sys.argv[4], perm='elradfmw')",
             "FTPHandler.authorizer = a; FTPHandler.abstracted_fs = FS",
             "FTPServer(('127.0.0.1', int(sys.argv[1])), FTPHandler).serve_forever()")
-        Dim py As String = If(File.Exists("/usr/bin/python3"), "/usr/bin/python3", "python3")
-        Dim psi As New ProcessStartInfo(py, "-c """ & script.Replace("""", "\""") & """ " & port & " " & User & " " & Password & " """ & root & """")
-        psi.UseShellExecute = False
-        psi.RedirectStandardError = True
-        server = Process.Start(psi)
-        server.BeginErrorReadLine()
-        Dim ftp As New FTPClient With {.RemoteHost = "127.0.0.1", .ControlPort = port}
-        For i As Integer = 1 To 100
-            Try
-                ftp.Connect()
-                Exit For
-            Catch ex As Exception
-                If i = 100 Then Throw
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
+        Dim ftp As FTPClient = FtpTestServer.Start("-c """ & script.Replace("""", "\""") & """ {port} " & User & " " & Password & " """ & root & """", server)
         form.Controls.Add(fm)
         form.Show()
         fm.PlActivate("127.0.0.1", User, Password, True, ftp, True)

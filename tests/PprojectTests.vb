@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 Imports Pproject
 Imports Xunit
@@ -125,22 +123,8 @@ Public Class PprojectTests
 
     <Fact>
     Public Sub CopyProject_PcToFlashOverFtp()
-        Dim free As New TcpListener(IPAddress.Loopback, 0)
-        free.Start()
-        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
-        free.Stop()
-        server = Process.Start(New ProcessStartInfo("/usr/bin/python3",
-            String.Format("-m pyftpdlib -i 127.0.0.1 -p {0} -w -d ""{1}"" -u {2} -P {3}", port, Path.Combine(root, "ftp"),
-                          userName, userPassword)) With {.UseShellExecute = False, .RedirectStandardError = True})
-        Dim ftp As New EnterpriseDT.Net.Ftp.FTPClient With {.RemoteHost = "127.0.0.1", .ControlPort = port}
-        For i As Integer = 1 To 50
-            Try
-                ftp.Connect()
-                Exit For
-            Catch ex As Exception
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
+        Dim ftp As EnterpriseDT.Net.Ftp.FTPClient = FtpTestServer.Start(String.Format("-m pyftpdlib -i 127.0.0.1 -p {{port}} -w -d ""{0}"" -u {1} -P {2}",
+            Path.Combine(root, "ftp"), userName, userPassword), server)
         pp.GPLActivate(New String() {pc}, New String(4) {}, "127.0.0.1", New TcpGplEdit.Communications, ftp, True, True, "")
         Dim flashRoot As TreeNode = Tree.Nodes(0)
         Assert.Equal(Resource.RemoteFlash, CType(flashRoot.Tag, Resource))
