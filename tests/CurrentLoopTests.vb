@@ -64,14 +64,16 @@ Public Class CurrentLoopTests
 
     <Fact>
     Public Sub JointWizardsOpenConnectedAndReadTheSelectedRobotsAxes()
-        Dim ids As New Dictionary(Of String, String) From {{"111,0,0,0", "1"}, {"2000,1,0,0", "2"}, {"3504,1,0,0", "12.5,40"},
-            {"10105,1,0,1", "10001"}, {"10106,1,0,1", "10002"}, {"10107,1,0,1", "10003"}}
+        Dim ids As New Dictionary(Of String, String) From {{"111,0,0,0", "2"}, {"2000,1,0,0", "2"}, {"2000,2,0,0", "2"}, {"3504,2,0,0", "12.5,40"},
+            {"116,0,0,2", "7"}, {"10105,1,0,1", "10001"}, {"10106,1,0,1", "10002"}, {"10107,1,0,1", "10003"}}
         Using fake As New FakeController(Function(line) Answer(ids, line))
             Dim comm As Communications = Connect(fake)
             Globals.IsConnected = True
             Dim joint As New wzdJointCartesian
             joint.Show()
             joint.Wizard1.SelectedPage = joint.Wizard1.Pages(2)
+            joint.RobotOnlySelect1.cbRobotSel.SelectedIndex = 1
+            Assert.Equal("7", joint.WizDataID116.txtCh1.Text)
             Assert.Equal("12.5", joint.WizDataID3504.txtCh1.Text)
             Assert.Equal("40", joint.WizDataID3504.txtCh2.Text)
             joint.Dispose()
@@ -88,6 +90,24 @@ Public Class CurrentLoopTests
             Next
             limits.Dispose()
             Globals.IsConnected = False
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FixScaleFactorsMakesANegativeOnePositiveAndKeepsTheAxisDirection()
+        Dim ids As New Dictionary(Of String, String) From {{"2000,1,0,0", "2"}, {"2300,1,0,1", "100"}, {"2300,1,0,2", "-50"}, {"10202,1,0,2", "1"}, {"10609,1,0,2", "-1"}}
+        Using fake As New FakeController(Function(line) Answer(ids, line))
+            Dim comm As Communications = Connect(fake)
+            ' As the Quick Home page's Fix Scale Factors button opens it.
+            Dim dlg As New dlgFixScaleFactors(1)
+            dlg.Show()
+            dlg.btnFix.PerformClick()
+            Assert.Equal("50", ids("2300,1,0,2"))
+            Assert.Equal("-1", ids("10202,1,0,2"))
+            Assert.Equal("1", ids("10609,1,0,2"))
+            Assert.Equal("100", ids("2300,1,0,1"))
+            dlg.Dispose()
             comm.DisConnect()
         End Using
     End Sub
