@@ -139,4 +139,25 @@ Public Class PEditJobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ConsoleCommandsTypedOneAfterAnotherAreSentEachOnItsOwn()
+        Using fake As New FakeController(Function(line) FakeController.Reply("1" & vbCrLf))
+            Dim comm As Communications = CType(GetType(PEdit.pEdit).Assembly.GetType("PEdit.Globals").GetProperty("GPLCOMM").GetValue(Nothing), Communications)
+            Assert.True(comm.Connect("127.0.0.1", fake.Port))
+            Dim console As New PEdit.GplConsole
+            Try
+                Dim box As RichTextBox = CType(GetType(PEdit.GplConsole).GetProperty("reConsole", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(console), RichTextBox)
+                For Each cmd As String In {"PD 101", "PD 102", "PD 103"}
+                    box.AppendText(cmd)
+                    box.SelectionStart = box.TextLength
+                    GetType(PEdit.GplConsole).GetMethod("reConsole_KeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(console, {box, New KeyPressEventArgs(ChrW(13))})
+                Next
+                Assert.Equal({"PD 101", "PD 102", "PD 103"}, fake.Received)
+            Finally
+                comm.DisConnect()
+                console.Dispose()
+            End Try
+        End Using
+    End Sub
+
 End Class
