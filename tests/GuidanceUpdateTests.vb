@@ -85,4 +85,37 @@ Public Class GuidanceUpdateTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnUpdateAfterAFirmwareUpdateSendsNoneAndCountsARefusedUpload()
+        ' The controller's flash is served read-only, so the image upload is refused (550).
+        Dim root As String = Path.Combine(Path.GetTempPath(), "gu" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(root, "ftp"))
+        Dim image As String = Path.Combine(root, "gpl.bin")
+        File.WriteAllText(image, "image")
+        Dim server As Process = Nothing
+        GuidanceUpdate.ProjectModuleMain.ftp = FtpTestServer.Start(String.Format("-m pyftpdlib -i 127.0.0.1 -p {{port}} -d ""{0}"" -u {1} -P {2}",
+            Path.Combine(root, "ftp"), GuidanceUpdate.ProjectModuleMain.userName, GuidanceUpdate.ProjectModuleMain.userPassword), server)
+        GuidanceUpdate.ProjectModuleMain.GPLComm = New Communications
+        GuidanceUpdate.ProjectModuleMain.flgGPL = True   ' as an earlier update of the firmware leaves it
+        ' Answers any message box, such as the reboot notice after a firmware update.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList().ForEach(Sub(x) x.DialogResult = DialogResult.OK)
+        t.Start()
+        Try
+            Using f As New GuidanceUpdate.Form1
+                f.lbControllerList.Items.Add("127.0.0.1")
+                f.txtGPL.Text = image
+                f.ExecuteUpdate()
+                Dim log As String = GuidanceUpdate.ProjectModuleMain.LogGlobal
+                Assert.Contains("gpl.bin - Failed", log)
+                Assert.DoesNotContain("command connection", log)
+                Assert.Equal("1", f.lblErrCountValue.Text)
+            End Using
+        Finally
+            t.Stop()
+            server.Kill()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
 End Class

@@ -28,7 +28,10 @@ Public Class PEditTests
         Try
             Assert.False(File.Exists(Path.Combine("layouts", "last.lyt")))
             editor = New PEdit.pEdit
+            GDSCommon.GDSCommon.WinLastWidth = 900   ' the size the window was closed at
+            GDSCommon.GDSCommon.WinLastHeight = 600
             editor.Show()
+            Assert.Equal(New Size(900, 600), editor.Size)
             Dim dwm As DWManager = editor.Controls.OfType(Of DWManager)().Single()
             Dim open As List(Of String) = dwm.ToolWindows.Where(Function(t) t.Active).Select(Function(t) t.Text).ToList()
             Assert.Equal(New String() {"Project Manager", "Controller Resource", "GPL Object Browser", "Robot Control",

@@ -71,6 +71,7 @@ Public Class PprojectTests
         PutFile(Resource.PFileLocal, folder, "Project.gpr", EncodeProjectStream(ProjectDefinition), False)
         Assert.Equal(written.Length, File.ReadAllText(folder & "Project.gpr").Length)
         Assert.EndsWith("ProjectEnd" & vbCrLf, written)
+        Assert.StartsWith("'1/1/2026" & vbCrLf, written)
 
         ' Reading starts at the second line and stops at ProjectEnd; without ProjectBegin nothing is read.
         Dim def As New ProjectDef

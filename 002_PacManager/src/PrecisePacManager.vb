@@ -1575,6 +1575,8 @@ Partial Public Class PrecisePacManager
     End Sub
 
     Private Sub tv_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvFlashConfig.AfterSelect, tvPcConfig.AfterSelect
+        ' Under Mono, AfterSelect can arrive with no node once the tree is rebuilt.
+        If e.Node Is Nothing Then Exit Sub
         Dim TagObject As TvTagID = CType(e.Node.Tag, TvTagID)
         Dim ctrlDef As ControllerDef
         Dim subMotor As Boolean

@@ -982,6 +982,8 @@ TryConnect:
         ' from just after the marker, and stops at the first line equal to ProjectEnd, ignoring
         ' case.
         If bFound Then
+            ' The first line is the date comment that EncodeProjectStream writes.
+            If Proj(0).StartsWith("'") Then ProjectObject.ProjectDate = Proj(0).Trim(vbCr, " "c)
             ind = 1
             SourceInd = 0
             LibraryInd = 0

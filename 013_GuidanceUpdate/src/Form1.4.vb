@@ -28,6 +28,10 @@ Partial Public Class Form1
         isInstallOk = False
         isInstallCancel = False
         isFtpRequired = False
+        flgGPL = False
+        flgFPGA = False
+        flgPacFiles = False
+        flgProjects = False
         ErrCount = 0
 
 

@@ -706,8 +706,8 @@ Module ProjectModuleMain
     End Function
 
     ''' <summary>
-    ''' Returns 0 on success, or when the user answers No. Returns -1 on Cancel. After the third 550
-    ''' reply the result stays 0. Source and destination are both formed by appending FileName, so
+    ''' Returns 0 on success, or when the user answers No. Returns -1 on Cancel and after the third
+    ''' 550 reply. Source and destination are both formed by appending FileName, so
     ''' each path needs a trailing separator.
     ''' </summary>
     Public Function FtpPutDirect(ByVal SrcPath As String, ByVal DestPath As String, ByVal FileName As String) As Integer
@@ -726,6 +726,7 @@ Module ProjectModuleMain
                         Thread.Sleep(750)
                         Continue Do
                     End If
+                    result = -1
                 Else
                     Dim answer As DialogResult
                     Dim msg As String = ""

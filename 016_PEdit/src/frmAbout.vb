@@ -19,13 +19,15 @@ Public Class frmAbout
     Private Sub InitForm()
         Dim strVersion As String
 
-        lblCopyRight.Text = GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).LegalCopyright
+        lblCopyRight.Text = GetVersionInfo(Reflection.Assembly.GetEntryAssembly.Location).LegalCopyright
 
         ' note: when setting My Project\Assembly Information, set File Version to something reasonable such as 4.0.0.0 
         ' even though it isn't true (it should be the same as course number)
-        strVersion = GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FileVersion & vbNewLine & _
-                      GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).Comments
+        strVersion = GetVersionInfo(Reflection.Assembly.GetEntryAssembly.Location).FileVersion & vbNewLine & _
+                      GetVersionInfo(Reflection.Assembly.GetEntryAssembly.Location).Comments
         lblInfo.Text = "Version: " & strVersion
+        ' Shown by another program, the title names that program.
+        If Reflection.Assembly.GetEntryAssembly IsNot Reflection.Assembly.GetExecutingAssembly Then Me.Text = "About " & Application.ProductName
         Try
             ' The executable's last write time serves as the build date; failures are ignored so
             ' the dialog opens without a date line.

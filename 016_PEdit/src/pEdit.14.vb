@@ -127,6 +127,18 @@ Partial Public Class pEdit
     End Sub
 
     Private Sub pEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' set window size, here after the form's autoscaling, which would scale it again.
+        ' A stored width of 300 or less, including 0 when none was saved, falls back to the
+        ' default size. The height is never checked on its own.
+        If (WinLastWidth > 300) Then
+            Width = WinLastWidth
+            Height = WinLastHeight
+        Else
+            Width = WinDefWidth
+            Height = WinDefHeight
+        End If
+        WinIgnoreSize = False
+
         ' The splash timer starts before the layout load, so the splash delay runs even if loading
         ' fails.
         Me.TimerSplash.Enabled = True  'Splash Delay

@@ -23,7 +23,7 @@ Partial Public Class pEdit
 
     ''' <summary>
     ''' Order matters: InitializeComponent creates the controls first, then preferences are loaded,
-    ''' and only then are the window size, logging flag and toolbar set from them.
+    ''' and only then are the logging flag and toolbar set from them (the window size in pEdit_Load).
     ''' </summary>
     Public Sub New()
         MyBase.New()
@@ -41,19 +41,9 @@ Partial Public Class pEdit
 
         Call LoadPreferences(FilePreferences)
 
-        ' set window size
+        ' The form's autoscaling resizes it before pEdit_Load sets the window size; that resize is
+        ' not recorded as the last window size.
         WinIgnoreSize = True
-        ' A stored width of 300 or less, including 0 when none was saved, falls back to the
-        ' default size. The height is never checked on its own. WinIgnoreSize stays True only
-        ' while these assignments run.
-        If (WinLastWidth > 300) Then
-            Width = WinLastWidth
-            Height = WinLastHeight
-        Else
-            Width = WinDefWidth
-            Height = WinDefHeight
-        End If
-        WinIgnoreSize = False
 
         ' set gpl logging option
         GPLCOMM.EnableMessageLogging = LogComEnabled
