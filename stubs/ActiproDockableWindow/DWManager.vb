@@ -42,11 +42,16 @@ Namespace ActiproSoftware.DockableWindow
                 If _child IsNot Nothing Then Page.Controls.Remove(_child)
                 _child = value
                 If value IsNot Nothing Then
-                    ' Never laid out below its designed size: anchored children keep their places.
+                    ' It fills its page but is never laid out below its designed size, so anchored
+                    ' children keep their places; the page scrolls to what it is too small to show.
                     value.MinimumSize = value.Size
                     Page.AutoScroll = True
-                    value.Dock = DockStyle.Fill
                     Page.Controls.Add(value)
+                    AddHandler Page.Layout, Sub()
+                                                If _child IsNot value Then Return
+                                                Dim w As Integer = Page.Width - If(value.MinimumSize.Height > Page.Height, SystemInformation.VerticalScrollBarWidth, 0)
+                                                value.Size = New Size(w, Page.Height - If(value.MinimumSize.Width > w, SystemInformation.HorizontalScrollBarHeight, 0))
+                                            End Sub
                 End If
             End Set
         End Property

@@ -435,7 +435,7 @@ Namespace ActiproSoftware.SyntaxEditor
                         ReplaceRange(ws, word.Length, en.ReplaceText, "Auto Replace")
                         SelectRange(ws + en.ReplaceText.Length + 1, ws + en.ReplaceText.Length + 1)
                         RaiseEvent AutoReplacePerformed(Me, New AutoReplaceEventArgs(en, ws))
-                    ElseIf _document.AutoCaseCorrectEnabled AndAlso lang.CaseCorrect.TryGetValue(word.ToLowerInvariant(), corrected) AndAlso corrected <> word Then
+                    ElseIf _document.AutoCaseCorrectEnabled AndAlso lang.CaseCorrect.TryGetValue(word.ToLowerInvariant(), corrected) AndAlso corrected <> word AndAlso IsCode(caretOffset - 1) Then
                         ReplaceRange(ws, word.Length, corrected, "Auto Case Correct")
                         SelectRange(caretOffset, caretOffset)
                     End If
@@ -445,6 +445,15 @@ Namespace ActiproSoftware.SyntaxEditor
                 If t.Character = typed Then RaiseEvent Trigger(Me, New TriggerEventArgs(t))
             Next
         End Sub
+
+        ''' <summary>Whether the word that ends at wordEnd is code, as its line lexes up to there: not in a
+        ''' comment or string, nor after a string's opening quote whose closing quote is not typed yet.</summary>
+        Private Function IsCode(ByVal wordEnd As Integer) As Boolean
+            Dim ls As Integer = _document.Text.LastIndexOfAny({ControlChars.Cr, ControlChars.Lf}, wordEnd - 1) + 1
+            Dim tokens As List(Of Token) = Lexer.Lex(_document.Language, _document.Text.Substring(ls, wordEnd - ls))
+            Dim word As Token = tokens(tokens.Count - 2)
+            Return Not word.Key.StartsWith("Comment") AndAlso Not word.Key.StartsWith("String") AndAlso tokens.Where(Function(t) t.Text = """").Count() Mod 2 = 0
+        End Function
 
         Private Sub Box_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             OnKeyDown(e)
