@@ -122,4 +122,57 @@ Public Class CurrentLoopTests
         End Using
         IO.File.Delete(image)
     End Sub
+
+    <Fact>
+    Public Sub OlderCurrentLoopWizardRunOncePlotsTheLogOfThatRunInOneViewer()
+        Dim ids As New Dictionary(Of String, String) From {{"14000,0,0,0", "1"}, {"111,0,0,0", "1"}, {"2000,1,0,0", "1"}, {"10656,1,0,1", "0.5"}, {"10657,1,0,1", "0.2"}}
+        Using fake As New FakeController(Function(line) Answer(ids, line))
+            Dim comm As Communications = Connect(fake)
+            Globals.IsConnected = True
+            Globals.GPLControllerVersion = "3"
+            Dim wzd As New wzdCurrentLoopBak
+            ' The host copies the log the controller wrote: here one sample for each datalog it was asked for.
+            Dim writeLog = Sub(file As String, n As Integer) IO.File.WriteAllText(file, ".title ""DataLogger File, Version 1.0""" & vbLf & ".number_of_data_types 1" & vbLf &
+                ".number_of_samples " & n & vbLf & ".sampling_interval 0.001" & vbLf & ".data ""Time"", ""I""" & vbLf & String.Concat(Enumerable.Repeat("0, 0, 1" & vbLf, n)))
+            AddHandler wzd.GplGetFtpFile, Sub(src, dest) writeLog(dest, fake.Received.FindAll(Function(l) l = "datalog 0," & src).Count)
+            Dim pcFile As String = Globals.PcuAppPath & CurrentLoopWizard.LogFile
+            writeLog(pcFile, 5)   ' an older run's log
+            wzd.Show()
+            wzd.Wizard1.SelectedPage = wzd.CurrentLoopTuneMain
+            For run As Integer = 1 To 2
+                wzd.btnRunOnce.PerformClick()
+                Dim t As Date = Now
+                While wzd.TimerCurrentLoop.Enabled AndAlso (Now - t).TotalSeconds < 10
+                    Application.DoEvents()
+                End While
+                Assert.Equal(run, DatalogControl.DLNumSamples)
+            Next
+            Assert.Single(Application.OpenForms.OfType(Of PreciseDataLogger.dlgDataLogView)())
+            Globals.dlgView.Dispose()
+            wzd.Dispose()
+            IO.File.Delete(pcFile)
+            Globals.IsConnected = False
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PageWizardsHelpOpensTheTopicTheyNameAndIsHiddenWhereTheyNameNone()
+        Dim topics As New List(Of String)
+        Dim limits As New wzJointLimitStops
+        AddHandler limits.GPLOpenHelpLink, Sub(topic) topics.Add(topic)
+        For Each wiz As Form In New Form() {limits, New wzdHallSensor, New wzdJointCartesian, New wzdFirmwareUpdate}
+            wiz.Show()
+            Dim w As ActiproSoftware.Wizard.Wizard = wiz.Controls.OfType(Of ActiproSoftware.Wizard.Wizard)().First()
+            Dim help As Button = w.Controls.OfType(Of Button)().First(Function(b) b.Text = "Help")
+            For Each page As ActiproSoftware.Wizard.WizardPage In w.Pages
+                w.SelectedPage = page
+                Assert.Equal(wiz Is limits, help.Visible)
+                help.PerformClick()
+            Next
+            wiz.Dispose()
+        Next
+        Assert.Equal(5, topics.Count)
+        Assert.All(topics, Sub(topic) Assert.EndsWith("/Joint_Limits/joint_limits.htm", topic))
+    End Sub
 End Class

@@ -21,6 +21,9 @@ Public Class wzJointLimitStops
         MyBase.New("Joint Zero and Limits Wizard", "This wizard sets how each axis senses its limits (dedicated inputs, general inputs or hard stops) and the joint soft stop limits.")
         LimitPage = AddPage("Limit Method", "Select each axis and set its limit switch method and inputs; the inputs' state is shown live.", AxesOnlySelect1, LimitMethodSelect1, DioArray1)
         StopsPage = AddPage("Soft Stop Limits", "Set the joint soft stop limits of each axis (mm or degrees).", WizDataID16077, WizDataID16078, btnHelp)
+        For Each page As ActiproSoftware.Wizard.WizardPage In Wizard1.Pages
+            page.HelpButtonVisible = True
+        Next
     End Sub
 
     Private Sub Wizard1_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Wizard1.SelectionChanged
@@ -62,7 +65,7 @@ Public Class wzJointLimitStops
         Next
     End Sub
 
-    Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnHelp.Click
+    Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnHelp.Click, Wizard1.HelpButtonClick
         RaiseEvent GPLOpenHelpLink(HelpTopic)
     End Sub
 End Class

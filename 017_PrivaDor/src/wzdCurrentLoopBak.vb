@@ -3,10 +3,12 @@ Imports ActiproSoftware.Wizard
 ''' <summary>
 ''' The older form of the current-loop wizard (one button per channel for the counts per
 ''' electrical cycle); nothing opens it. Its buttons do what wzdCurrentLoop's do, through
-''' CurrentLoopWizard. The fields below are those its InitializeComponent names and its
+''' CurrentLoopWizard; its host copies the twang's log to the PC on GplGetFtpFile, as for
+''' wzdCurrentLoop. The fields below are those its InitializeComponent names and its
 ''' designer file does not declare.
 ''' </summary>
 Partial Public Class wzdCurrentLoopBak
+    Public Event GplGetFtpFile(ByVal FromFtpFile As String, ByVal ToPcFile As String)
     Private components As System.ComponentModel.IContainer
     Friend WithEvents Backup As ActiproSoftware.Wizard.WizardPage
     Friend WithEvents ConfigComplete As ActiproSoftware.Wizard.WizardPage
@@ -50,10 +52,20 @@ Partial Public Class wzdCurrentLoopBak
         Dim MyDlgLog As New dlgLogSetup
         LoopLog = MyDlgLog.SetDefaultLog()
         LoopIds = MyDlgLog.GetIdMap
-        AddHandler RobotAxisSelect1.GPLSelectionChanged, Sub(r As Integer, a As Integer, id As Integer)
-                                                             SelectedRobot = r
-                                                             SelectedAxis = a
-                                                         End Sub
+    End Sub
+
+    ''' <summary>The tuning page: the axis chosen there gets the power control and shows its gains.</summary>
+    Private Sub RobotAxisSelect1_GPLSelectionChanged(ByVal Robot As Integer, ByVal Axis As Integer, ByVal Id As Integer) Handles RobotAxisSelect1.GPLSelectionChanged
+        SelectedRobot = Robot
+        SelectedAxis = Axis
+        HighPowerControl3.GplActivate(Robot, Axis, True)
+        IloopControl1.GPLSelectedRobot = Robot
+        IloopControl1.GPLSelectedAxis = Axis
+        IloopControl1.UpdateDisplay()
+    End Sub
+
+    Private Sub Wizard1_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Wizard1.SelectionChanged
+        If Wizard1.SelectedPage Is CurrentLoopTuneMain Then RobotAxisSelect1.GplActivate() Else HighPowerControl3.GplActivate(0, 0, False)
     End Sub
 
     Private Sub btnCalc10652_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCalc10652_1.Click, btnCalc10652_2.Click, btnCalc10652_3.Click, btnCalc10652_4.Click
@@ -93,7 +105,11 @@ Partial Public Class wzdCurrentLoopBak
         isBusy = True
         Try
             If RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping, cbSample.Text) Then
-                CopyGraph()
+                RaiseEvent GplGetFtpFile("ROMDISK/" & LogFile, PcuAppPath & LogFile)
+                If dlgView Is Nothing OrElse dlgView.IsDisposed Then dlgView = New dlgDataLogView
+                dlgView.Owner = Me.Owner
+                dlgView.Show()
+                dlgView.GplPlotFile(PcuAppPath & LogFile)
             Else
                 isRequestStop = True
             End If

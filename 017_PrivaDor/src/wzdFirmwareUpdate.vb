@@ -13,9 +13,9 @@ Public Class wzdFirmwareUpdate
     Public Event GplDisconnect()
 
     Friend WithEvents Wizard1 As New Wizard
-    Private ReadOnly WelcomePage As New WizardWelcomePage
-    Private ReadOnly ImagePage As New WizardPage With {.PageCaption = "Firmware Image", .PageDescription = "Choose the GPL or FPGA image to install."}
-    Private ReadOnly UpdatePage As New WizardPage With {.PageCaption = "Update", .PageDescription = "Copy the image to the controller and update its firmware."}
+    Private ReadOnly WelcomePage As New WizardWelcomePage With {.HelpButtonVisible = False}
+    Private ReadOnly ImagePage As New WizardPage With {.HelpButtonVisible = False, .PageCaption = "Firmware Image", .PageDescription = "Choose the GPL or FPGA image to install."}
+    Private ReadOnly UpdatePage As New WizardPage With {.HelpButtonVisible = False, .PageCaption = "Update", .PageDescription = "Copy the image to the controller and update its firmware."}
     Friend ReadOnly rbGpl As New RadioButton With {.Text = "GPL (controller software)", .Checked = True, .Bounds = New Rectangle(16, 8, 300, 22)}
     Friend ReadOnly rbFpga As New RadioButton With {.Text = "FPGA", .Bounds = New Rectangle(16, 32, 300, 22)}
     Friend ReadOnly txtImage As New TextBox With {.Bounds = New Rectangle(16, 70, 480, 20)}
