@@ -44,4 +44,20 @@ Public Class LicenseTests
         Assert.Equal(before, lk.GDS_GetUserKey())
     End Sub
 
+    Private Shared Function KeyFont() As WeakReference
+        Return New WeakReference(New License.dlgRegister(3, New Integer() {1}).Controls.OfType(Of TextBox).Last().Font)
+    End Function
+
+    <Fact>
+    Public Sub TheKeyFontOutlivesAnActivationDialogLeftUndisposed()
+        ' Under Mono such a dialog's finalizer lays it out again, with its key font.
+        Dim t As System.Windows.Forms.Timer = AnswerNo()
+        Dim font As WeakReference = KeyFont()
+        t.Stop()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        Assert.True(font.IsAlive)
+        Assert.True(CType(font.Target, Drawing.Font).Height > 0)
+    End Sub
+
 End Class

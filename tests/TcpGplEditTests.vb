@@ -61,6 +61,19 @@ Public Class TcpGplEditTests
     End Sub
 
     <Fact>
+    Public Sub TheStatesTheEditorNamesAreTheParsedOnes()
+        Using fake As New FakeController(Function(line) FakeController.Reply(String.Join(vbCr,
+                "A|Idle|0|""No error""|P|Main|2|Main.gpl|2", "B|Paused|0|""No error""|P|Main|2|Main.gpl|2", "C|Running|0|""No error""|P|Main|2|Main.gpl|2")))
+            Dim comm As Communications = Connected(fake)
+            Dim t() As Communications.ThreadStatusObj = comm.ThreadShowAll()
+            Assert.Equal(Communications.ThreadStatusObj.ThreadState.NOT_RUNNING, t(0).objThreadState)
+            Assert.Equal(Communications.ThreadStatusObj.ThreadState.Cycle_Stop, t(1).objThreadState)
+            Assert.Equal(Communications.ThreadStatusObj.ThreadState.THREAD_EX_FG, t(2).objThreadState)
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MalformedReplyIsAFormatError()
         Dim comm As New Communications
         Assert.Throws(Of Exception)(Function() comm.DecodeMessage("<DATA>x</DATA> no status"))

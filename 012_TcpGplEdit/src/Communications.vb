@@ -74,18 +74,18 @@ Public Class Communications
             Running
             Paused
             ThreadError
-            ' The states that the editor tells apart by the names of later controller versions.
+            ' THREAD_INVALID marks a thread not listed. The other names that the editor reads are
+            ' other names of the parsed states; ToString gives one name a value, in this order the
+            ' parsed state's, or NOT_RUNNING for Idle.
             THREAD_INVALID
-            THREAD_IDLE
-            THREAD_EX_FG
-            THREAD_EX_BG
-            NOT_RUNNING
-            Not_Defined
-            Neg1_One
-            Blank
-            Ended
-            Cycle_Stop
-            Break_Point
+            THREAD_EX_FG = Running
+            THREAD_EX_BG = Running
+            Cycle_Stop = Paused
+            Blank = Idle
+            NOT_RUNNING = Idle
+            Not_Defined = Idle
+            Neg1_One = Idle
+            Ended = Idle
         End Enum
 
         Public objThreadState As ThreadState

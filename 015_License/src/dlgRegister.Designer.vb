@@ -9,6 +9,9 @@ Partial Class dlgRegister
     Friend WithEvents btnActivate As System.Windows.Forms.Button
     Friend WithEvents btnUninstall As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
+    ' Shared: a dialog left undisposed is laid out again by its finalizer, which must not meet a
+    ' font finalized with it.
+    Private Shared ReadOnly keyFont As New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Bold)
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -23,14 +26,14 @@ Partial Class dlgRegister
         Me.lblSystemID.Location = New System.Drawing.Point(16, 16)
         Me.lblSystemID.Size = New System.Drawing.Size(100, 20)
         Me.lblSystemID.Text = "Computer ID:"
-        Me.txtSystemID.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Bold)
+        Me.txtSystemID.Font = keyFont
         Me.txtSystemID.Location = New System.Drawing.Point(120, 14)
         Me.txtSystemID.Size = New System.Drawing.Size(300, 22)
         Me.txtSystemID.ReadOnly = True
         Me.lblKey.Location = New System.Drawing.Point(16, 52)
         Me.lblKey.Size = New System.Drawing.Size(100, 20)
         Me.lblKey.Text = "License Key:"
-        Me.txtKey.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Bold)
+        Me.txtKey.Font = keyFont
         Me.txtKey.Location = New System.Drawing.Point(120, 50)
         Me.txtKey.Size = New System.Drawing.Size(300, 22)
         Me.btnActivate.Location = New System.Drawing.Point(120, 90)
