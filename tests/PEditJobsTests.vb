@@ -85,7 +85,7 @@ Public Class PEditJobsTests
 
     <Fact>
     Public Sub ACompileErrorReplyIsListedInTheOutputWindow()
-        Dim reply As String = FakeController.Reply("Demo/Module1.gpl:6:(-1110):*Unterminated string*", "-1111,""*Compilation errors*""")
+        Dim reply As String = FakeController.Reply("Demo/Module1.gpl:6:(-1110):*Unterminated string*" & vbLf, "-1111,""*Compilation errors*""")
         Using fake As New FakeController(Function(line) reply)
             Dim comm As New Communications
             Assert.True(comm.Connect("127.0.0.1", fake.Port))
@@ -95,6 +95,7 @@ Public Class PEditJobsTests
                 Dim list As ListView = CType(GetType(PEdit.GplOutput).GetProperty("lvCompileResults", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(output), ListView)
                 Assert.Equal("Demo/Module1.gpl", list.Items(0).Text)
                 Assert.Equal("6", list.Items(0).SubItems(1).Text)
+                Assert.Equal("(-1110),*Unterminated string*", list.Items(0).SubItems(2).Text)
                 Assert.Equal("COMPILE Demo", fake.Received.Single())
             Finally
                 comm.DisConnect()

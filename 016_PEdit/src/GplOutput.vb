@@ -113,7 +113,7 @@ Partial Public Class GplOutput
         Dim items() As String
         Dim item() As String
 
-        items = MsgObj.objResults.Split(vbLf)
+        items = MsgObj.objResults.Replace(vbCr, "").Split(vbLf)
         For n = 0 To items.Length - 1
             ' Search for :( because some gpl code has ":(" in the message.
             If InStr(items(n), ":(") > 0 Then
