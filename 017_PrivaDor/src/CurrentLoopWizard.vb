@@ -62,6 +62,14 @@ Public Module CurrentLoopWizard
         MyDlgView.GplPlotFile(PcuAppPath & LogFile)
     End Sub
 
+    ''' <summary>Plots the log that the twang wrote, fetched to the PC, in the one viewer of the results.</summary>
+    Public Sub PlotTwangLog(ByVal Owner As Form)
+        If dlgView Is Nothing OrElse dlgView.IsDisposed Then dlgView = New dlgDataLogView
+        dlgView.Owner = Owner
+        dlgView.Show()
+        dlgView.GplPlotFile(PcuAppPath & LogFile)
+    End Sub
+
     ''' <summary>
     ''' One twang of the current loop, logged: posts the log items, sets the sample rate (751), starts the log (752, 753), sets
     ''' the twang percent (14511) and angle (14504), turns the current on (14050) for a short pulse,

@@ -535,10 +535,7 @@ Partial Public Class wzdCurrentLoop
                 isRequestStop = True
             Else
                 RaiseEvent GplGetFtpFile("ROMDISK/" & LogFile, PcuAppPath & LogFile)
-                If dlgView Is Nothing OrElse dlgView.IsDisposed Then dlgView = New dlgDataLogView
-                dlgView.Owner = Me.Owner
-                dlgView.Show()
-                dlgView.GplPlotFile(PcuAppPath & LogFile)
+                PlotTwangLog(Me.Owner)
             End If
         Catch ex As Exception
             isRequestStop = True

@@ -106,10 +106,7 @@ Partial Public Class wzdCurrentLoopBak
         Try
             If RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping, cbSample.Text) Then
                 RaiseEvent GplGetFtpFile("ROMDISK/" & LogFile, PcuAppPath & LogFile)
-                If dlgView Is Nothing OrElse dlgView.IsDisposed Then dlgView = New dlgDataLogView
-                dlgView.Owner = Me.Owner
-                dlgView.Show()
-                dlgView.GplPlotFile(PcuAppPath & LogFile)
+                PlotTwangLog(Me.Owner)
             Else
                 isRequestStop = True
             End If
