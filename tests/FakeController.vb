@@ -84,3 +84,17 @@ Public Module FtpTestServer
         Return ftp
     End Function
 End Module
+
+''' <summary>Answers every modal dialog (message boxes) with the given result, as a user would, until stopped.</summary>
+Public Module DialogAnswer
+    Public Function AnswerDialogs(ByVal result As DialogResult) As System.Windows.Forms.Timer
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.Modal Then f.DialogResult = result
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+End Module

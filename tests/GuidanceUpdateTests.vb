@@ -98,9 +98,7 @@ Public Class GuidanceUpdateTests
         GuidanceUpdate.ProjectModuleMain.GPLComm = New Communications
         GuidanceUpdate.ProjectModuleMain.flgGPL = True   ' as an earlier update of the firmware leaves it
         ' Answers any message box, such as the reboot notice after a firmware update.
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList().ForEach(Sub(x) x.DialogResult = DialogResult.OK)
-        t.Start()
+        Dim t As Timer = AnswerDialogs(DialogResult.OK)
         Try
             Using f As New GuidanceUpdate.Form1
                 f.lbControllerList.Items.Add("127.0.0.1")

@@ -2,18 +2,6 @@ Imports Xunit
 
 Public Class LicenseTests
 
-    ''' <summary>Closes the first-run activation message as a user answering No would.</summary>
-    Private Shared Function AnswerNo() As System.Windows.Forms.Timer
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If f.Modal Then f.DialogResult = DialogResult.No
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
     <Fact>
     Public Sub FirstRunStartsTheTrialAndALaterCallCountsFromTheStoredDate()
         ' app code 3 is one that no program uses, so the test leaves the programs' own trial alone
@@ -22,7 +10,7 @@ Public Class LicenseTests
         key.Close()
         Dim lk As New License.LKey(3, New Integer() {1})
         Dim days As Integer = -5
-        Dim t As System.Windows.Forms.Timer = AnswerNo()
+        Dim t As System.Windows.Forms.Timer = AnswerDialogs(DialogResult.No)
         lk.GDS_RemainingTime(days, False)
         t.Stop()
         Assert.Equal(30, days)
@@ -51,7 +39,7 @@ Public Class LicenseTests
     <Fact>
     Public Sub TheKeyFontOutlivesAnActivationDialogLeftUndisposed()
         ' Under Mono such a dialog's finalizer lays it out again, with its key font.
-        Dim t As System.Windows.Forms.Timer = AnswerNo()
+        Dim t As System.Windows.Forms.Timer = AnswerDialogs(DialogResult.No)
         Dim font As WeakReference = KeyFont()
         t.Stop()
         GC.Collect()

@@ -76,13 +76,7 @@ Public Class PEditObjectTests
             form.Show()
             edit("arm") = Sample
             Dim tree As TreeView = ClickNode(edit, "Count")
-            Dim ok As New Timer With {.Interval = 100}
-            AddHandler ok.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        If f.Modal Then f.DialogResult = DialogResult.OK
-                                    Next
-                                End Sub
-            ok.Start()
+            Dim ok As Timer = AnswerDialogs(DialogResult.OK)
             edit.Controls.Find("btnRemove", True).OfType(Of Button)().Single().PerformClick()
             ok.Stop()
             Assert.DoesNotContain(AllNodes(tree.Nodes), Function(n) n.Text = "Count")
