@@ -157,6 +157,8 @@ Public Class CurrentLoopTests
             AddHandler wzd.GplGetFtpFile, Sub(src, dest) writeLog(dest, fake.Received.FindAll(Function(l) l = "datalog 0," & src).Count)
             Dim pcFile As String = Globals.PcuAppPath & CurrentLoopWizard.LogFile
             writeLog(pcFile, 5)   ' an older run's log
+            ' An earlier Position Loop run posted more log items.
+            For i As Integer = 701 To 708 : ids(i & ",1,0,0") = "99999,1,0,1" : Next
             wzd.Show()
             wzd.Wizard1.SelectedPage = wzd.CurrentLoopTuneMain
             For run As Integer = 1 To 2
@@ -168,6 +170,7 @@ Public Class CurrentLoopTests
                 Assert.Equal(run, DatalogControl.DLNumSamples)
             Next
             Assert.Single(Application.OpenForms.OfType(Of PreciseDataLogger.dlgDataLogView)())
+            Assert.DoesNotContain("99999,1,0,1", Enumerable.Range(701, 8).Select(Function(i) ids(i & ",1,0,0")).TakeWhile(Function(v) v <> "0"))
             Globals.dlgView.Dispose()
             wzd.Dispose()
             IO.File.Delete(pcFile)

@@ -131,10 +131,10 @@ Public Class PEditObjectTests
         End Using
     End Sub
 
-    ''' <summary>Teach Location takes the location's name under the caret, also where a ")" closes
-    ''' the call around it.</summary>
+    ''' <summary>Teach Location and Jog To take the location's name under the caret, also where a ")"
+    ''' closes the call around it.</summary>
     <Fact>
-    Public Sub TeachLocationTakesTheNameInsideACall()
+    Public Sub TeachLocationAndJogToTakeTheNameInsideACall()
         Using edit As New PEdit.GEdit
             edit.SyntaxEditor1.Document.LoadLanguageFromXml(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "016_PEdit", "src", "GPL.xml"), 0)
             edit.SyntaxEditor1.Document.Text = "Move.Loc(Pick)" & vbCrLf
@@ -143,6 +143,10 @@ Public Class PEditObjectTests
             AddHandler edit.GPLEditorTeachLoc, Sub(name As String, pos As Integer) taught = name
             GetType(PEdit.GEdit).GetMethod("EditorTeachLocation_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(edit, {Nothing, EventArgs.Empty})
             Assert.Equal("Pick", taught)
+            Dim jogged As String = Nothing
+            AddHandler edit.GPLEditorJogTo, Sub(name As String, pos As Integer) jogged = name
+            edit.GplJogTo()
+            Assert.Equal("Pick", jogged)
         End Using
     End Sub
 

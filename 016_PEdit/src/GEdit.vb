@@ -85,6 +85,7 @@ Public Class GEdit
                         tkn = tkn & oTkn.Text
                     End If
                 Case "CloseParenthesisToken"
+                    If paren = 0 Then Exit While
                     tkn = tkn & oTkn.Text
                     paren -= 1
                     If (paren = 0) Then tokenStream.Position = 0

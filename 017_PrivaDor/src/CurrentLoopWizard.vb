@@ -94,6 +94,7 @@ Public Module CurrentLoopWizard
                 cnt += 1
             End If
         Next
+        WriteDataID(701 + cnt, 1, 0, 0, "0")
         WriteDataID(755, 1, 0, 0, """Current Loop: Kp=" & Kp & " Kv=" & Kv & """")
         WriteDataID(751, 1, 0, 0, SampleRate)
         WriteDataID(752, 1, 0, 0, 1)

@@ -423,20 +423,15 @@ Namespace ActiproSoftware.SyntaxEditor
         Private Sub AfterTyped(ByVal typed As Char, ByVal caretOffset As Integer)
             Dim lang As SyntaxLanguage = _document.Language
             If Not Lexer.IsWordChar(typed) Then
-                Dim ws As Integer = caretOffset - 1
-                While ws > 0 AndAlso Lexer.IsWordChar(_document.Text(ws - 1))
-                    ws -= 1
-                End While
+                Dim ws As Integer = WordStart(caretOffset - 1)
                 Dim word As String = _document.Text.Substring(ws, caretOffset - 1 - ws)
                 If word.Length > 0 Then
                     Dim en As AutoReplaceEntry = lang.AutoReplace.Find(word)
-                    Dim corrected As String = Nothing
                     If en IsNot Nothing Then
                         ReplaceRange(ws, word.Length, en.ReplaceText, "Auto Replace")
                         SelectRange(ws + en.ReplaceText.Length + 1, ws + en.ReplaceText.Length + 1)
                         RaiseEvent AutoReplacePerformed(Me, New AutoReplaceEventArgs(en, ws))
-                    ElseIf _document.AutoCaseCorrectEnabled AndAlso lang.CaseCorrect.TryGetValue(word.ToLowerInvariant(), corrected) AndAlso corrected <> word AndAlso IsCode(caretOffset - 1) Then
-                        ReplaceRange(ws, word.Length, corrected, "Auto Case Correct")
+                    ElseIf CorrectCase(ws, caretOffset - 1) Then
                         SelectRange(caretOffset, caretOffset)
                     End If
                 End If
@@ -445,6 +440,22 @@ Namespace ActiproSoftware.SyntaxEditor
                 If t.Character = typed Then RaiseEvent Trigger(Me, New TriggerEventArgs(t))
             Next
         End Sub
+
+        Private Function WordStart(ByVal wordEnd As Integer) As Integer
+            While wordEnd > 0 AndAlso Lexer.IsWordChar(_document.Text(wordEnd - 1))
+                wordEnd -= 1
+            End While
+            Return wordEnd
+        End Function
+
+        ''' <summary>Corrects the case of a keyword from ws to wordEnd, in code only; True when it did.</summary>
+        Private Function CorrectCase(ByVal ws As Integer, ByVal wordEnd As Integer) As Boolean
+            Dim word As String = _document.Text.Substring(ws, wordEnd - ws)
+            Dim corrected As String = Nothing
+            If word.Length = 0 OrElse Not _document.AutoCaseCorrectEnabled OrElse Not _document.Language.CaseCorrect.TryGetValue(word.ToLowerInvariant(), corrected) OrElse corrected = word OrElse Not IsCode(wordEnd) Then Return False
+            ReplaceRange(ws, word.Length, corrected, "Auto Case Correct")
+            Return True
+        End Function
 
         ''' <summary>Whether the word that ends at wordEnd is code, as its line lexes up to there: not in a
         ''' comment or string, nor after a string's opening quote whose closing quote is not typed yet.</summary>
@@ -521,6 +532,8 @@ Namespace ActiproSoftware.SyntaxEditor
         ''' <summary>Enter: a new line indented like the current one (SmartIndent may change it).</summary>
         Private Sub NewLineWithIndent()
             Dim sel As Selection = SelectedView.Selection
+            Dim first As Integer = sel.FirstOffset, last As Integer = sel.LastOffset
+            If CorrectCase(WordStart(first), first) Then SelectRange(first, last)
             Dim line As DocumentLine = _document.Lines(_document.OffsetToPosition(sel.FirstOffset).Line)
             Dim lead As String = Regex.Match(line.Text, "^[ \t]*").Value
             lead = lead.Substring(0, Math.Min(lead.Length, sel.FirstOffset - line.StartOffset))
