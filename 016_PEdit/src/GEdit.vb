@@ -459,8 +459,8 @@ Public Class GEdit
                         tkn = tkn & oTkn.Text
                         tokenStream.Position = 0
                     End If
-                    ' A ")" that closes nothing ends the name without being added. GplJogTo and
-                    ' the teach handler append it instead.
+                    ' A ")" that closes nothing ends the name without being added, as in GplJogTo
+                    ' and the teach handler.
                     If (paren < 0) Then
                         tokenStream.Position = 0
                     End If
