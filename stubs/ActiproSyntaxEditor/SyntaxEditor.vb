@@ -259,6 +259,7 @@ Namespace ActiproSoftware.SyntaxEditor
 
         Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
             MyBase.OnFontChanged(e)
+            KerningFonts.LeaveOut(Font)
             Box.Font = Font
             memberBox.Font = Font
             memberBox.ItemHeight = Math.Max(Font.Height, 17)
@@ -850,6 +851,33 @@ Namespace ActiproSoftware.SyntaxEditor
         End Sub
 
 #End Region
+
+        ''' <summary>Mono's TextBox records a font in the static table kerning_fonts of System.Windows.Forms.Line
+        ''' when a line's whole measure and its characters' measures differ (a line of blanks, a tab after
+        ''' text); from then on, positions on lines in that font count each tab twice, while the text is
+        ''' drawn with each tab once. The table is swapped for one that keeps the editor's fonts out, so
+        ''' their lines take the per-character path, whose positions match the drawing. Where the field
+        ''' doesn't exist (.NET Framework), nothing is done.</summary>
+        Private Class KerningFonts
+            Inherits Hashtable
+            Private Shared ReadOnly leftOut As New HashSet(Of Integer)
+
+            Private Sub New(ByVal fonts As Hashtable)
+                MyBase.New(fonts)
+            End Sub
+
+            Public Shared Sub LeaveOut(ByVal f As Font)
+                Dim field As Reflection.FieldInfo = GetType(TextBox).Assembly.GetType("System.Windows.Forms.Line")?.GetField("kerning_fonts", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+                If field Is Nothing Then Return
+                If Not TypeOf field.GetValue(Nothing) Is KerningFonts Then field.SetValue(Nothing, New KerningFonts(CType(field.GetValue(Nothing), Hashtable)))
+                leftOut.Add(f.GetHashCode())
+                CType(field.GetValue(Nothing), Hashtable).Remove(f.GetHashCode())
+            End Sub
+
+            Public Overrides Sub Add(ByVal key As Object, ByVal value As Object)
+                If Not leftOut.Contains(CInt(key)) Then MyBase.Add(key, value)
+            End Sub
+        End Class
 
         ''' <summary>The text box of the editor: the editor's own keys go to the editor first.
         ''' (Its SelectionLength is not relied on: across line ends it can be wrong; SelectedText is right.)</summary>
