@@ -869,9 +869,10 @@ Namespace ActiproSoftware.SyntaxEditor
             Public Shared Sub LeaveOut(ByVal f As Font)
                 Dim field As Reflection.FieldInfo = GetType(TextBox).Assembly.GetType("System.Windows.Forms.Line")?.GetField("kerning_fonts", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
                 If field Is Nothing Then Return
-                If Not TypeOf field.GetValue(Nothing) Is KerningFonts Then field.SetValue(Nothing, New KerningFonts(CType(field.GetValue(Nothing), Hashtable)))
+                Dim table As KerningFonts = TryCast(field.GetValue(Nothing), KerningFonts)
+                If table Is Nothing Then table = New KerningFonts(CType(field.GetValue(Nothing), Hashtable)) : field.SetValue(Nothing, table)
                 leftOut.Add(f.GetHashCode())
-                CType(field.GetValue(Nothing), Hashtable).Remove(f.GetHashCode())
+                table.Remove(f.GetHashCode())
             End Sub
 
             Public Overrides Sub Add(ByVal key As Object, ByVal value As Object)
