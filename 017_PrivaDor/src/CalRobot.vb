@@ -316,6 +316,7 @@ Public Class CalRobot
         Dim stt As Integer
         Dim cnt As Integer
 
+        ErrorMessage = ""
         max_jt = rcd.NumAxes
 
         If zero_axes Then
@@ -451,6 +452,7 @@ Public Class CalRobot
         Dim position As Double
         Dim offsetPos As Double
 
+        ErrorMessage = ""
         max_jt = rcd.NumAxes
 
         For jt = 1 To max_jt

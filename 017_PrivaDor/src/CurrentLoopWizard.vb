@@ -71,12 +71,13 @@ Public Module CurrentLoopWizard
     End Sub
 
     ''' <summary>
-    ''' One twang of the current loop, logged: posts the log items, sets the sample rate (751), starts the log (752, 753), sets
+    ''' One twang of the current loop, logged: posts the log items (checked, then custom IDs), sets the sample rate (751), starts the log (752, 753), sets
     ''' the twang percent (14511) and angle (14504), turns the current on (14050) for a short pulse,
     ''' stops the log and asks for the file. Needs high power (14000). False when it did not run.
     ''' </summary>
     Public Function RunTwang(ByVal Robot As Integer, ByVal Axis As Integer, ByVal TwangPercent As String, ByVal Angle As String,
-                             ByVal LogFlags() As Boolean, ByVal LogIds() As Integer, ByVal Kp As String, ByVal Kv As String, ByVal SampleRate As String) As Boolean
+                             ByVal LogFlags() As Boolean, ByVal LogIds() As Integer, ByVal Kp As String, ByVal Kv As String, ByVal SampleRate As String,
+                             Optional ByVal Custom As String = "") As Boolean
         If Not GPLCOMM.IsActive Then Return False
         If Not IsNumeric(TwangPercent) OrElse CSng(TwangPercent) <= 0 OrElse CSng(TwangPercent) > 100 Then
             MessageBox.Show("The twang current % must be a number from 1 to 100.", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -91,6 +92,12 @@ Public Module CurrentLoopWizard
         For x As Integer = 0 To LogFlags.Length - 1
             If LogFlags(x) AndAlso x < LogIds.Length AndAlso LogIds(x) > 0 Then
                 WriteDataID(701 + cnt, 1, 0, 0, LogIds(x) & "," & Robot & ",0," & Axis)
+                cnt += 1
+            End If
+        Next
+        For Each Item As String In Custom.Split(","c)
+            If Item.Length > 0 Then
+                WriteDataID(701 + cnt, 1, 0, 0, Item & "," & Robot & ",0," & Axis)
                 cnt += 1
             End If
         Next

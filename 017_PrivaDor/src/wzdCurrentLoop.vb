@@ -531,7 +531,7 @@ Partial Public Class wzdCurrentLoop
         If isBusy Then Exit Sub
         isBusy = True
         Try
-            If Not RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping, cbSample.Text) Then
+            If Not RunTwang(SelectedRobot, SelectedAxis, txtTwang.Text, cbAngle.Text, LoopLog, LoopIds, IloopControl1.Iloop_Proportional, IloopControl1.Iloop_Damping, cbSample.Text, LoopCustom) Then
                 isRequestStop = True
             Else
                 RaiseEvent GplGetFtpFile("ROMDISK/" & LogFile, PcuAppPath & LogFile)

@@ -490,6 +490,7 @@ Partial Public Class wzdQuickHomeLimit
                 lblCalibrateMessage.Text = Calib.ErrorMessage
                 lblCalibrateMessage.BackColor = System.Drawing.Color.Yellow
             Else
+                lblCalibrateMessage.BackColor = System.Drawing.SystemColors.Info
                 lblCalibrateMessage.Text = "Homing reference Set"
                 ' Robot numbers start at 1, so robot n is stored at index n - 1. The array must
                 ' hold an entry for every selectable robot.
@@ -497,6 +498,7 @@ Partial Public Class wzdQuickHomeLimit
                 noUpdate = True
                 updateHomeReference()
             End If
+            lblCalibrateMessage.Visible = True
 
         End If
 

@@ -262,7 +262,7 @@ Namespace ActiproSoftware.SyntaxEditor
             KerningFonts.LeaveOut(Font)
             Box.Font = Font
             memberBox.Font = Font
-            memberBox.ItemHeight = Math.Max(Font.Height, 17)
+            memberBox.ItemHeight = Math.Min(Math.Max(Font.Height, 17), 255) ' a ListBox item is 255 pixels at most
             margin.Relayout()
             PerformLayout()
         End Sub
