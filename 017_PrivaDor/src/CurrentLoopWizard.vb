@@ -88,20 +88,15 @@ Public Module CurrentLoopWizard
             MessageBox.Show("Enable high power before running the test.", "High Power Off", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return False
         End If
-        Dim cnt As Integer = 0
+        Dim items As New List(Of String)
         For x As Integer = 0 To LogFlags.Length - 1
-            If LogFlags(x) AndAlso x < LogIds.Length AndAlso LogIds(x) > 0 Then
-                WriteDataID(701 + cnt, 1, 0, 0, LogIds(x) & "," & Robot & ",0," & Axis)
-                cnt += 1
-            End If
+            If LogFlags(x) AndAlso x < LogIds.Length AndAlso LogIds(x) > 0 Then items.Add(CStr(LogIds(x)))
         Next
-        For Each Item As String In Custom.Split(","c)
-            If Item.Length > 0 Then
-                WriteDataID(701 + cnt, 1, 0, 0, Item & "," & Robot & ",0," & Axis)
-                cnt += 1
-            End If
+        items.AddRange(Custom.Split(","c).Where(Function(Item) Item.Length > 0))
+        For cnt As Integer = 0 To items.Count - 1
+            WriteDataID(701 + cnt, 1, 0, 0, items(cnt) & "," & Robot & ",0," & Axis)
         Next
-        WriteDataID(701 + cnt, 1, 0, 0, "0")
+        WriteDataID(701 + items.Count, 1, 0, 0, "0")
         WriteDataID(755, 1, 0, 0, """Current Loop: Kp=" & Kp & " Kv=" & Kv & """")
         WriteDataID(751, 1, 0, 0, SampleRate)
         WriteDataID(752, 1, 0, 0, 1)
