@@ -259,6 +259,7 @@ Namespace ActiproSoftware.SyntaxEditor
 
         Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
             MyBase.OnFontChanged(e)
+            If memberBox.Visible Then CloseMemberList() ' an open list can't be repainted with a new item height
             KerningFonts.LeaveOut(Font)
             Box.Font = Font
             memberBox.Font = Font
@@ -611,7 +612,7 @@ Namespace ActiproSoftware.SyntaxEditor
         End Sub
 
         Private Sub Box_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs)
-            Dim at As Integer = Box.GetCharIndexFromPosition(Box.PointToClient(New Point(e.X, e.Y)))
+            Dim at As Integer = CharIndexFromPosition(Box.PointToClient(New Point(e.X, e.Y)))
             Dim text As String = If(TryCast(e.Data.GetData(DataFormats.Text), String), "")
             Dim args As New CustomDataObjectTextEventArgs(DataObjectTextSource.DragDrop, e.Data, text)
             RaiseEvent CustomDataObjectText(Me, args)
@@ -639,7 +640,7 @@ Namespace ActiproSoftware.SyntaxEditor
 
         Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs)
             If Not Box.IsHandleCreated OrElse Not Visible Then Return
-            Dim first As Integer = Box.GetCharIndexFromPosition(New Point(1, 1))
+            Dim first As Integer = CharIndexFromPosition(New Point(1, 1))
             If first <> lastFirstVisible Then lastFirstVisible = first : margin.Invalidate()
             CheckSelection()
             ' Quick info when the mouse rests on a token.
@@ -663,10 +664,29 @@ Namespace ActiproSoftware.SyntaxEditor
             End If
         End Sub
 
+        ''' <summary>The scroll offset that the text box leaves out of its conversions below (Mono: the position of character 0); none where it answers as .NET does.</summary>
+        Private ReadOnly Property UncountedScroll As Size
+            Get
+                Dim p As Point = Box.GetPositionFromCharIndex(0)
+                Return New Size(Math.Max(0, p.X), Math.Max(0, p.Y))
+            End Get
+        End Property
+
+        ''' <summary>Box.GetCharIndexFromPosition, with the scroll offset counted.</summary>
+        Private Function CharIndexFromPosition(ByVal pt As Point) As Integer
+            Return Box.GetCharIndexFromPosition(pt + UncountedScroll)
+        End Function
+
+        ''' <summary>Box.GetPositionFromCharIndex, with the scroll offset taken off, where Mono adds it.</summary>
+        Private Function PositionFromCharIndex(ByVal at As Integer) As Point
+            Dim skew As Size = UncountedScroll
+            Return Box.GetPositionFromCharIndex(at) - skew - skew
+        End Function
+
         ''' <summary>The offset of the character under a point of the text box (not the nearest gap between characters).</summary>
         Private Function CharIndexAt(ByVal pt As Point) As Integer
-            Dim at As Integer = Box.GetCharIndexFromPosition(pt)
-            If at > 0 AndAlso at <= _document.Text.Length AndAlso Box.GetPositionFromCharIndex(at).X > pt.X Then
+            Dim at As Integer = CharIndexFromPosition(pt)
+            If at > 0 AndAlso at <= _document.Text.Length AndAlso PositionFromCharIndex(at).X > pt.X Then
                 Dim c As Char = _document.Text(at - 1)
                 If c <> ControlChars.Lf AndAlso c <> ControlChars.Cr Then at -= 1
             End If
@@ -731,13 +751,13 @@ Namespace ActiproSoftware.SyntaxEditor
 
         Friend ReadOnly Property FirstVisibleLine As Integer
             Get
-                Return _document.OffsetToPosition(Math.Max(0, Box.GetCharIndexFromPosition(New Point(1, 1)))).Line
+                Return _document.OffsetToPosition(Math.Max(0, CharIndexFromPosition(New Point(1, 1)))).Line
             End Get
         End Property
 
         Friend Function LineTop(ByVal line As Integer) As Integer
             Dim first As Integer = FirstVisibleLine
-            Dim firstY As Integer = Box.GetPositionFromCharIndex(_document.Lines(first).StartOffset).Y
+            Dim firstY As Integer = PositionFromCharIndex(_document.Lines(first).StartOffset).Y
             Return firstY + (line - first) * LineHeight
         End Function
 
@@ -753,7 +773,7 @@ Namespace ActiproSoftware.SyntaxEditor
         End Property
 
         Friend Sub ShowInfoTip(ByVal text As String, ByVal offset As Integer)
-            Dim p As Point = Box.GetPositionFromCharIndex(Math.Min(offset, _document.Text.Length))
+            Dim p As Point = PositionFromCharIndex(Math.Min(offset, _document.Text.Length))
             tips.Show(text, Box, p.X, p.Y + LineHeight + 2, 8000)
         End Sub
 
@@ -768,12 +788,14 @@ Namespace ActiproSoftware.SyntaxEditor
             memberBox.Items.Clear()
             If items.Count = 0 Then Return
             memberBox.Items.AddRange(items.ToArray())
+            ' A short list is only as tall as its items, so one placed above the caret stays beside it.
+            memberBox.Height = Math.Min(150, items.Count * memberBox.ItemHeight + memberBox.Height - memberBox.ClientSize.Height)
             Dim caretAt As Integer = Caret.Offset
             memberWordStart = caretAt
             While memberWordStart > 0 AndAlso Lexer.IsWordChar(_document.Text(memberWordStart - 1))
                 memberWordStart -= 1
             End While
-            Dim p As Point = Box.GetPositionFromCharIndex(caretAt)
+            Dim p As Point = PositionFromCharIndex(caretAt)
             p.Offset(Box.Left, Box.Top + LineHeight + 2)
             If p.Y + memberBox.Height > ClientSize.Height Then p.Y = Math.Max(0, p.Y - memberBox.Height - LineHeight - 4)
             If p.X + memberBox.Width > ClientSize.Width Then p.X = Math.Max(0, ClientSize.Width - memberBox.Width)
