@@ -791,10 +791,7 @@ Namespace ActiproSoftware.SyntaxEditor
             ' A short list is only as tall as its items, so one placed above the caret stays beside it.
             memberBox.Height = Math.Min(150, items.Count * memberBox.ItemHeight + memberBox.Height - memberBox.ClientSize.Height)
             Dim caretAt As Integer = Caret.Offset
-            memberWordStart = caretAt
-            While memberWordStart > 0 AndAlso Lexer.IsWordChar(_document.Text(memberWordStart - 1))
-                memberWordStart -= 1
-            End While
+            memberWordStart = WordStart(caretAt)
             Dim p As Point = PositionFromCharIndex(caretAt)
             p.Offset(Box.Left, Box.Top + LineHeight + 2)
             If p.Y + memberBox.Height > ClientSize.Height Then p.Y = Math.Max(0, p.Y - memberBox.Height - LineHeight - 4)
