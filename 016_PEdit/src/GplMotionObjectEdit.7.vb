@@ -302,6 +302,8 @@ Partial Class GplMotionObjectEdit : Inherits UserControl
             ' The conversion to Integer rounds to even, so a width of 801 gives 400.
             Panel1.Width = Me.Width / 2
             Splitter1.Dock = DockStyle.Left
+            ' Docked at the left, the splitter stays as thin as it was at the top.
+            Splitter1.Width = 3
             Panel2.Dock = DockStyle.Fill
             disToggle = True
         Else

@@ -42,9 +42,9 @@ Namespace ActiproSoftware.DockableWindow
                 If _child IsNot Nothing Then Page.Controls.Remove(_child)
                 _child = value
                 If value IsNot Nothing Then
-                    ' It fills its page but is never laid out below its designed size, so anchored
-                    ' children keep their places; the page scrolls to what it is too small to show.
-                    value.MinimumSize = value.Size
+                    ' It fills its page. A tool window's child is never laid out below its designed size, so
+                    ' anchored children keep their places; the page scrolls to what it is too small to show.
+                    If TypeOf Me Is DWToolWindow Then value.MinimumSize = value.Size
                     Page.AutoScroll = True
                     Page.Controls.Add(value)
                     AddHandler Page.Layout, Sub()

@@ -585,6 +585,9 @@ Namespace ActiproSoftware.SyntaxEditor
             If memberBox.Visible Then CloseMemberList()
             If SelectedView.FindReplace.IncrementalSearch.Active Then SelectedView.FindReplace.IncrementalSearch.Active = False
             tips.Hide(Box)
+            ' A click ends the hover: quick info comes again once the mouse has moved.
+            hoverPoint = e.Location
+            hoverDone = True
             Document.UndoRedo.Seal()
             ' A right click outside the selection moves the caret there, so the context menu acts on the clicked word.
             If e.Button = MouseButtons.Right Then
