@@ -259,7 +259,7 @@ Partial Public Class pEdit
 			cacheItem.TagName = GPLTrackCurrent.TagName
 			cacheItem.GPLObject = CacheReturnPublicObjects(fData)
 			CacheAddFile(cacheItem, GPLTrackCurrent, projectList)
-			BreakPointsUpdate(GPLTrackCurrent.FileName, GPLTrackCurrent.Path, GPLTrackCurrent.OriginIs)
+			If Not fileTitle.ToLower.EndsWith(".gpo") Then BreakPointsUpdate(GPLTrackCurrent.FileName, GPLTrackCurrent.Path, GPLTrackCurrent.OriginIs)
 		End If
 		UpdateStatusBar()
 	End Sub

@@ -315,6 +315,9 @@ Namespace ActiproSoftware.DockableWindow
         Friend Sub CloseDocument(doc As DWDocumentWindow)
             If Not _docs.Contains(doc) Then Exit Sub
             RaiseEvent DocumentWindowClosing(Me, New DWDocumentWindowEventArgs(doc))
+            ' Another document is selected first, as a click on its tab would, so that it shows.
+            Dim i As Integer = docTabs.TabPages.IndexOf(doc.Page)
+            If docTabs.SelectedIndex = i AndAlso docTabs.TabPages.Count > 1 Then docTabs.SelectedIndex = If(i = 0, 1, i - 1)
             _docs.Remove(doc)
             docTabs.TabPages.Remove(doc.Page)
             docTabs.Visible = _docs.Count > 0

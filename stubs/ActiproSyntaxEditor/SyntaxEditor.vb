@@ -22,6 +22,7 @@ Namespace ActiproSoftware.SyntaxEditor
         Private pendingChar As Char = ChrW(0)
         Private lastSel As New Point(-1, -1)
         Private lastFirstVisible As Integer = -1
+        Private lastOrigin As Point
         Private hoverPoint As Point
         Private hoverSince As DateTime
         Private hoverDone As Boolean
@@ -644,7 +645,8 @@ Namespace ActiproSoftware.SyntaxEditor
         Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs)
             If Not Box.IsHandleCreated OrElse Not Visible Then Return
             Dim first As Integer = CharIndexFromPosition(New Point(1, 1))
-            If first <> lastFirstVisible Then lastFirstVisible = first : margin.Invalidate()
+            Dim origin As Point = Box.GetPositionFromCharIndex(0)
+            If first <> lastFirstVisible OrElse origin <> lastOrigin Then lastFirstVisible = first : lastOrigin = origin : margin.Invalidate()
             CheckSelection()
             ' Quick info when the mouse rests on a token.
             If Not hoverDone AndAlso Not inQuickInfo AndAlso (DateTime.Now - hoverSince).TotalMilliseconds > 600 AndAlso
