@@ -288,10 +288,7 @@ Namespace ActiproSoftware.DockableWindow
         Friend Sub HideToolWindow(tw As DWToolWindow)
             For Each a As DockArea In areas.Values
                 If a.Tabs.TabPages.Contains(tw.Page) Then
-                    ' Another page is selected first, as a click on its tab would, so that it shows.
-                    Dim i As Integer = a.Tabs.TabPages.IndexOf(tw.Page)
-                    If a.Tabs.SelectedIndex = i AndAlso a.Tabs.TabPages.Count > 1 Then a.Tabs.SelectedIndex = If(i = 0, 1, i - 1)
-                    a.Tabs.TabPages.Remove(tw.Page)
+                    RemovePage(a.Tabs, tw.Page)
                     a.UpdateHeader()
                 End If
             Next
@@ -299,6 +296,13 @@ Namespace ActiproSoftware.DockableWindow
                 tw.Active = False
                 RaiseEvent ToolWindowDeactivated(Me, New DWToolWindowEventArgs(tw))
             End If
+        End Sub
+
+        ''' <summary>Removes a page; where it is the selected one, another page is selected first, as a click on its tab would, so that it shows.</summary>
+        Private Shared Sub RemovePage(tabs As TabControl, page As TabPage)
+            Dim i As Integer = tabs.TabPages.IndexOf(page)
+            If tabs.SelectedIndex = i AndAlso tabs.TabPages.Count > 1 Then tabs.SelectedIndex = If(i = 0, 1, i - 1)
+            tabs.TabPages.Remove(page)
         End Sub
 
         Friend Sub UpdateHeaders()
@@ -315,11 +319,8 @@ Namespace ActiproSoftware.DockableWindow
         Friend Sub CloseDocument(doc As DWDocumentWindow)
             If Not _docs.Contains(doc) Then Exit Sub
             RaiseEvent DocumentWindowClosing(Me, New DWDocumentWindowEventArgs(doc))
-            ' Another document is selected first, as a click on its tab would, so that it shows.
-            Dim i As Integer = docTabs.TabPages.IndexOf(doc.Page)
-            If docTabs.SelectedIndex = i AndAlso docTabs.TabPages.Count > 1 Then docTabs.SelectedIndex = If(i = 0, 1, i - 1)
             _docs.Remove(doc)
-            docTabs.TabPages.Remove(doc.Page)
+            RemovePage(docTabs, doc.Page)
             docTabs.Visible = _docs.Count > 0
             docClose.Visible = docTabs.Visible
             RaiseEvent DocumentWindowClosed(Me, New DWDocumentWindowEventArgs(doc))
