@@ -218,7 +218,7 @@ Partial Public Class PreciseProject
                         ' setConditionals.
                         If releaseStatus = False Then
                             GplCommand(AppAction.FileUnloadProject)
-                            RaiseEvent plProjectCloseRequest(sPath, Resource.PFileMemory, False, Nothing)
+                            RaiseEvent plProjectCloseRequest(sPath, Resource.CFileMemory, False, Nothing)
                             GoTo EndSub1
                         Else
                             ' The node leaves the tree only if RemoveProject reports success.
