@@ -213,12 +213,11 @@ Partial Public Class PreciseProject
                             End If
                         End If
                     Case Resource.PFileLocal, Resource.PFileFlash, Resource.PFileMemory
-                        ' A project in memory is not deleted. It is unloaded and a close request
-                        ' is raised, then the code jumps straight to cleanup, skipping
+                        ' A project in memory is not deleted. It is unloaded, which raises the close
+                        ' request on Yes, then the code jumps straight to cleanup, skipping
                         ' setConditionals.
                         If releaseStatus = False Then
                             GplCommand(AppAction.FileUnloadProject)
-                            RaiseEvent plProjectCloseRequest(sPath, Resource.CFileMemory, False, Nothing)
                             GoTo EndSub1
                         Else
                             ' The node leaves the tree only if RemoveProject reports success.

@@ -566,6 +566,8 @@ Done:
                             End If
                             BuildTreeView(New TreeNode, Resource.RemoteMemory)
                             RaiseEvent plProjectUnloaded(SelectedDiskProject)
+                            ' Listeners are asked to close the unloaded project's memory files.
+                            RaiseEvent plProjectCloseRequest(MemProjectPath & SelectedDiskProject & "/", Resource.CFileMemory, False, Nothing)
                     End Select
 
 
