@@ -232,7 +232,8 @@ Partial Public Class pEdit
 	Private Sub plFileEditEvent(ByVal fPath As String, ByVal fData As String, ByVal origin As Integer, ByVal isDebug As Boolean, ByVal projectList() As String, ByVal SkipLoadIfModified As Boolean)
 		Dim found As Boolean
 		Dim fileTitle As String = GetFileNameFromPath(fPath)
-		If fileTitle.ToLower.EndsWith(".gpo") Then
+		Dim isObjectFile As Boolean = fileTitle.ToLower.EndsWith(".gpo")
+		If isObjectFile Then
 			gplNewObjectEditor(fileTitle, fPath, CType(origin, Resource), found)
 			If Not found Then objectEditor(GetModuleName(fileTitle)) = fData
 		Else
@@ -259,7 +260,7 @@ Partial Public Class pEdit
 			cacheItem.TagName = GPLTrackCurrent.TagName
 			cacheItem.GPLObject = CacheReturnPublicObjects(fData)
 			CacheAddFile(cacheItem, GPLTrackCurrent, projectList)
-			If Not fileTitle.ToLower.EndsWith(".gpo") Then BreakPointsUpdate(GPLTrackCurrent.FileName, GPLTrackCurrent.Path, GPLTrackCurrent.OriginIs)
+			If Not isObjectFile Then BreakPointsUpdate(GPLTrackCurrent.FileName, GPLTrackCurrent.Path, GPLTrackCurrent.OriginIs)
 		End If
 		UpdateStatusBar()
 	End Sub
