@@ -371,8 +371,8 @@ Public Module ProjectModuleMain
     End Function
 
     ''' <summary>
-    ''' Same rules as GetFldFileDirectory, but only "dir" entries are kept. No folders gives a
-    ''' one-element array holding Nothing.
+    ''' Same rules as GetFldFileDirectory, but only "dir" entries are kept. No folders gives an
+    ''' empty array.
     ''' </summary>
     Function GetFldProjectList(ByVal Path As String) As String()
         'Returns folders only
@@ -404,7 +404,7 @@ Public Module ProjectModuleMain
 
             If IsNothing(dirlist) Then Exit Function
 
-            Dim FileList(0) As String
+            Dim FileList(-1) As String
             a = 0
             If dirlist.Count > 0 Then
                 For Each dConfig As pDirEntry In dirlist
@@ -474,8 +474,8 @@ Public Module ProjectModuleMain
 
     ''' <summary>
     ''' Each entry's type comes from the first character of the listing line: "d" gives "dir" and
-    ''' anything else gives "rwfile". Errors are swallowed, and whatever was read so far is
-    ''' returned, possibly an empty list.
+    ''' anything else gives "rwfile". Errors are shown in a message, and whatever was read so far
+    ''' is still returned, possibly an empty list.
     ''' </summary>
     Function GetFTPDirectories(ByVal Path As String) As ArrayList
         Dim dirEntry As String
@@ -498,11 +498,11 @@ Public Module ProjectModuleMain
 
                 '[] Check for file string lengths of 1: This means no files at ftpDirArray(0)
                 Dim EntryList() As String = dirEntryToArray(dirEntry)
-                ' The name is the last whitespace-separated token. For example, in "-rw-r--r-- 1 u
-                ' g 120 x.pad" the name is "x.pad", so a name that contains spaces keeps only its
-                ' last word.
+                ' The name is every field from the ninth on, or the last field of a shorter line.
+                ' The "total" summary line of a Unix listing is skipped.
                 Dim ename As String = EntryList(EntryList.Length - 1)
-                If ename = "." OrElse ename = ".." Then Continue For
+                If EntryList.Length > 9 Then ename = String.Join(" ", EntryList, 8, EntryList.Length - 8)
+                If ename = "." OrElse ename = ".." OrElse EntryList(0) = "total" Then Continue For
                 If EntryList.Length() = 0 Then Continue For
                 Dim pEntry As New pDirEntry
                 Dim permissions As String = EntryList(0)
@@ -516,6 +516,7 @@ Public Module ProjectModuleMain
                 dirList.Add(pEntry)
             Next
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Directory Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return dirList
 
@@ -566,7 +567,7 @@ Public Module ProjectModuleMain
 
             Catch ftpex As FTPException
                 ' Reply 550 allows three attempts in all, 750 ms apart, and the third 550 is
-                ' rethrown to the caller. Any other FTP reply returns "" with no message.
+                ' rethrown to the caller. Any other FTP reply shows a message and returns "".
                 If ftpex.ReplyCode = 550 Then
                     cnt = cnt + 1
                     If (cnt < 3) Then
@@ -577,6 +578,7 @@ Public Module ProjectModuleMain
 
                     End If
                 Else
+                    MessageBox.Show(ftpex.Message & ":" & ftpex.ReplyCode, "Transfer Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Function
                 End If
             Catch ex As Exception
