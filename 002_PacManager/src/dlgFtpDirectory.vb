@@ -49,7 +49,7 @@ Public Class dlgFtpDirectory
         End If
         ' IsMatch finds the pattern anywhere in a name, so anchor it with ^ and $ to match whole
         ' names.
-        Me.regexp = New System.Text.RegularExpressions.Regex(pattern_arg, System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Compiled)
+        Me.regexp = New System.Text.RegularExpressions.Regex("^(?:" & pattern_arg & ")$", System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Compiled)
     End Sub
 
     Private Sub BuildList()
