@@ -158,6 +158,19 @@ Public Class DataLoggerTests
         fftForm.Close()
     End Sub
 
+    <Fact>
+    Public Sub ZoomOutWithTheWindowAtTheLastSampleWidensItBackwards()
+        Dim ctl As DlvControl = NewViewer()
+        ctl.GPL_PlotFile(WriteLog("a.pdl", "DataLogger File, Version 1.0"))
+        GrSampleStart = 50
+        GrSampleEnd = 99
+        ' A quarter of 100/25 - 1, rounded, is one sample each side; the end's share goes to the start.
+        GetType(DlvControl).GetMethod("ScaleShift", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {5})
+        ctl.TmrUpdateGraph.Enabled = False
+        Assert.Equal(48.0, GrSampleStart)
+        Assert.Equal(99.0, GrSampleEnd)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If Directory.Exists(dir) Then Directory.Delete(dir, True)
     End Sub

@@ -57,6 +57,7 @@ Partial Public Class DlvControl
     Private Sub mAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mAbout.Click
         Dim AboutDialog As frmAbout = New frmAbout()
         AboutDialog.ShowDialog()
+        AboutDialog.Dispose()
     End Sub
 
     Private Sub Main_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -411,7 +412,7 @@ Partial Public Class DlvControl
                     End If
                     GrSampleEnd = GrSampleEnd + IntChg
                     If GrSampleEnd >= DLNumSamples Then
-                        GrSampleStart = GrSampleStart - GrSampleEnd + DLNumSamples + 1
+                        GrSampleStart = GrSampleStart - GrSampleEnd + DLNumSamples - 1
                         GrSampleEnd = DLNumSamples - 1
                     End If
                     ComputeGraph()
@@ -565,7 +566,7 @@ Partial Public Class DlvControl
         ' 
         ' Called by: GPL_PlotFile(), Main_Activated() and mLoad_Click()
         '
-        ' Calls: GetTokenFld(), GetStringFld(), GetNumberFld(), AutoSizeGraph()
+        ' Calls: GetTokenFld(), GetStringFld(), GetNumberFld(), ComputeGraph(), AutoSizeGraph()
         '
         ' Inputs:   
         '       FileName as string   'full path and file name
@@ -591,7 +592,7 @@ Partial Public Class DlvControl
         Dim DataTypeIndex, TempNumDataTypes, TempNumSamples As Integer
         Dim ValueIn As Double
         Dim vbuf As Integer
-        Dim InFile As StreamReader
+        Dim InFile As StreamReader = Nothing
         Dim limit As Integer
 
 
@@ -797,6 +798,7 @@ Partial Public Class DlvControl
             GrSampleEnd = DLNumSamples - 1
 
             ' Use all data in twindow
+            ComputeGraph()
             AutoSizeGraph()
 
             mSaveAs.Enabled = True
@@ -808,6 +810,8 @@ Partial Public Class DlvControl
             ' Inform operator of error
             System.Windows.Forms.MessageBox.Show(ex.Message & " " & Err.Number, "Read File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             sbBusy.Text = ""
+        Finally
+            If InFile IsNot Nothing Then InFile.Close()
         End Try
 DLread2:
         ' Reset the status bar
@@ -1023,6 +1027,7 @@ DLread2:
 
 werror:
         MsgBox(vbCrLf & "Error code: " & Err.Number & vbCrLf & vbCrLf & "      """ & Err.Description & """", MsgBoxStyle.Exclamation, "Disk Write Error")
+        If Not OutFile Is Nothing Then OutFile.Close()
 wexit:
         On Error GoTo 0
 
@@ -1113,8 +1118,9 @@ wexit:
                 For j = GrSampleStart To GrSampleEnd
                     'normal =100 * (data minus min) divided by (max - min)
                     X = 100 * (DLSamples(SampleIndex, j) - DLMin(SampleIndex)) / (DLMax(SampleIndex) - DLMin(SampleIndex))
-                    ' Values outside ±200 are drawn at the midline value 50 instead.
-                    If X > 200 Or X < -200 Then 'data problem
+                    ' Values outside ±200, and the NaN of a flat series, are drawn at the midline
+                    ' value 50 instead.
+                    If X > 200 Or X < -200 Or Double.IsNaN(X) Then 'data problem
                         X = 50
                     End If
                     GrGraph(k, j - GrSampleStart) = X
