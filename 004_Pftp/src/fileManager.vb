@@ -124,9 +124,9 @@ Public Class fileManager
         Do
             Try
                 If UsePassiveFtp Then
-                    ftp.ConnectMode = FTPConnectMode.ACTIVE
-                Else
                     ftp.ConnectMode = FTPConnectMode.PASV
+                Else
+                    ftp.ConnectMode = FTPConnectMode.ACTIVE
                 End If
                 ftp.Login(LastUserName, LastPassword)
                 Dim completePath As String = RootBase & FilePath

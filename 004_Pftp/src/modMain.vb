@@ -46,7 +46,7 @@ Module modMain
                 ' session state the client already has.
                 Try
                     ftp.Login(LastUserName, LastPassword)
-                    ftp.ConnectMode = EnterpriseDT.Net.Ftp.FTPConnectMode.ACTIVE
+                    ftp.ConnectMode = IIf(UsePassiveFtp, EnterpriseDT.Net.Ftp.FTPConnectMode.PASV, EnterpriseDT.Net.Ftp.FTPConnectMode.ACTIVE)
                     ftp.TransferType = EnterpriseDT.Net.Ftp.FTPTransferType.ASCII
                 Catch ex As Exception
                 End Try
@@ -59,10 +59,11 @@ Module modMain
                     If SubDirectory.Length Then
                         Console.WriteLine(SubDirectory)
                         Dim es() As String = dirEntryToArray(SubDirectory)
-                        ' The name is only the last space-separated field of the line.
+                        ' The name is every field from the ninth on, or the last field of a shorter line.
                         Dim entryName As String = es(es.Length - 1)
+                        If es.Length > 9 Then entryName = String.Join(" ", es, 8, es.Length - 8)
                         If entryName <> "." AndAlso entryName <> ".." _
-                            AndAlso es.Length Then
+                            AndAlso es.Length AndAlso es(0) <> "total" Then
                             Result = New pDirEntry
                             permissions = es(0)
                             Console.WriteLine(permissions)
@@ -79,11 +80,13 @@ Module modMain
                     End If
                 Next SubDirectory
             Catch ex As EnterpriseDT.Net.Ftp.FTPException
-                ' Server errors show their reply code, and other errors are dropped. Either way
+                ' Server errors show their reply code, and other errors show their message. Either way
                 ' the entries gathered so far are returned.
                 MessageBox.Show(ex.Message & ":" & CStr(ex.ReplyCode), "Error", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", _
+                    MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             Return DirectoryList
         End Function
