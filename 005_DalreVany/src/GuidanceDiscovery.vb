@@ -40,6 +40,7 @@ Partial Public Class GuidanceDiscovery
 
             MessageBox.Show(Me, str, "Controller Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
+        SelNode.Dispose()
     End Sub
 
 
@@ -47,6 +48,7 @@ Partial Public Class GuidanceDiscovery
         Dim frm As New DalreVan.dlgSelectNode()
         frm.GplSetDlgMode = DalreVan.dlgSelectNode.GplDlgMode.ChangeIPSelect
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub GuidanceDiscovery_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
