@@ -449,10 +449,11 @@ EndSub1:
                     End If
                 Case Resource.PFileMemory
                     sPath = MemProjectPath & sourceNode.Text & "/"
-                ' For an unknown type a message is shown but the path stays empty and the copy
-                ' continues.
+                ' For an unknown type, such as a component node, a message is shown and nothing
+                ' is copied.
                 Case Else
                     MessageBox.Show(Me, "Destination path not located for " & resourceType.ToString)
+                    Exit Try
             End Select
             Select Case desinationType
                 Case Resource.RemoteFlash
@@ -466,7 +467,7 @@ EndSub1:
                 Case Resource.RemoteMemory
                     dPath = MemProjectPath & pName & "/"
                 Case Else
-                    MessageBox.Show(Me, "Destination path not located for " & resourceType.ToString)
+                    MessageBox.Show(Me, "Destination path not located for " & desinationType.ToString)
             End Select
             Dim projectArray() As String = Nothing
             GetProjectList(desinationType, DestinationNode, PathIndex, projectArray)
