@@ -37,6 +37,7 @@ Partial Public Class PreciseProject
                 pSource = MemProjectPath & sourceNode.Text & "/"
             Case Else
                 MessageBox.Show(Me, "Source path not located for " & resFrom.ToString)
+                GoTo Done
         End Select
         '   new destination project path
         pDestination = DiskPcPath & projName & "\"
@@ -160,7 +161,7 @@ Done:
             Case Resource.RemoteMemory, Resource.PFileMemory, Resource.CFileMemory
                 pDestination = MemProjectPath & projName & "/"
             Case Else
-                MessageBox.Show(Me, "Destination path not located for " & resFrom.ToString)
+                MessageBox.Show(Me, "Destination path not located for " & resTo.ToString)
         End Select
 
         projectFiles = Nothing
@@ -288,8 +289,8 @@ Done:
                     End Try
                 Next
             End If
-            dlgStt.Hide()
         End If
+        dlgStt.Hide()
     End Sub
 
     ''' <summary>
@@ -300,6 +301,7 @@ Done:
         Dim resFrom As Resource = CType(sourceNode.Tag, Resource)
         Dim resTo As Resource = Resource.RemoteMemory
         Dim overWriteKey As Boolean = False
+        Dim copyFailed As Boolean = False
         Dim pSource As String '   source project path
         Dim pDestination As String '   destination project path
 
@@ -334,13 +336,17 @@ Done:
             Case Resource.RemoteFlash, Resource.PFileFlash
                 pDestination = FldProjectPath() & name & "/"
             Case Resource.PClocal, Resource.PFileLocal
-                ' A local copy goes under the same PC project root as the source, because the
-                ' index comes from sourceNode's path and not DestinationNode's.
-                pDestination = PCProjectPath(GetPcProjectPathIndex(sourceNode.FullPath)) & name & "\"
+                ' A local project is copied under its own PC project root. A flash or memory
+                ' project has no PC root in its path, so it goes under the PC folder in use.
+                If resFrom = Resource.PFileLocal Then
+                    pDestination = PCProjectPath(GetPcProjectPathIndex(sourceNode.FullPath)) & name & "\"
+                Else
+                    pDestination = PCProjectPath(PcProjectHistoryIndex) & name & "\"
+                End If
             Case Resource.RemoteMemory, Resource.PFileMemory
                 pDestination = MemProjectPath & name & "/"
             Case Else
-                MessageBox.Show(Me, "Destination path not located for " & resFrom.ToString)
+                MessageBox.Show(Me, "Destination path not located for " & resTo.ToString)
                 GoTo Done
         End Select
 
@@ -400,6 +406,7 @@ Done:
                     CopyFile(pFilePath, resFrom, pSource, pFilePath, resSubTo, pDestination)
                 Catch ex As Exception
                     MessageBox.Show(Me, ex.Message, "Copy Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    copyFailed = True
                 End Try
             Next
             Dim pFiles(0) As String
@@ -417,9 +424,12 @@ Done:
                 PutFile(resSubTo, pDestination, ProjectName & ProjectExtension, strProject, False)
             Catch ex As Exception
                 MessageBox.Show(Me, ex.Message, "File Write Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                copyFailed = True
             End Try
 
-            copyProjectAs = 0
+            If copyFailed = False Then
+                copyProjectAs = 0
+            End If
         End If
 
 Done:
@@ -524,6 +534,8 @@ Done:
                     Select Case resType
                         Case Resource.CFileFlash
                             resType = CType(tvProjects.SelectedNode.Parent.Tag, Resource)
+                            selectedInProjects = tvProjects.SelectedNode.Parent.Text
+                            projName = selectedInProjects
                         Case Resource.CFileLocal
                             resType = CType(tvProjects.SelectedNode.Parent.Tag, Resource)
                     End Select
@@ -651,8 +663,7 @@ Done:
                 Next
                 ' This runs after every listed file is removed, including entries that were
                 ' skipped because they were Nothing.
-                RemoveFolder(resTo, pPath)
-                Return True
+                Return RemoveFolder(resTo, pPath)
 
         End Select
     End Function
