@@ -177,4 +177,19 @@ Public Class PprojectTests
         Assert.Equal(DragDropEffects.None, DropEffect(main, pc1))    ' not onto a folder
     End Sub
 
+    <Fact>
+    Public Sub PutFile_ToAMissingFlashFolderThrowsInsteadOfReturningAsWritten()
+        Dim ftp As EnterpriseDT.Net.Ftp.FTPClient = FtpTestServer.Start(String.Format("-m pyftpdlib -i 127.0.0.1 -p {{port}} -w -d ""{0}"" -u {1} -P {2}",
+            Path.Combine(root, "ftp"), userName, userPassword), server)
+        pp.GPLActivate(New String() {pc}, New String(4) {}, "127.0.0.1", New TcpGplEdit.Communications, ftp, True, True, "")
+        ' Every attempt gets 550; after the third the upload gives up, without asking (a guard answers any box).
+        Dim t As Timer = DialogAnswer.AnswerDialogs(DialogResult.No)
+        Try
+            Assert.Throws(Of EnterpriseDT.Net.Ftp.FTPException)(Sub() PutFile(Resource.RemoteFlash, "/flash/missing/", "Main.gpl", "Module GPL", False))
+        Finally
+            t.Stop()
+        End Try
+        Assert.False(File.Exists(Path.Combine(root, "ftp", "flash", "missing", "Main.gpl")))
+    End Sub
+
 End Class

@@ -221,6 +221,7 @@ Module ProjectModuleMain
         ' GetComponentList also replaces the shared ProjectDefinition with the decoded file. The
         ' name, start and libraries encoded below are therefore the ones just read.
         currProject = GetComponentList(mode, ProjectPath)
+        If currProject Is Nothing Then Return False
 
         ' Duplicate names are rejected ignoring case.
         For Each comp As String In currProject
@@ -313,6 +314,7 @@ Module ProjectModuleMain
         ReDim currProject(0)
 
         currProject = GetComponentList(ProjectMode, Fpath)
+        If currProject Is Nothing Then Return False
 
         For comp = 0 To currProject.Length - 1
             If Not currProject Is Nothing Then
@@ -418,6 +420,7 @@ TryAgain:
                         End Try
                         GoTo TryAgain
                     End If
+                    Throw (ft)
                 Catch ex As Exception
                     Dim iRefresh As Boolean = False
                     ' The download restarts only if the timeout check recognises the error and the
@@ -440,7 +443,7 @@ TryAgain:
 
                 ' Remove the existing file.
 EatDelErr:
-                If DestFileName.ToLower <> Topath.ToLower & fName.ToLower Then
+                If (Topath & DestFileName).ToLower <> fName.ToLower Then
                     Try
                         ' File.Copy does not overwrite an existing file, so the destination is
                         ' deleted first. A failed delete is ignored and shows up as a copy error
@@ -1087,7 +1090,7 @@ TryAgain:
         If Er.Number = 5 Then ' procedure call or argument error is the error we get with a timeout.
             isConnected = False
             Dim info As String = "You connection to the controller has timmed out." & vbCrLf
-            info = "Would you like to re-connect to the controller?"
+            info &= "Would you like to re-connect to the controller?"
             If MessageBox.Show(info, "Connection Timeout", _
                         MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 connect(ipAddress)
@@ -1159,8 +1162,11 @@ TryAgain:
                     ' d, so Proj1 is stored as "dir". Every other entry becomes "rwfile".
                     reportFields = dirEntryToArray(rep)
                     Dim fileString As String = reportFields(reportFields.Length - 1)
+                    If reportFields.Length > 9 Then fileString = String.Join(" ", reportFields, 8, reportFields.Length - 8)
                     If fileString = "." Then
                         ' This was the current directory. discard it.
+                    ElseIf reportFields(0) = "total" Then
+                        ' This was the summary line of a Unix listing. discard it.
                     ElseIf fileString = ".." Then
                         ' This was the parent directory. discard it.
                     ElseIf reportFields.Length = 0 Then
@@ -1284,6 +1290,7 @@ DoOperation:
                 End Try
                 GoTo DoOperation
             End If
+            Throw (ex)
 
 
         Catch ex As Exception
@@ -1316,7 +1323,7 @@ DoOperation:
                     Return True
                 Case Resource.RemoteMemory, Resource.CFileMemory, Resource.PFileMemory
                     FtpRemoveFile(fileName, False)
-                    Return False
+                    Return True
             End Select
 
         Catch ex As Exception
@@ -1365,7 +1372,7 @@ DoOperation:
             Select Case origin
                 Case Resource.PClocal, Resource.PFileLocal
                     PcRemoveFolder(folderName, False)
-                    Return True
+                    Return Not Directory.Exists(folderName)
                 Case Resource.RemoteFlash, Resource.PFileFlash
                     FtpRemoveFolder(folderName, False)
                     Return True
@@ -1535,9 +1542,9 @@ RetryBackup:
                 ' RetryBackup sits inside the backup branch, so a backup retry does not upload again.
                 Dim pFolder As String = ""
                 Dim localFile As String = ""
-                ' localFile is the last segment of FilePath and pFolder is the segment before it.
-                localFile = GetNameFromPath(FilePath, 0)
-                pFolder = GetNameFromPath(FilePath, 1)
+                ' localFile is FileName and pFolder is the last segment of FilePath.
+                localFile = FileName
+                pFolder = GetNameFromPath(FilePath, 0)
 
                 If LogInfo Then
                     GDSCommon.LogFile.WriteLine("Backup: " & FilePath)
@@ -1621,6 +1628,7 @@ RetryBackup:
             End If
 
             iRetry = 0
+            Throw (ex)
 
         Catch ex As Exception
 
@@ -1644,6 +1652,7 @@ RetryBackup:
                     Thread.Sleep(1000)
                     GoTo FileOperation
                 End If
+                Throw (ex)
             End If
 
         End Try
