@@ -142,23 +142,23 @@ Public Class dlgAddProject
     End Sub
 
     ''' <summary>
-    ''' Enter calls the click handler directly, so it closes the dialog even while btnAdd is
-    ''' disabled.
+    ''' Enter calls the click handler directly, but only while btnAdd is
+    ''' enabled.
     ''' </summary>
     Private Sub txtProjectName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtProjectName.KeyDown
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso btnAdd.Enabled Then
             btnAdd_Click(sender, New System.EventArgs)
         End If
     End Sub
 
     ''' <summary>
     ''' Setting Handled stops the typed character from reaching the box. A space adds an underscore
-    ''' at the end of the text, not at the caret.
+    ''' at the caret, replacing any selected text.
     ''' </summary>
     Private Sub txtProjectName_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtProjectName.KeyPress
         If e.KeyChar = " " Then
 
-            txtProjectName.AppendText("_")
+            txtProjectName.SelectedText = "_"
             e.Handled = True
 
 
