@@ -37,15 +37,15 @@ Public Class dlgAddProjectOld
     End Sub
 
     ''' <summary>
-    ''' Enter calls the click handler directly, so it closes the dialog even while Add is disabled.
+    ''' Enter calls the click handler directly, but only once a project name has been typed.
     ''' </summary>
     Private Sub txtProjectName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtProjectName.KeyDown
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso Me.txtProjectName.Text.Length > 0 Then
             btnAdd_Click(sender, New System.EventArgs)
 
         End If
         If e.KeyCode = Keys.Decimal Then
-            e.Handled = True
+            e.SuppressKeyPress = True
 
         End If
     End Sub
