@@ -30,7 +30,7 @@ Public Class dlgPcPathSelect
     End Sub
 
     ''' <summary>
-    ''' With no node selected, the getter reaches End Get and returns 0, the same as the first path.
+    ''' With no node selected, the getter returns -1.
     ''' </summary>
     Public Property GplSelectedIndex() As Integer
         Get
@@ -42,6 +42,7 @@ Public Class dlgPcPathSelect
             Catch ex As Exception
                 Return -1
             End Try
+            Return -1
         End Get
         Set(ByVal Value As Integer)
             ' A negative value clears the selection. An out-of-range index throws, which is
