@@ -201,8 +201,8 @@ Public Class dlgProperties
                     reCount += 1
                 End If
             Next
-            ReDim pObject.ProjectReference(0 To temp.Length - 1)
-            For ii As Integer = 0 To temp.Length - 1
+            ReDim pObject.ProjectReference(0 To reCount - 1)
+            For ii As Integer = 0 To reCount - 1
                 pObject.ProjectReference(ii) = temp(ii)
             Next
             updateTreeList()
