@@ -17,10 +17,17 @@ Public Class ObjectBrowser
         'display master help file.
         Dim MyHelpFile As String = "root\welcome.htm"
         Dim oprNav As HelpNavigator = HelpNavigator.Topic
-        Dim myForm As New Form
+        Dim myForm As Form = HelpOwner()
         Help.ShowHelp(myForm, GDSHelpFile, oprNav, MyHelpFile)
 
     End Sub
+
+    Private helpOwnerForm As Form
+
+    Private Function HelpOwner() As Form
+        If helpOwnerForm Is Nothing OrElse helpOwnerForm.IsDisposed Then helpOwnerForm = New Form
+        Return helpOwnerForm
+    End Function
 
     Public Sub GPLShowObject(ByVal ObjectName As String, ByVal PropertyName As String)
         Dim n As TreeNode
@@ -173,7 +180,7 @@ Public Class ObjectBrowser
 
 
         Dim oprNav As HelpNavigator = HelpNavigator.Topic
-        Dim myForm As New Form
+        Dim myForm As Form = HelpOwner()
         Help.ShowHelp(myForm, GDSHelpFile, oprNav, MyHelpFile)
 
         If notFound Then MessageBox.Show("Direct help for this item does not exist.  However, you may search through the help system for similar matches.", "No Help Found", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -218,6 +225,7 @@ Public Class ObjectBrowser
             Me.lblDescription.Text = ""
             Me.lblMember.Text = ""
             Me.lblDisplay.Text = ""
+            Me.lblLinkHelp.Tag = Nothing
         End If
     End Sub
 
