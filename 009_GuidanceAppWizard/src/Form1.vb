@@ -264,10 +264,12 @@ Partial Public Class Form1
                 btnInstall.Text = "Cancel Install"
                 GPLInstallApplication()
                 btnInstall.Text = "Install Application"
+                btnInstall.Enabled = True
             End If
         Else
             isInstallCancel = True
             btnInstall.Text = "Install Application"
+            btnInstall.Enabled = False
         End If
     End Sub
 
@@ -367,12 +369,12 @@ Partial Public Class Form1
 
         If WebProcess.isValid = False Then
             strMsg = "Installation script not valid."
-            MessageBox.Show(Me, "Invalid Operation", strMsg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, strMsg, "Invalid Operation", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
         If isConnected = False Then
             strMsg = "Not connected to Guidnace Controller"
-            MessageBox.Show(Me, "No Connection", strMsg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, strMsg, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
 
@@ -382,7 +384,12 @@ Partial Public Class Form1
         ' The script itself is copied to the controller as \flash\GWinstall.gwa before any other
         ' file. The next install run downloads this copy to find and remove the application it
         ' installed.
-        FtpPutDirect((WebProcess.PcFolder + WebProcess.InstallFile), "\flash\GWinstall.gwa")
+        rtn = FtpPutDirect((WebProcess.PcFolder + WebProcess.InstallFile), "\flash\GWinstall.gwa")
+        If rtn < 0 Then
+            LogOperation(" - Operation Failed", True, False)
+            rtn = -1
+            GoTo end_of_install
+        End If
 
         LogOperation(" - Success", True, False)
 
@@ -462,12 +469,12 @@ end_of_install:
 
         If WebProcess.isValid = False Then
             strMsg = "Installation script not valid."
-            MessageBox.Show(Me, "Invalid Operation", strMsg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, strMsg, "Invalid Operation", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
         If isConnected = False Then
             strMsg = "Not connected to Guidnace Controller"
-            MessageBox.Show(Me, "No Connection", strMsg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, strMsg, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
 
@@ -730,13 +737,18 @@ end_of_proc:
     Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' the application file may be passed as a command line argument
         If ReadCommand = True Then
+            ReadCommand = False
             If Environment.GetCommandLineArgs.Length > 1 Then
                 Dim args() As String = Environment.GetCommandLineArgs
                 txtFileInfo.Text = args(1)
 
                 ' setup process command records to be ready to upload files.
-                gProcess = GPLBuildProcess(txtFileInfo.Text)
-                lblInformation.Text = gProcess.Description
+                Try
+                    gProcess = GPLBuildProcess(txtFileInfo.Text)
+                    lblInformation.Text = gProcess.Description
+                Catch ex As Exception
+                    MessageBox.Show(Me, ex.Message, "Open Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End Try
 
             Else
                 txtFileInfo.Text = ""

@@ -23,7 +23,7 @@ Partial Public Class Form1
 
         If isConnected = False Then
             msg = "Not connected to Guidnace Controller"
-            MessageBox.Show(Me, "No Connection", msg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, msg, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             returnVal = -1
             GoTo cleanup
         ElseIf isInstallCancel = True Then
@@ -123,7 +123,7 @@ cleanup:
 
         If isConnected = False Then
             msg = "Not connected to Guidnace Controller"
-            MessageBox.Show(Me, "No Connection", msg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, msg, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             returnVal = -1
             GoTo cleanup
         ElseIf isInstallCancel = True Then

@@ -253,7 +253,7 @@ Partial Public Class Form1
 
         If (ProjectModuleMain.isConnected = False) Then
             Dim endMessage As String = "Not connected to Guidnace Controller"
-            System.Windows.Forms.MessageBox.Show(Me, "No Connection", endMessage, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(Me, endMessage, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
 
@@ -296,7 +296,7 @@ Partial Public Class Form1
 
         If (ProjectModuleMain.isConnected = False) Then
             Dim endMessage As String = "Not connected to Guidnace Controller"
-            System.Windows.Forms.MessageBox.Show(Me, "No Connection", endMessage, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(Me, endMessage, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
 
@@ -335,7 +335,7 @@ Partial Public Class Form1
 
         If (ProjectModuleMain.isConnected = False) Then
             Dim endMessage As String = "Not connected to Guidnace Controller"
-            System.Windows.Forms.MessageBox.Show(Me, "No Connection", endMessage, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(Me, endMessage, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
         ' Fewer than three fields throws here, outside any Try. A folder name containing either
@@ -467,7 +467,7 @@ Partial Public Class Form1
 
         If (ProjectModuleMain.isConnected = False) Then
             Dim endMessage As String = "Not connected to Guidance Controller"
-            System.Windows.Forms.MessageBox.Show(Me, "No Connection", endMessage, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(Me, endMessage, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
 
@@ -547,7 +547,7 @@ Partial Public Class Form1
 
         If (ProjectModuleMain.isConnected = False) Then
             Dim endMessage As String = "Not connected to Guidnace Controller"
-            System.Windows.Forms.MessageBox.Show(Me, "No Connection", endMessage, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(Me, endMessage, "No Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return -1
         End If
         'get projects

@@ -769,14 +769,15 @@ Module ProjectModuleMain
     End Function
 
     ''' <summary>
-    ''' This overload shows no status and returns nothing. A 550 reply ends the call silently; other
-    ''' FTP errors ask whether to retry.
+    ''' This overload shows no status. It returns 0 once the file is written, and -1 when a 550
+    ''' reply ends the call or a retry is declined; other FTP errors ask whether to retry.
     ''' </summary>
-    Public Sub FtpPutDirect(ByVal SrcName As String, ByVal DestName As String)
+    Public Function FtpPutDirect(ByVal SrcName As String, ByVal DestName As String) As Integer
         Dim retries As Integer = 0
         Do
             Try
                 ftp.Put(SrcName, DestName)
+                Return 0
             Catch ftpEx As FTPException
                 If ftpEx.ReplyCode = 550 Then
                     retries += 1
@@ -806,7 +807,8 @@ Module ProjectModuleMain
             End Try
             Exit Do
         Loop
-    End Sub
+        Return -1
+    End Function
 
     ''' <summary>
     ''' Retry loops; Abort and Ignore both end the call. Declining the prompt deletes nothing.
