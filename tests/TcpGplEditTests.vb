@@ -79,4 +79,18 @@ Public Class TcpGplEditTests
         Assert.Throws(Of Exception)(Function() comm.DecodeMessage("<DATA>x</DATA> no status"))
     End Sub
 
+    <Fact>
+    Public Sub ControllerClosingWhileAReplyIsAwaitedEndsTheCommandAsACommunicationError()
+        ' The controller drops the connection instead of answering.
+        Using fake As New FakeController(Function(line) As String
+                                             Throw New InvalidOperationException("controller gone")
+                                         End Function)
+            Dim comm As Communications = Connected(fake)
+            Dim cmd As Task(Of Communications.MessageObj) = Task.Run(Function() comm.SendCmd("Show Thread"))
+            Assert.True(cmd.Wait(5000), "the command still waits for a reply")
+            Assert.False(cmd.Result.objValid)
+            Assert.Equal(-999, cmd.Result.objStatusCode)
+        End Using
+    End Sub
+
 End Class

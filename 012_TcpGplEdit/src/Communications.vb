@@ -165,9 +165,9 @@ Public Class Communications
             Get
                 Select Case messageType
                     Case ExceptionType.CommunicationTimeout
-                        Return CInt("Communication Timeout")
+                        Return ExceptionType.CommunicationTimeout
                     Case ExceptionType.MessageFormatError
-                        Return CInt("Message Format Error")
+                        Return ExceptionType.MessageFormatError
                     Case Else
                         Return messageType
                 End Select
@@ -283,6 +283,7 @@ Public Class Communications
     Public Function Connect(ByVal IpAddress As String, ByVal Port As Integer) As Boolean
         ' Connect to GPL Server
 
+        If Me.GplEvents IsNot Nothing Then Me.GplEvents.StopClientThread()
         Me.GplEvents = Nothing
         Try
             'reset gpl service connection status
@@ -335,6 +336,10 @@ Public Class Communications
 
         Catch ex As Exception
 
+            If Me.comClient IsNot Nothing AndAlso Not Me.comClient.Connected Then
+                Me.comClient.Close()
+                Me.comClient = Nothing
+            End If
             Me.LastIPAddress = ""
             Me.LastPort = 0
             Throw ex
@@ -546,7 +551,9 @@ Public Class Communications
             ' Lines before the one holding "<data>" are discarded, and Mid then drops any text
             ' ahead of the tag on that line. This lets a reply still be found after stray output.
             Do
-                buff = Me.RdStrm.ReadLine & vbCrLf
+                Dim sLine As String = Me.RdStrm.ReadLine
+                If sLine Is Nothing Then Throw New System.IO.IOException("Connection closed")
+                buff = sLine & vbCrLf
                 Idx = InStr(buff.ToLower, "<data>")
             Loop Until Idx
             buff = Mid(buff, Idx)
@@ -556,7 +563,9 @@ Public Class Communications
             ' line even when "</status>" is already on it. ReadLine blocks until that line
             ' arrives.
             Do
-                buff = buff & Me.RdStrm.ReadLine & vbCrLf
+                Dim sLine As String = Me.RdStrm.ReadLine
+                If sLine Is Nothing Then Throw New System.IO.IOException("Connection closed")
+                buff = buff & sLine & vbCrLf
             Loop Until InStr(buff.ToLower, "</status>")
 
             ReadMessageObject.objRawMessage = buff
@@ -688,7 +697,7 @@ Public Class Communications
                         DataIDObj.objDataValue = keyAndValue(1).Trim(" ", Chr(13), Chr(10))
                     End If
 
-                    If IsNumeric(DataIDObj.objDataValue) Then DataIDObj.objIsString = False
+                    DataIDObj.objIsString = Not IsNumeric(DataIDObj.objDataValue)
 
                     DataIDObj.objIsValid = True
                 Else
@@ -923,7 +932,7 @@ Public Class Communications
 
         ' With a thread name the fields are read by position in TMess order. Without one the reply
         ' is read as name/state pairs.
-        If ThreadName.Length > 0 And sData.Length >= 8 Then
+        If ThreadName.Length > 0 And sData.Length >= 9 Then
 
             ThreadStatusObj.objThreadName = sData(TMess.ThreadName)
 
@@ -992,9 +1001,9 @@ Public Class Communications
         ReDim ThreadStatusObj(sData.Length - 1)
 
         For iCnt = 0 To sData.Length - 1
-            ' Any empty line makes the whole result Nothing. An empty reply trims to one empty
-            ' line, so it also returns Nothing.
-            If sData(iCnt).Length = 0 Then
+            ' Any empty line, or one with fewer than nine fields, makes the whole result Nothing.
+            ' An empty reply trims to one empty line, so it also returns Nothing.
+            If sData(iCnt).Split("|").Length < 9 Then
                 ThreadStatusObj = Nothing
                 Exit For
             End If
