@@ -26,6 +26,7 @@ Public Class EventClientClass
     Private NullTime As New System.DateTime(0)
     Private eventListTime As DateTime = NullTime
     Private eventList As ArrayList = Nothing
+    Private eventListLock As New Object
 
 
     Private Const l_angle As Byte = &H3C, r_angle As Byte = &H3E, slash As Byte = &H2F, _
@@ -61,15 +62,17 @@ Public Class EventClientClass
     End Property
     Sub ClearOutput() ' clear output on next pass through this object
         Dim n As Integer
-        If eventList Is Nothing Then Exit Sub
-        For n = 0 To eventList.Count - 1
-            If CType(eventList(n), GPLEventObj).EventCode = GPLEventObj.GPLEvents.EventOutput Then
-                ' QueueEvent keeps at most one output entry, so stopping at the first match is
-                ' enough. Removing it drops text not yet delivered.
-                eventList.RemoveAt(n)
-                Exit Sub
-            End If
-        Next
+        SyncLock eventListLock
+            If eventList Is Nothing Then Exit Sub
+            For n = 0 To eventList.Count - 1
+                If CType(eventList(n), GPLEventObj).EventCode = GPLEventObj.GPLEvents.EventOutput Then
+                    ' QueueEvent keeps at most one output entry, so stopping at the first match is
+                    ' enough. Removing it drops text not yet delivered.
+                    eventList.RemoveAt(n)
+                    Exit Sub
+                End If
+            Next
+        End SyncLock
     End Sub
     Private Function ConnectEvents(ByVal IpAddress As String, ByVal Port As Integer) As Boolean
         Try
@@ -109,50 +112,54 @@ Public Class EventClientClass
     End Sub
     Private Sub RaiseMainEvent(ByVal e As ArrayList)
         If eventForm Is Nothing Then Exit Sub
-        ' Invoke blocks this thread until the handler returns on the UI thread.
-        eventForm.Invoke(New RaiseMainEventDelegate(AddressOf DoRaiseMainEvent), New Object() {e})
+        ' BeginInvoke queues the handler on the UI thread and returns without waiting for it.
+        eventForm.BeginInvoke(New RaiseMainEventDelegate(AddressOf DoRaiseMainEvent), New Object() {e})
     End Sub
     Private Sub QueueEvent(ByVal nMess As GPLEventObj)
         Dim n As Integer
-        If eventList Is Nothing Then
-            eventList = New ArrayList
-        Else
-            Dim evCode As GPLEventObj.GPLEvents = nMess.EventCode
-            ' Only the newest event of each code stays queued, so the list never holds two entries
-            ' with the same code.
-            For n = eventList.Count - 1 To 0 Step -1
-                Dim ev As GPLEventObj = CType(eventList(n), GPLEventObj)
-                If evCode = ev.EventCode Then
-                    If evCode = GPLEventObj.GPLEvents.EventOutput Then
-                        ' Earlier text goes first so merged output keeps its order.
-                        nMess.EventData = ev.EventData + nMess.EventData
+        SyncLock eventListLock
+            If eventList Is Nothing Then
+                eventList = New ArrayList
+            Else
+                Dim evCode As GPLEventObj.GPLEvents = nMess.EventCode
+                ' Only the newest event of each code stays queued, so the list never holds two entries
+                ' with the same code.
+                For n = eventList.Count - 1 To 0 Step -1
+                    Dim ev As GPLEventObj = CType(eventList(n), GPLEventObj)
+                    If evCode = ev.EventCode Then
+                        If evCode = GPLEventObj.GPLEvents.EventOutput Then
+                            ' Earlier text goes first so merged output keeps its order.
+                            nMess.EventData = ev.EventData + nMess.EventData
+                        End If
+                        eventList.RemoveAt(n)
+                        Exit For
                     End If
-                    eventList.RemoveAt(n)
-                    Exit For
-                End If
-            Next
-        End If
-        eventList.Add(nMess)
-        ' The first event after a quiet spell goes out at once and opens a 100 ms window. Later
-        ' events wait in eventList until PollEvent flushes it or it grows past 1000 entries.
-        If eventListTime = NullTime OrElse eventList.Count > 1000 Then
-            RaiseMainEvent(eventList)
-            eventList = Nothing
-            eventListTime = DateTime.Now.AddMilliseconds(100)
-        End If
+                Next
+            End If
+            eventList.Add(nMess)
+            ' The first event after a quiet spell goes out at once and opens a 100 ms window. Later
+            ' events wait in eventList until PollEvent flushes it or it grows past 1000 entries.
+            If eventListTime = NullTime OrElse eventList.Count > 1000 Then
+                RaiseMainEvent(eventList)
+                eventList = Nothing
+                eventListTime = DateTime.Now.AddMilliseconds(100)
+            End If
+        End SyncLock
     End Sub
     Private Sub PollEvent()
-        If eventListTime <> NullTime Then
-            If DateTime.Now > eventListTime Then
-                eventListTime = NullTime
-                If Not eventList Is Nothing Then
-                    RaiseMainEvent(eventList)
-                    ' The handed-off list now belongs to the handler, and the next event starts a
-                    ' new one.
-                    eventList = Nothing
+        SyncLock eventListLock
+            If eventListTime <> NullTime Then
+                If DateTime.Now > eventListTime Then
+                    eventListTime = NullTime
+                    If Not eventList Is Nothing Then
+                        RaiseMainEvent(eventList)
+                        ' The handed-off list now belongs to the handler, and the next event starts a
+                        ' new one.
+                        eventList = Nothing
+                    End If
                 End If
             End If
-        End If
+        End SyncLock
     End Sub
     ''' <summary>
     ''' Finds the next complete &lt;E&gt;...&lt;/E&gt; message at or after sindex. stt is 0 when one
@@ -238,8 +245,10 @@ Public Class EventClientClass
             While ConnectEvents(ipAddress, 1403)
                 ' Drop partial data left from a previous connection.
                 Array.Resize(memBuff, 0)
-                eventList = Nothing
-                eventListTime = NullTime
+                SyncLock eventListLock
+                    eventList = Nothing
+                    eventListTime = NullTime
+                End SyncLock
                 Do
                     Dim rcv As Integer
                     Try
@@ -259,6 +268,8 @@ Public Class EventClientClass
                     PollEvent()
                     If rcv >= 0 Then
                         If rcv = 0 Then
+                            DisConnect()
+                            isEvents = False
                             Exit Do
                         End If 'connection closed
                         Dim msize As Integer = memBuff.Length
