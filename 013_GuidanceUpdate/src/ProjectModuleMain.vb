@@ -152,8 +152,8 @@ Module ProjectModuleMain
     Public Function GetPathFromName(ByVal PathOrFile As String) As String
         Dim result As String = ""
         Dim sep(1) As Char
-        PathOrFile.TrimEnd("\"c)
-        PathOrFile.TrimEnd("/"c)
+        PathOrFile = PathOrFile.TrimEnd("\"c)
+        PathOrFile = PathOrFile.TrimEnd("/"c)
         sep(0) = "\"c
         sep(1) = "/"c
         Dim parts() As String = PathOrFile.Split(sep)
@@ -267,7 +267,7 @@ Module ProjectModuleMain
             If entries Is Nothing Then
                 Return Nothing
             End If
-            Dim projects(0) As String
+            Dim projects(-1) As String
             Dim count As Integer = 0
             If entries.Count > 0 Then
                 For Each entry As pDirEntry In entries
@@ -325,9 +325,9 @@ Module ProjectModuleMain
     End Sub
 
     ''' <summary>
-    ''' Login errors are ignored and the listing is still tried. Any error while listing ends the
-    ''' loop and returns the entries gathered so far, so this never returns Nothing. An empty list
-    ''' can mean an empty folder or a failure.
+    ''' Login errors are ignored and the listing is still tried. A 550 reply (no such folder) ends
+    ''' the listing silently and any other error is shown; either way the entries gathered so far
+    ''' are returned, so this never returns Nothing.
     ''' </summary>
     Public Function GetFTPDirectories(ByVal Path As String) As ArrayList
         Dim entries As New ArrayList
@@ -343,10 +343,11 @@ Module ProjectModuleMain
                 If line.Length <> 0 Then
                     Console.WriteLine(line)
                     Dim fields() As String = dirEntryToArray(line)
-                    ' The name is the last space-separated field, so a name containing spaces
-                    ' gives only its last word.
+                    ' The name is every field from the ninth on, or the last field of a shorter
+                    ' line. The "total" summary line of a Unix listing is skipped.
                     Dim name As String = fields(fields.Length - 1)
-                    If name <> "." AndAlso name <> ".." AndAlso fields.Length <> 0 Then
+                    If fields.Length > 9 Then name = String.Join(" ", fields, 8, fields.Length - 8)
+                    If name <> "." AndAlso name <> ".." AndAlso fields.Length <> 0 AndAlso fields(0) <> "total" Then
                         Dim entry As New pDirEntry
                         Dim attributes As String = fields(0)
                         Console.WriteLine(attributes)
@@ -362,7 +363,9 @@ Module ProjectModuleMain
                     End If
                 End If
             Next
+        Catch ftpEx As FTPException When ftpEx.ReplyCode = 550
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Directory Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return entries
     End Function
@@ -423,9 +426,8 @@ Module ProjectModuleMain
                     End If
                     Throw ftpEx
                 End If
-                ' Any other FTP reply leaves the loop and returns the empty string, with no
-                ' message.
-                Exit Do
+                ' Any other FTP reply is rethrown to the caller.
+                Throw ftpEx
             Catch ex As Exception
                 Dim retry As Boolean = False
                 CheckForTimeout(Err, retry)
@@ -455,7 +457,7 @@ Module ProjectModuleMain
                     ok = True
                 Case Resource.RemoteMemory, Resource.PFileMemory, Resource.CFileMemory
                     FtpRemoveFile(fileName, False)
-                    ok = False
+                    ok = True
             End Select
         Catch ex As Exception
             ok = False
