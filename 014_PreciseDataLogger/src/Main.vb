@@ -33,6 +33,7 @@ Partial Public Class Main
         Dim frmA As frmAbout
         frmA = New frmAbout
         frmA.ShowDialog()
+        frmA.Dispose()
     End Sub
 
     Private Sub Main_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
