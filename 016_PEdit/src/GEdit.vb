@@ -169,6 +169,7 @@ Public Class GEdit
         ' Lookup is by name against the list built by setModules, so setModules must have run
         ' first.
         Dim mod1 As CursorIndex = Me.GetCursorInfo(curModule, ModuleList)
+        If mod1 Is Nothing Then Exit Sub
         Dim tokenStream As ActiproSoftware.SyntaxEditor.TokenStream = Me.SyntaxEditor1.Document.GetTokenStream(Me.SyntaxEditor1.Document.Tokens.IndexOf(Me.SyntaxEditor1.SelectedView.Selection.FirstOffset))
         ' locate tokens for module
         tokenStream.Position = mod1.StreamIndex
@@ -195,8 +196,8 @@ Public Class GEdit
                         If oTkn.Text.ToLower = "public" Or oTkn.Text.ToLower = "private" Then
                             publicDecl = oTkn.StartOffset
                         End If
-                    ' The next module's keyword, or the end of this one, ends the method scan.
-                    Case "ModuleReservedWordToken", "EndModuleReserveWordToken"
+                    ' The next module's or class's keyword, or the end of this one, ends the method scan.
+                    Case "ModuleReservedWordToken", "EndModuleReserveWordToken", "ClassReservedWordToken"
                         tokenStream.Position = 0
                     Case "SubReservedWordToken", "FunctionReservedWordToken"
                         '                       
@@ -234,7 +235,7 @@ Public Class GEdit
                                     ' mark as complete but do not advance stream until module end...
                                     '
                                     finished = True
-                                Case "EndModuleReserveWordToken", "ModuleReserveWordToken"
+                                Case "EndModuleReserveWordToken", "ModuleReservedWordToken", "ClassReservedWordToken"
                                     Return
                                 Case "EndOfDocumentToken"
                                     finished = True
