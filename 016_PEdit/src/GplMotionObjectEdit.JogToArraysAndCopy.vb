@@ -156,7 +156,7 @@ Partial Public Class GplMotionObjectEdit
 
                                 e.Node.Nodes.Clear()
                                 frNode = New TreeNode
-                                If GetIndexOnly(fr.RefFrame) > 0 Then
+                                If fr.RefFrame.IndexOf("(") >= 0 AndAlso GetIndexOnly(fr.RefFrame) >= 0 Then
                                     frNode.Tag = ObjectType.MotionFrameArray
                                 Else
                                     frNode.Tag = ObjectType.MotionFrame
@@ -167,6 +167,8 @@ Partial Public Class GplMotionObjectEdit
                                 newFr = CType(Me.GetReferenceToObject(fr.RefFrame, ObjectType.MotionFrame), MotionFrameDefinition)
                                 If newFr IsNot Nothing Then
                                     If newFr.RefFrame.Length > 0 Then
+                                        'Add an unknown child so frame can expand
+                                        frNode.Nodes.Add("")
                                     End If
                                 End If
                                 e.Node.Nodes.Add(frNode)
@@ -181,7 +183,7 @@ Partial Public Class GplMotionObjectEdit
                 Dim newFr As MotionFrameDefinition
 
                 fr = CType(Me.GetReferenceToObject(e.Node.Text, ObjectType.MotionFrameArray), MotionFrameDefinition)
-                If fr.RefFrame.Length > 0 Then
+                If fr IsNot Nothing AndAlso fr.RefFrame.Length > 0 Then
                     e.Node.Nodes.Clear()
                     frNode = New TreeNode
                     frNode.Text = fr.RefFrame
@@ -549,8 +551,8 @@ Partial Public Class GplMotionObjectEdit
         Dim objt As ObjectType
         Dim tNode As TreeNode
 
-        objt = CType(Me.tvObjects.SelectedNode.Tag, ObjectType)
         tNode = Me.tvObjects.SelectedNode
+        If tNode IsNot Nothing Then objt = CType(tNode.Tag, ObjectType)
         ' The copy type is reset first, so any path that sets nothing ends in the failure message
         ' below.
         Globals.copyType = ObjectType.MotionNone
