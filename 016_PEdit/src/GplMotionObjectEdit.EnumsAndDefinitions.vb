@@ -559,6 +559,7 @@ Partial Public Class GplMotionObjectEdit
                     ' gives elements 0 to 3. Preserve keeps existing values up to the new bound.
                     ReDim Preserve mvValue(newDepth)
                     mvArrayDepth = newDepth
+                    If mvIndex > newDepth Then mvIndex = newDepth
                     ' Fills only the newly added slots with the current default. Growing from 2 to
                     ' 5 fills 3, 4 and 5. When shrinking, the loop does not run.
                     For i As Integer = oldDepth + 1 To mvArrayDepth
