@@ -385,9 +385,9 @@ Partial Public Class GplMotionObjectEdit
             End If
 
             If TmpString.Length > 1 Then
-                ' Splitting on both "=" and "(" means that for "xyz(1,2,3,4,5,6)" element 1 is
-                ' "1,2,3,4,5,6)". Any "(" is already gone from element 1.
-                Dim TmpString2() As String = TmpString(1).Split("="c, "("c)
+                ' Splitting at the first "=" or "(" means that for "xyz(1,2,3,4,5,6)" element 1 is
+                ' "1,2,3,4,5,6)". Any later "=" or "(" stays in element 1.
+                Dim TmpString2() As String = TmpString(1).Split(New Char() {"="c, "("c}, 2)
                 Select Case TmpString2(0).ToLower.Trim
                     Case "xyz"
                         k1 = InStr(TmpString2(1), "(")
