@@ -68,8 +68,11 @@ Partial Public Class GplOutput
                 If (il <= 0) Then Exit For
 
                 ' Update to point past next line feed.
-                il = reOutput.Text.IndexOf(vbLf, il) + 1
+                Dim nextIl As Integer = reOutput.Text.IndexOf(vbLf, il) + 1
+                If (nextIl <= 0) Then Exit For
+                il = nextIl
             Next
+            If (il <= 0) Then Lines = 0
             ' After a completed loop, Lines is extra + 101, which matches the number of lines
             ' cut.
             lineCount = lineCount - Lines
@@ -118,8 +121,9 @@ Partial Public Class GplOutput
             ' Search for :( because some gpl code has ":(" in the message.
             If InStr(items(n), ":(") > 0 Then
                 ' Fields are file, line, then description from the next two fields only. Fewer
-                ' than four fields throws, ending the scan.
+                ' than four fields are skipped.
                 item = items(n).Split(":")
+                If item.Length < 4 Then Continue For
                 Dim col As ListViewItem = New ListViewItem
                 col.Text = item(0)
                 col.SubItems.Add(item(1))
