@@ -314,7 +314,7 @@ Public Class GplRobot
         If GPLCOMM.IsActive Then
             TimerUpdateStatus.Enabled = False
             UpdateStatus()
-            TimerUpdateStatus.Enabled = True
+            TimerUpdateStatus.Enabled = isActive
         End If
     End Sub
 
