@@ -26,6 +26,7 @@ Public Class GplThreading
         If isUpdating Then Return
         isUpdating = True
         Me.lvThreads.BeginUpdate()
+        Try
         Dim obj As Communications.ThreadStatusObj = Me.GPL.ThreadShow(ThreadName)
         ' A negative status code means the thread could not be read, and the list is then left as
         ' it was.
@@ -55,8 +56,10 @@ Public Class GplThreading
             item.SubItems.Add(obj.objLineNumber)
             Me.lvThreads.Sort()
         End If
-        Me.lvThreads.EndUpdate()
-        isUpdating = False
+        Finally
+            Me.lvThreads.EndUpdate()
+            isUpdating = False
+        End Try
     End Sub
     Public Sub GPLThreadRemoved()
         MessageBox.Show("Not Implemented")
