@@ -70,7 +70,7 @@ Module ProjectModuleMain
     Public Sub LoadPreferences(ByVal ResFile As String)
         Dim m_pathname = GDSCommon.GDSCommon.AppDir
         Try
-            Dim sr As StreamReader = File.OpenText(m_pathname & "\" & ResFile)
+            Using sr As StreamReader = File.OpenText(m_pathname & "\" & ResFile)
             Dim s1 As String = ""
             Dim index As Integer = 0
             Dim sPart() As String
@@ -127,7 +127,7 @@ Module ProjectModuleMain
                     End If
                 End If
             End While
-            sr.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Sub
