@@ -161,4 +161,21 @@ Public Class PEditJobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheExceptionDialogKeepsTheFirstNumberOfAStoredSpecificList()
+        Using fake As New FakeController(Function(line) FakeController.Reply("307,1,0,0,""Exceptions""=5,7,0,0,0,0,0,0"))
+            Dim comm As Communications = CType(GetType(PEdit.pEdit).Assembly.GetType("PEdit.Globals").GetProperty("GPLCOMM").GetValue(Nothing), Communications)
+            Assert.True(comm.Connect("127.0.0.1", fake.Port))
+            Dim dlg As New PEdit.dlgException
+            Try
+                Dim first As TextBox = CType(GetType(PEdit.dlgException).GetProperty("txtEc1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), TextBox)
+                Assert.Equal("PD 307,1,0,0", fake.Received.Single())
+                Assert.Equal("5", first.Text)
+            Finally
+                comm.DisConnect()
+                dlg.Dispose()
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -139,7 +139,7 @@ Public Class dlgException
         If rbBreakSpecific.Checked Then
             ' Writing -3 makes UpdateDisplay take its specific-list branch and show the number
             ' boxes; the first box is then reset to 0 for entry.
-            If GetInt(txtEc1.Text) > -2 Then
+            If GetInt(txtEc1.Text) > -2 AndAlso GetInt(txtEc1.Text) <= 0 Then
                 txtEc1.Text = "-3"
                 UpdateDisplay()
                 txtEc1.Text = "0"
@@ -157,13 +157,15 @@ Public Class dlgException
 
         Try
             wstr = txtEcArray(0).Text
-            ' Joins all eight boxes as typed, e.g. "-1,0,0,0,0,0,0,0". A failed write is swallowed
-            ' and the dialog still closes with OK.
+            ' Joins all eight boxes as typed, e.g. "-1,0,0,0,0,0,0,0". A failed write is reported
+            ' and the dialog stays open.
             For i = 1 To txtEcArray.Length - 1
                 wstr = wstr & "," & txtEcArray(i).Text
             Next
-            Globals.WriteDataId(307, 1, 0, 0, wstr)
+            If Globals.WriteDataId(307, 1, 0, 0, wstr) < 0 Then Throw New Exception("The exception settings could not be written to the controller.")
         Catch ex As Exception
+            Me.DialogResult = DialogResult.None
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
