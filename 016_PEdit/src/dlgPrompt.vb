@@ -32,7 +32,7 @@ Public Class dlgPrompt
 
     Private Sub txtPrompt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPrompt.KeyPress
         ' Enter accepts through the same path as clicking OK.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(13) AndAlso btnOK.Enabled Then
             btnOK_Click(sender, e)
         End If
         ' A space is swallowed and an underscore is appended at the end of the text.
