@@ -78,7 +78,7 @@ Public Class dlgPromptArray
     End Property
 
     Private Sub txtPrompt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPrompt.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(13) AndAlso btnOK.Enabled Then
             btnOK_Click(sender, e)
         End If
         If e.KeyChar = Chr(32) Then
@@ -103,7 +103,7 @@ Public Class dlgPromptArray
     End Sub
 
     Private Sub txtArrayDepth_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtArrayDepth.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(13) AndAlso btnOK.Enabled AndAlso IsNumeric(txtArrayDepth.Text) Then
             btnOK_Click(sender, e)
         End If
         ' Letters, space and the listed punctuation are blocked; digits, Backspace and unlisted
