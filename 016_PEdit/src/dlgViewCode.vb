@@ -28,7 +28,9 @@ Public Class dlgViewCode
     End Sub
 
     Private Sub rtData_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtData.KeyPress
-        MessageBox.Show("This dialog is for viewing generated code and cannot be edited.", "Read Only", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If Not Char.IsControl(e.KeyChar) Then
+            MessageBox.Show("This dialog is for viewing generated code and cannot be edited.", "Read Only", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
         ' Drops the typed character so the text stays unchanged.
         e.Handled = True
     End Sub
