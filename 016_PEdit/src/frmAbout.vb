@@ -3,6 +3,8 @@ Imports System.Diagnostics.FileVersionInfo
 Imports GDSCommon.GDSCommon
 Public Class frmAbout
 
+    Private mOemLogo As System.Drawing.Image
+
     Public Sub New()
         MyBase.New()
 
@@ -38,7 +40,10 @@ Public Class frmAbout
         End Try
 
         If GDSIsOEM() Then
-            PreciseLogo.Image = System.Drawing.Image.FromFile(GDSSharedPath() & "Oem\oem_logo.jpg")
+            Using imgFile As System.Drawing.Image = System.Drawing.Image.FromFile(GDSSharedPath() & "Oem\oem_logo.jpg")
+                mOemLogo = New System.Drawing.Bitmap(imgFile)
+            End Using
+            PreciseLogo.Image = mOemLogo
         End If
         Dim a As AppDomain, i As Assembly, aTmp() As String, j As Integer
         a = AppDomain.CurrentDomain
@@ -53,6 +58,13 @@ Public Class frmAbout
             strVersion = strVersion & vbNewLine
         Next
         txtInfo.Text = strVersion
+    End Sub
+
+    Private Sub frmAbout_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If mOemLogo IsNot Nothing Then
+            mOemLogo.Dispose()
+            mOemLogo = Nothing
+        End If
     End Sub
 
 End Class
