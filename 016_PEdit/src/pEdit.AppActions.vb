@@ -149,6 +149,8 @@ Partial Public Class pEdit
 
                 editor.SelectedView.CopyToClipboard()
             Case AppAction.EditSelectAll
+                If editor Is Nothing Then Exit Sub
+
                 editor.SelectedView.Selection.SelectAll()
             Case AppAction.EditCut
                 If editor Is Nothing Then Exit Sub
@@ -238,12 +240,11 @@ Partial Public Class pEdit
             Case AppAction.EditToggleBookmark
                 If editor Is Nothing Then Exit Sub
 
-                ' The bookmark check and clear use the selection's end line, while the add uses
-                ' its first line.
+                ' The bookmark check, clear and add all use the selection's end line.
                 If editor.Document.Lines(editor.SelectedView.Selection.EndPosition.Line).Indicators.Contains([BookmarkIndicator].DefaultName) Then
                     editor.Document.Lines(editor.SelectedView.Selection.EndPosition.Line).Indicators.Clear([BookmarkIndicator].DefaultName)
                 Else
-                    editor.Document.Indicators.Add(New [BookmarkIndicator], editor.SelectedView.Selection.FirstPosition.Line)
+                    editor.Document.Indicators.Add(New [BookmarkIndicator], editor.SelectedView.Selection.EndPosition.Line)
                 End If
 
             Case AppAction.EditUncommentSelection
@@ -338,6 +339,8 @@ Partial Public Class pEdit
                 Catch ex As System.ComponentModel.Win32Exception
                 End Try
             Case AppAction.OutliningHideSelection
+                If editor Is Nothing Then Exit Sub
+
                 Dim outliningNode As OutliningNode = editor.SelectedView.CreateOutliningNodeFromSelection(Nothing)
                 If Not outliningNode Is Nothing Then
                     ' The selection is moved to just after the new node before the node is
