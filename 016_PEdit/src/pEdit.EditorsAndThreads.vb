@@ -93,6 +93,7 @@ Partial Public Class pEdit
                     GPLFTP.QuitImmediately()
                 Else
                     MessageBox.Show("Disconnect Cancelled.", "Operation Cancelled", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    IsConnected = True
                     ' Skips the tool-window loops so the online tools are left untouched when the
                     ' user cancels.
                     GoTo UpdateTools
@@ -491,7 +492,7 @@ NextPass:
                 Dim states() As TcpGplEdit.Communications.ThreadStatusObj.ThreadState = Nothing
                 ' should select first non idle thread
                 GetThreadList(threads, states)
-                If threads.Length > 0 Then
+                If Not threads Is Nothing AndAlso threads.Length > 0 Then
                     Dim i As Integer
                     For i = 0 To threads.Length - 1
                         If states(i) <> TcpGplEdit.Communications.ThreadStatusObj.ThreadState.Idle Then
