@@ -19,6 +19,8 @@ Public Class PEditJobsTests
         Dim cwd As String = Directory.GetCurrentDirectory()
         Directory.SetCurrentDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "016_PEdit", "src"))
         Dim editor As PEdit.pEdit = Nothing
+        ' Each editor starts, as the program does, with no document current.
+        GetType(PEdit.pEdit).Assembly.GetType("PEdit.Globals").GetField("GPLTrackCurrent").SetValue(Nothing, Nothing)
         Try
             editor = New PEdit.pEdit
             editor.Show()

@@ -74,17 +74,16 @@ Partial Public Class pEdit
                 editor.SelectedView.GoToLine(gplHistory.lineNumber)
             Else
                 lFileContents = plProject.GPLGetFile(gplHistory.origin, gplHistory.path)
+                ' GPLGetFile gives Nothing when the file can't be read. The new tab is then
+                ' closed below, so no empty tab stays tracked as the file.
+                If lFileContents Is Nothing Then Throw New IOException("The file " & gplHistory.path & " could not be read.")
                 editor.Text = lFileContents
-                ' A missing file text becomes an empty document so GoToLine still has a
-                ' document to move in. Any failure here is ignored and leaves the tab as it
-                ' is.
-                If editor.Text Is Nothing Then
-                    editor.Text = ""
-                End If
                 editor.SelectedView.GoToLine(gplHistory.lineNumber)
             End If
 
         Catch ex As Exception
+            If Not lFound AndAlso Not DWM.ActiveDocument Is Nothing Then DWM.ActiveDocument.Hide()
+            MessageBox.Show(ex.Message, "Open File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -167,14 +166,14 @@ Partial Public Class pEdit
         trackNew.Path = titlePath
         trackNew.OriginIs = origin
         GPLTrackList.Add(trackNew)
-        GPLTrackCurrent = trackNew
-
-        ' editor must point at the new tab before LoadXmlLanguageDefinition, which loads into
-        ' whatever editor currently refers to.
-        editor = myEditor.SyntaxEditor1
-        extEditor = myEditor
-
-        editor.LineNumberMarginVisible = True
+        ' The activation below caches the tab being left, read from GPLTrackCurrent and editor.
+        ' With no open tab current (none yet, or its tab was closed) there is nothing to cache,
+        ' and the new tab is made current first so the activation sets it up.
+        If Not GPLTrackList.Contains(GPLTrackCurrent) Then
+            GPLTrackCurrent = trackNew
+            editor = myEditor.SyntaxEditor1
+            extEditor = myEditor
+        End If
 
         Dim imageIndex As DocImageIndex
         Select Case origin
@@ -190,9 +189,16 @@ Partial Public Class pEdit
 
         Dim dwwindow As ActiproSoftware.DockableWindow.DWDocumentWindow
         dwwindow = DWM.CreateDocumentWindow(trackNew.TagName, titleName, imageIndex, myEditor)
-
-        LoadXmlLanguageDefinition(Language.GPL)
         dwwindow.Activate()
+        GPLTrackCurrent = trackNew
+
+        ' editor must point at the new tab before LoadXmlLanguageDefinition, which loads into
+        ' whatever editor currently refers to.
+        editor = myEditor.SyntaxEditor1
+        extEditor = myEditor
+
+        editor.LineNumberMarginVisible = True
+        LoadXmlLanguageDefinition(Language.GPL)
     End Sub
 
     Private Sub gplNewObjectEditor(ByVal titleName As String, ByVal titlePath As String, ByVal origin As Globals.Resource, ByRef found As Boolean)
@@ -240,7 +246,7 @@ Partial Public Class pEdit
         Dim trackNew As New GPLTrackItem
         ' The "t" prefix is what DWM_ActiveDocumentChanged uses to treat this tab as an object
         ' editor.
-        trackNew.TagName = "t" & Now
+        trackNew.TagName = "t" & Now.Ticks
         trackNew.FileName = titleName
         trackNew.Path = titlePath
         trackNew.OriginIs = origin
@@ -250,10 +256,15 @@ Partial Public Class pEdit
 
         myEditor.GplProjectName = GetProjectName(titlePath)
 
+        Dim previousTrack As GPLTrackItem = GPLTrackCurrent
+        Dim previousObjectEditor As GplMotionObjectEdit = objectEditor
         GPLTrackList.Add(trackNew)
-        GPLTrackCurrent = trackNew
-
-        objectEditor = myEditor
+        ' As in gplNewEditor, the new tab is made current before its activation only when no
+        ' open tab is current; otherwise the activation first caches the tab being left.
+        If Not GPLTrackList.Contains(previousTrack) Then
+            GPLTrackCurrent = trackNew
+            objectEditor = myEditor
+        End If
 
         Select Case origin
             Case Resource.RemoteFlash, Resource.CFileFlash, Resource.PFileFlash, Resource.RemoteFTP
@@ -271,7 +282,15 @@ Partial Public Class pEdit
             Dim dwwindow As ActiproSoftware.DockableWindow.DWDocumentWindow
             dwwindow = DWM.CreateDocumentWindow(trackNew.TagName, titleName, imageIndex, myEditor)
             dwwindow.Activate()
+            GPLTrackCurrent = trackNew
+            objectEditor = myEditor
         Catch ex0 As Exception
+            GPLTrackList.Remove(trackNew)
+            GPLTrackCurrent = previousTrack
+            objectEditor = previousObjectEditor
+            ' found keeps the caller from loading the file into the editor left current.
+            found = True
+            MessageBox.Show(ex0.Message, "Document Window Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
