@@ -372,6 +372,7 @@ KeepClosing:
 		Dim CProject As CacheProjectList, CObject As CacheObjectList
 		Dim CProjectName As String, CProjectPath As String
 		Dim hasComponent As Boolean
+		Dim cacheIcon As System.Drawing.Icon = Nothing
 
 		CProjectName = GetProjectName(FileTrack.Path)
 		CProjectPath = GetProjectPath(FileTrack.Path)
@@ -383,11 +384,11 @@ KeepClosing:
 			fileCache.Text = "Caching: " & CProjectName
 			Select Case FileTrack.OriginIs
 				Case Resource.RemoteFlash, Resource.PFileFlash, Resource.CFileFlash
-					fileCache.Icon = New System.Drawing.Icon(GPLAppPath & "di_flash.ico")
+					cacheIcon = New System.Drawing.Icon(GPLAppPath & "di_flash.ico") : fileCache.Icon = cacheIcon
 				Case Resource.PClocal, Resource.PFileLocal, Resource.CFileLocal
-					fileCache.Icon = New System.Drawing.Icon(GPLAppPath & "di_local.ico")
+					cacheIcon = New System.Drawing.Icon(GPLAppPath & "di_local.ico") : fileCache.Icon = cacheIcon
 				Case Resource.RemoteMemory, Resource.PFileMemory, Resource.CFileMemory
-					fileCache.Icon = New System.Drawing.Icon(GPLAppPath & "di_memory.ico")
+					cacheIcon = New System.Drawing.Icon(GPLAppPath & "di_memory.ico") : fileCache.Icon = cacheIcon
 			End Select
 
 			CProject = New CacheProjectList
@@ -446,6 +447,7 @@ KeepClosing:
 		' The status panel is cleared on both branches.
 		fileCache.Text = ""
 		fileCache.Icon = Nothing
+		If Not cacheIcon Is Nothing Then cacheIcon.Dispose()
 	End Sub
 
 	''' <summary>
