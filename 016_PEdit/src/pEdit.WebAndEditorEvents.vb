@@ -432,12 +432,12 @@ Partial Public Class pEdit
                     motLoc.Type = LocationType
 
                     If LocationType = gpo.LocationType.Cartesian Then
-                        ' Matching is by case-insensitive substring, so ".Z" also matches the
-                        ' ".ZClearance" and ".ZWorld" lines. The value comes from whichever of
-                        ' those lines appears first in the eval reply.
+                        ' Matching is by case-insensitive substring, so ".Z" would also match the
+                        ' ".ZClearance" and ".ZWorld" lines. Those lines are left out before Z is
+                        ' read.
                         motLoc.X = GplParseEvalStr(EvalReturn, ".X", 2)
                         motLoc.Y = GplParseEvalStr(EvalReturn, ".Y", 2)
-                        motLoc.Z = GplParseEvalStr(EvalReturn, ".Z", 2)
+                        motLoc.Z = GplParseEvalStr(GplRemoveEvalLines(EvalReturn, ".ZClearance", ".ZWorld"), ".Z", 2)
                         motLoc.Yaw = GplParseEvalStr(EvalReturn, ".Yaw", 2)
                         motLoc.Pitch = GplParseEvalStr(EvalReturn, ".Pitch", 2)
                         motLoc.Roll = GplParseEvalStr(EvalReturn, ".Roll", 2)
@@ -512,6 +512,19 @@ Partial Public Class pEdit
         Catch ex As Exception
             Return ""
         End Try
+    End Function
+
+    Private Function GplRemoveEvalLines(ByVal inString As String, ByVal ParamArray skipProperties() As String) As String
+        ' Returns the CR-separated lines that contain none of the given properties.
+        Dim kept As New System.Text.StringBuilder
+        For Each str As String In inString.Split(ControlChars.Cr)
+            Dim skip As Boolean = False
+            For Each prop As String In skipProperties
+                If InStr(str.ToLower, prop.ToLower, CompareMethod.Text) > 0 Then skip = True
+            Next
+            If Not skip Then kept.Append(str).Append(ControlChars.Cr)
+        Next
+        Return kept.ToString()
     End Function
 
     Private Sub extEditor_GPLEditorEvaluator(ByVal Selection As String) Handles extEditor.GPLEditorEvaluator
