@@ -221,11 +221,13 @@ Partial Public Class pEdit
         ' becomes 2 here.
         did464 = did464 Xor 1
         Try
-            WriteDataId(464, 1, 0, 1, did464)
-            ' The checkmark changes only if the write returned without throwing.
+            ' WriteDataId reports a failed write by a negative status, not by throwing. The
+            ' checkmark changes only if the write succeeded.
+            If WriteDataId(464, 1, 0, 1, did464) < 0 Then Throw New Exception("The RPC setting could not be written to the controller.")
             debugRpcErrorsMenuItem.Checked = (did464 And 1) <> 0
         Catch ex As Exception
-
+            did464 = did464 Xor 1
+            MessageBox.Show(ex.Message, "RPC Errors", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -233,10 +235,11 @@ Partial Public Class pEdit
         ' Flips bit 2 only. For example, 1 becomes 3.
         did464 = did464 Xor 2
         Try
-            WriteDataId(464, 1, 0, 1, did464)
+            If WriteDataId(464, 1, 0, 1, did464) < 0 Then Throw New Exception("The RPC setting could not be written to the controller.")
             debugRpcDebugMenuItem.Checked = (did464 And 2) <> 0
         Catch ex As Exception
-
+            did464 = did464 Xor 2
+            MessageBox.Show(ex.Message, "RPC Debug", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -265,6 +268,9 @@ Partial Public Class pEdit
             pr.CustomEndCap = linecap
 
             g.DrawLine(pr, bounds.X + 3, bounds.Y + 8, bounds.X + 13, bounds.Y + 8)
+            pr.Dispose()
+            p.Dispose()
+            linecap.Dispose()
         End Sub
     End Class
     Public Class GPLBreakPointIndicator
@@ -291,6 +297,9 @@ Partial Public Class pEdit
             Dim ptrcolor As New SolidBrush(Color.Blue)
 
             g.FillEllipse(ptrcolor, rect)
+            ptrcolor.Dispose()
+            fillbrush.Dispose()
+            pr.Dispose()
         End Sub
     End Class
 
