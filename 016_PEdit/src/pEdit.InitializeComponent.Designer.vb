@@ -654,7 +654,7 @@ Partial Public Class pEdit
         Me.debugStartMenuItem.Index = 0
         Me.debugStartMenuItem.Shortcut = System.Windows.Forms.Shortcut.F5
         Me.debugStartMenuItem.Text = "Start"
-        Me.debugStartMenuItem.Checked = dlgException.NonStandardException()
+        Me.debugStartMenuItem.Checked = False
         '
         'debugStartBreakMenuItem
         '
