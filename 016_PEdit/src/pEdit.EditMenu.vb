@@ -140,6 +140,7 @@ Partial Public Class pEdit
         Dim frm As New frmAbout()
         ' The dialog is modal, so the main form is blocked until it is dismissed.
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub languageCustomMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles languageCustomMenuItem.Click
@@ -175,7 +176,7 @@ Partial Public Class pEdit
         ' Manual modes.
         outliningStartAutomaticOutliningMenuItem.Visible = Not (editor.Document.Outlining.Mode = OutliningMode.Automatic)
         outliningStopHidingCurrentMenuItem.Visible = (editor.Document.Outlining.Mode = OutliningMode.Manual)
-        outliningStopOutliningMenuItem.Visible = True
+        outliningStopOutliningMenuItem.Visible = (editor.Document.Outlining.Mode) <> (OutliningMode.None)
         ' Toggle commands need outlining to be active, so they are hidden only in None mode.
         outliningToggleAllOutliningMenuItem.Visible = (editor.Document.Outlining.Mode) <> (OutliningMode.None)
         outliningToggleOutliningExpansionMenuItem.Visible = (editor.Document.Outlining.Mode) <> (OutliningMode.None)
