@@ -460,7 +460,7 @@ SearchCache:
         Catch ex As Exception
             ' Errors are only written to the console, and the outputs keep whatever was set before
             ' the failure.
-            System.Console.WriteLine(ex.Message, "GetDef Error")
+            System.Console.WriteLine("{0}: {1}", "GetDef Error", ex.Message)
         End Try
     End Sub
 #End Region

@@ -323,7 +323,7 @@ nextstep2:
         Catch ex As Exception
 
             ' catch errors here
-            Console.WriteLine(ex.Message, "Trigger Error")
+            Console.WriteLine("{0}: {1}", "Trigger Error", ex.Message)
         End Try
 
     End Sub
