@@ -472,9 +472,8 @@ Partial Public Class pEdit
     End Sub
 
     Private Sub DWM_DocumentWindowClosing(ByVal sender As Object, ByVal e As ActiproSoftware.DockableWindow.DWDocumentWindowEventArgs) Handles DWM.DocumentWindowClosing
-        ' The prefix is taken from the active document, while the tracked item removed is the one
-        ' keyed by the closing window.
-        Dim docType As String = DWM.ActiveDocument.Key.Substring(0, 1)
+        ' The prefix and the tracked item removed are both taken from the closing window.
+        Dim docType As String = e.DocumentWindow.Key.Substring(0, 1)
         Select Case docType
             Case EPrefix, EPrefixProtect
                 'let RestoreGPLFromControl routine do other stuff
@@ -506,7 +505,7 @@ Partial Public Class pEdit
                 Try
                     Dim c As Control
                     For Each c In e.DocumentWindow.Child.Controls
-                        If c.ToString.ToLower = "system.windows.forms.webbrowser" Then
+                        If c.GetType().FullName.ToLower = "system.windows.forms.webbrowser" Then
                             ' The browser control is found by its type name and disposed before
                             ' the window goes away. DoEvents lets the disposal be processed.
                             c.Dispose()

@@ -110,7 +110,7 @@ Partial Public Class pEdit
                 Try
                     Dim childControl As Control
                     For Each childControl In docWindow.Child.Controls
-                        If ((Not childControl Is Nothing) AndAlso (childControl.ToString.ToLower() = "system.windows.forms.webbrowser")) Then
+                        If ((Not childControl Is Nothing) AndAlso (childControl.GetType().FullName.ToLower() = "system.windows.forms.webbrowser")) Then
                             childControl.Dispose()
                             System.Windows.Forms.Application.DoEvents()
                         End If
