@@ -90,7 +90,13 @@ Public Class BinarySearchControl
     Private Sub Updatedisplay()
         noUpdate = True
         Try
-            txtPercent.Text = ReadDataIdInt(10778, SelectedRobot, 0, SelectedAxis, 0)
+            Dim stt As Integer = 0
+            Dim percent As Integer = ReadDataIdInt(10778, SelectedRobot, 0, SelectedAxis, stt)
+            If stt <> 0 Then
+                txtPercent.Text = ""
+            Else
+                txtPercent.Text = percent
+            End If
             ' A value outside 0-100 throws here and is ignored, leaving the text and the slider
             ' out of step.
             tbPercent.Value = CInt(txtPercent.Text)
