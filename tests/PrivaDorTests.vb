@@ -78,4 +78,24 @@ Public Class PrivaDorTests
             IO.File.Delete(Globals.AppDir & "\" & file)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub CalibrationOfATwelveAxisRobotReadsTheTwelfthAxisIncrementalEncoder()
+        ' 12 axes, kinematic module 1, every encoder type 0 (incremental), everything else 0.
+        Using fake As New FakeController(
+            Function(line)
+                Dim key As String = line.Substring(3).Trim()
+                Dim value As String = "0"
+                If key.StartsWith("2000,") Then value = "12"
+                If key.StartsWith("116,") Then value = "1"
+                Return FakeController.Reply(key & ",""Value""=" & value)
+            End Function)
+            Dim comm As Communications = Connect(fake)
+            Dim cal As New CalRobot(1)
+            Assert.Equal("", cal.ErrorMessage)
+            Assert.Equal(CalRobot.EncoderType.ENC_TYPE_INC, cal.Enc_Type(12))
+            Assert.True(cal.has_inc_enc)
+            comm.DisConnect()
+        End Using
+    End Sub
 End Class

@@ -63,6 +63,7 @@ Public Class CalRobot
     Private rcd As RobotCalDef
     Private SelectedRobot As Integer
     Private rDef As PacManager.RobotDef
+    Private Shared writeFailed As Boolean
 
     Private Class RobotCalDef
         Public ErrorMessage As String
@@ -264,7 +265,7 @@ Public Class CalRobot
                         ' An incremental axis marked IgnoreIndex is retyped as INCNX. This keeps
                         ' it out of the index check and sends it to the current-position formula
                         ' in Calibrate.
-                        If Not (rcd.IgnoreIndex(j)) Then
+                        If Not (rcd.IgnoreIndex(j - 1)) Then
                             has_inc_enc = True
                         Else
                             Enc_Type(j) = EncoderType.ENC_TYPE_INCNX
@@ -318,6 +319,7 @@ Public Class CalRobot
 
         ErrorMessage = ""
         max_jt = rcd.NumAxes
+        writeFailed = False
 
         If zero_axes Then
             For jt = 1 To max_jt
@@ -441,6 +443,10 @@ Public Class CalRobot
             Next
         End If
 
+        If writeFailed Then
+            ErrorMessage = "Failed to write calibration data to the controller"
+        End If
+
     End Sub
    
     ''' <summary>
@@ -454,12 +460,16 @@ Public Class CalRobot
 
         ErrorMessage = ""
         max_jt = rcd.NumAxes
+        writeFailed = False
 
         For jt = 1 To max_jt
             position = ReadDataIdDbl(PDB_CUR_ENC_POS, SelectedRobot, 0, jt, 0)
             offsetPos = ReadDataIdDbl(PDB_CAL_HOME_OFFSET, SelectedRobot, 0, jt, 0)
             WriteDataID(PDB_CAL_HOME_OFFSET, SelectedRobot, 0, jt, CStr(position))
         Next
+        If writeFailed Then
+            ErrorMessage = "Failed to write calibration data to the controller"
+        End If
     End Sub
 
     ''' <summary>
@@ -486,8 +496,8 @@ Public Class CalRobot
     End Sub
 
     ''' <summary>
-    ''' Does nothing when the link is inactive. An exception from the put is caught and dropped, so
-    ''' the caller gets no result.
+    ''' Does nothing when the link is inactive. An exception from the put is caught and noted in
+    ''' writeFailed.
     ''' </summary>
     Private Shared Sub WriteDataID(ByVal DataID As Integer, ByVal Unit1 As Integer, ByVal Unit2 As Integer, ByVal ArrayIdx As Integer, ByVal Value As String)
         Dim Dat As TcpGplEdit.Communications.DataIDObj
@@ -502,6 +512,7 @@ Public Class CalRobot
                 Dat.objDataValue = Value
                 GPLCOMM.DataIdPut(Dat)
             Catch ex As Exception
+                writeFailed = True
             End Try
         End If
     End Sub
