@@ -86,6 +86,7 @@ Public Class GPL_WebBrowser
 
     Public ReadOnly Property LocationURL() As String
         Get
+            If Me.browser.Url Is Nothing Then Return String.Empty
             Return Me.browser.Url.ToString
         End Get
     End Property
