@@ -130,12 +130,19 @@ Public Class HallConfigControl
             lblIn3.Enabled = isActive
 
             If isActive Then
-                txt10750.Text = CStr(ReadDataIdInt(10750, SelectedRobot, 0, SelectedAxis, 0))
-                txt10751.Text = CStr(ReadDataIdInt(10751, SelectedRobot, 0, SelectedAxis, 0))
-                txt10752.Text = CStr(ReadDataIdInt(10752, SelectedRobot, 0, SelectedAxis, 0))
-                txt10753.Text = CStr(ReadDataIdInt(10753, SelectedRobot, 0, SelectedAxis, 0))
-                txt10754.Text = CStr(ReadDataIdInt(10754, SelectedRobot, 0, SelectedAxis, 0))
-                txt10755.Text = CStr(ReadDataIdInt(10755, SelectedRobot, 0, SelectedAxis, 0))
+                Dim stt As Integer = 0
+                txt10750.Text = CStr(ReadDataIdInt(10750, SelectedRobot, 0, SelectedAxis, stt))
+                If stt <> 0 Then txt10750.Text = "N/C" : txt10750.Enabled = False
+                txt10751.Text = CStr(ReadDataIdInt(10751, SelectedRobot, 0, SelectedAxis, stt))
+                If stt <> 0 Then txt10751.Text = "N/C" : txt10751.Enabled = False
+                txt10752.Text = CStr(ReadDataIdInt(10752, SelectedRobot, 0, SelectedAxis, stt))
+                If stt <> 0 Then txt10752.Text = "N/C" : txt10752.Enabled = False
+                txt10753.Text = CStr(ReadDataIdInt(10753, SelectedRobot, 0, SelectedAxis, stt))
+                If stt <> 0 Then txt10753.Text = "N/C" : txt10753.Enabled = False
+                txt10754.Text = CStr(ReadDataIdInt(10754, SelectedRobot, 0, SelectedAxis, stt))
+                If stt <> 0 Then txt10754.Text = "N/C" : txt10754.Enabled = False
+                txt10755.Text = CStr(ReadDataIdInt(10755, SelectedRobot, 0, SelectedAxis, stt))
+                If stt <> 0 Then txt10755.Text = "N/C" : txt10755.Enabled = False
                 noUpdate = False
             Else
                 txt10750.Text = "N/C"
@@ -229,7 +236,10 @@ Public Class HallConfigControl
     Private Sub TimerUpdate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerUpdate.Tick
         If GPLCOMM.IsActive Then
             'Get the current window value
-            Dim curStep As Integer = CInt((ReadDataIdInt(12600, SelectedRobot, 0, SelectedAxis, 0) And 224) / 31)
+            Dim stt As Integer = 0
+            Dim curStep As Integer = CInt((ReadDataIdInt(12600, SelectedRobot, 0, SelectedAxis, stt) And 224) / 31)
+            ' A failed read leaves the step and input labels as they were.
+            If stt <> 0 Then Exit Sub
             ' curStep keeps bits 5 to 7 of data ID 12600. "/" divides as floating point and CInt
             ' rounds, so 224 gives 7.23, then 7, and 32 gives 1.03, then 1.
             lblStep.Text = curStep.ToString()
