@@ -280,10 +280,13 @@ Public Class HighPowerControl
                         '========================enable high power status========================
                     Case pType.PositionLoop
                         Try
-                            ' The literal 0 passed as the ByRef status is copied into a temporary,
-                            ' so the read status is discarded.
-                            Dim AxisStatus As Integer = ReadDataIdInt(12600, GPLSelectedRobot, 0, AxisSelect, 0)
-                            ModuleState = ReadDataIdInt(234, -1, 0, 0, 0)
+                            ' If either status read fails, the rest of this block is skipped and
+                            ' the display keeps its previous text and colour.
+                            Dim AxisStt As Integer
+                            Dim ModuleStt As Integer
+                            Dim AxisStatus As Integer = ReadDataIdInt(12600, GPLSelectedRobot, 0, AxisSelect, AxisStt)
+                            ModuleState = ReadDataIdInt(234, -1, 0, 0, ModuleStt)
+                            If AxisStt <> 0 Or ModuleStt <> 0 Then Exit Try
                             ' Comparisons bind tighter than And, so each test stands alone. VB's
                             ' And does not short-circuit, so both reads above always happen. The
                             ' commutation branch runs only when bit 0 is clear and the module
@@ -405,17 +408,19 @@ Public Class HighPowerControl
                         ' old when the button is clicked.
                         If isPowerEnabled = True And isRequireComm = True And isCommutating = False Then
                             Dim status As Integer
+                            Dim errMsg As String
                             '
                             status = ReadDataIdInt(10700, GPLSelectedRobot, 0, AxisSelect, Stt)
                             ' The state value 5 selects the same 10760/14058 pair that the display
                             ' logic checks. Any other value uses 10735/14052.
                             If status = 5 Then
                                 ByPass = ReadDataIdInt(10760, GPLSelectedRobot, 0, AxisSelect, Stt)
-                                WriteDataID(14058, 0, 0, 0, ByPass)
+                                errMsg = WriteDataIDInt(14058, 0, 0, 0, ByPass)
                             Else
                                 ByPass = ReadDataIdInt(10735, GPLSelectedRobot, 0, AxisSelect, 0)
-                                WriteDataID(14052, 0, 0, 0, ByPass)
+                                errMsg = WriteDataIDInt(14052, 0, 0, 0, ByPass)
                             End If
+                            If errMsg.Length > 0 Then Throw New Exception(errMsg)
 
                         Else
                             If isPowerEnabled Then
@@ -430,6 +435,7 @@ Public Class HighPowerControl
                         End If
                 End Select
             Catch ex As Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -437,6 +443,7 @@ Public Class HighPowerControl
     Private Sub btnShowError_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowError.Click
         Dim Form As New dlgShowError
         Form.ShowDialog(Me)
+        Form.Dispose()
     End Sub
 
 
