@@ -200,8 +200,8 @@ Public Class LimitMethodSelect
     End Sub
 
     ''' <summary>
-    ''' Writes only while connected. Any exception from the put is swallowed, so a failed write is
-    ''' not reported to the caller.
+    ''' Writes only while connected. Any exception from the put is shown to the user and the panel
+    ''' is reloaded from the controller; it is not passed to the caller.
     ''' </summary>
     Private Sub WriteDataID(ByVal DataID As Integer, ByVal Unit1 As Integer, ByVal Unit2 As Integer, ByVal ArrayIdx As Integer, ByVal Value As String)
         Dim objDataID As DataIDObj
@@ -218,6 +218,8 @@ Public Class LimitMethodSelect
                 GPLCOMM.DataIdPut(objDataID)
 
             Catch ex As Exception
+                MessageBox.Show("Could not write data ID " & CStr(DataID) & ": " & ex.Message, "Write Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                UpdateLimitMethod()
             End Try
         End If
     End Sub
@@ -248,8 +250,8 @@ Public Class LimitMethodSelect
 
     ''' <summary>
     ''' Returns 0 when the read throws, and also when the connection is inactive, since a function
-    ''' that falls through returns its default. Callers cannot tell a real 0 from a failure. Stt
-    ''' gets 0 or -999, but every caller passes a literal and discards it.
+    ''' that falls through returns its default. Only Stt tells a real 0 from a failure. Stt gets
+    ''' 0 or -999; only the polarity edits check it.
     ''' </summary>
     Private Function ReadDataIdInt(ByVal DataID As Integer, ByVal Unit1 As Integer, ByVal Unit2 As Integer, ByVal ArrayIdx As Integer, ByRef Stt As Integer) As Integer
         Dim objDataID As DataIDObj
@@ -277,7 +279,9 @@ Public Class LimitMethodSelect
         If Not noUpdate Then
             Select Case LimitMode
                 Case LimitSelect.Dedicated
-                        Dim result As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, 0)
+                        Dim stt As Integer = 0
+                        Dim result As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, stt)
+                        If stt <> 0 Then Exit Sub
                         If cbHome.SelectedIndex = 0 Then
                             ' For example, 14 And 253 gives 12, and 12 Or 2 gives 14.
                             WriteDataID(10104, SelectedRobot, 0, AxisNumber, CStr(result And 253))
@@ -301,7 +305,9 @@ Public Class LimitMethodSelect
         If Not noUpdate Then
             Select Case LimitMode
                 Case LimitSelect.Dedicated
-                        Dim result As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, 0)
+                        Dim stt As Integer = 0
+                        Dim result As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, stt)
+                        If stt <> 0 Then Exit Sub
                         If cbUpper.SelectedIndex = 0 Then
                             ' 251 clears the positive bit 4, so 14 And 251 gives 10.
                             WriteDataID(10104, SelectedRobot, 0, AxisNumber, CStr(result And 251))
@@ -321,7 +327,9 @@ Public Class LimitMethodSelect
         If Not noUpdate Then
             Select Case LimitMode
                 Case LimitSelect.Dedicated
-                        Dim result As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, 0)
+                        Dim stt As Integer = 0
+                        Dim result As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, stt)
+                        If stt <> 0 Then Exit Sub
                         If cbLower.SelectedIndex = 0 Then
                             ' 247 clears the negative bit 8, so 14 And 247 gives 6.
                             WriteDataID(10104, SelectedRobot, 0, AxisNumber, CStr(result And 247))
@@ -352,7 +360,11 @@ Public Class LimitMethodSelect
                         "signals." & ControlChars.NewLine & _
                         "Are you sure?", "Overwrite Settings?", _
                         MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) <> DialogResult.Yes Then
-                        ' Declining writes nothing and skips the refresh at the end.
+                        ' Declining writes nothing, puts the selector back on the current mode and
+                        ' skips the refresh at the end.
+                        noUpdate = True
+                        cbLimitInput.SelectedIndex = LimitMode
+                        noUpdate = False
                         Exit Sub
                     End If
                     WriteDataID(10108, SelectedRobot, 0, AxisNumber, CStr(3))
@@ -386,6 +398,9 @@ Public Class LimitMethodSelect
                         "signals." & ControlChars.NewLine & _
                         "Are you sure?", "Overwrite Settings?", _
                         MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) <> DialogResult.Yes Then
+                        noUpdate = True
+                        cbLimitInput.SelectedIndex = LimitMode
+                        noUpdate = False
                         Exit Sub
                     End If
 
