@@ -188,8 +188,8 @@ Public Class LimitMethodSelectQ
     End Sub
 
     ''' <summary>
-    ''' Skips silently when inactive, and any exception from the put is discarded. The caller gets
-    ''' no sign of a failed write.
+    ''' Skips silently when inactive. An exception from the put is shown to the user in a message
+    ''' box.
     ''' </summary>
     Private Sub WriteDataID(ByVal DataID As Integer, ByVal Unit1 As Integer, ByVal Unit2 As Integer, ByVal ArrayIdx As Integer, ByVal Value As String)
 
@@ -208,6 +208,7 @@ Public Class LimitMethodSelectQ
 
             GPLCOMM.DataIdPut(ledit)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Data Write Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -268,6 +269,7 @@ Public Class LimitMethodSelectQ
                 ' digital flag changed
                 Dim stt As Integer
                 Dim H As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, stt)
+                If stt <> 0 Then Return
                 If cbHome.SelectedIndex = 0 Then
                     ' Read-modify-write keeps the other polarity bits. Example: H = 14 gives 14
                     ' And &HFD = 12, clearing only the home bit. The mask also drops anything
@@ -296,6 +298,7 @@ Public Class LimitMethodSelectQ
                 ' digital flag changed
                 Dim stt As Integer
                 Dim H As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, stt)
+                If stt <> 0 Then Return
                 If cbUpper.SelectedIndex = 0 Then
                     WriteDataID(10104, SelectedRobot, 0, AxisNumber, CStr(H And &HFB))
                 Else
@@ -320,6 +323,7 @@ Public Class LimitMethodSelectQ
                 ' digital flag changed
                 Dim stt As Integer
                 Dim H As Integer = ReadDataIdInt(10104, SelectedRobot, 0, AxisNumber, stt)
+                If stt <> 0 Then Return
                 If cbLower.SelectedIndex = 0 Then
                     WriteDataID(10104, SelectedRobot, 0, AxisNumber, CStr(H And &HF7))
                 Else
