@@ -91,6 +91,7 @@ Public Class MotorSelectControl2
 
             End If
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub btnBrowse1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse1.Click
