@@ -7,6 +7,8 @@ Public Class OpenLoopControl
     ''' refresh.
     ''' </summary>
     Dim noUpdate As Boolean = False
+    Dim writeFailed As Boolean = False
+    Dim resetWarning As Boolean = False
 
 #Region " Windows Form Designer generated code "
 
@@ -47,8 +49,8 @@ Public Class OpenLoopControl
     End Sub
 
     Private Sub WriteDataID(ByVal DataID As Integer, ByVal Unit1 As Integer, ByVal Unit2 As Integer, ByVal ArrayIdx As Integer, ByVal Value As String)
-        ' Nothing is sent while GPLCOMM is inactive, and any failure is swallowed, so a write can
-        ' be lost without notice.
+        ' Nothing is sent while GPLCOMM is inactive, and a failure only sets writeFailed, so a write
+        ' can be lost without notice unless the caller checks that flag.
         If GPLCOMM.IsActive = True Then
             Try
                 Dim DataIdObj As New TcpGplEdit.Communications.DataIDObj
@@ -59,6 +61,7 @@ Public Class OpenLoopControl
                 DataIdObj.objDataValue = Value
                 GPLCOMM.DataIdPut(DataIdObj)
             Catch ex As Exception
+                writeFailed = True
             End Try
         End If
     End Sub
@@ -106,9 +109,11 @@ Public Class OpenLoopControl
     Private Sub Updatedisplay()
         noUpdate = True
         Try
-            ' The read status is discarded here. A value outside -100 to 100 makes the slider
+            ' A failed read clears the text. A value outside -100 to 100 makes the slider
             ' assignment throw, which leaves the text set but the slider unchanged.
-            txtPercent.Text = ReadDataIdInt(14053, 0, 0, 0, 0)
+            Dim stt As Integer = 0
+            Dim percent As Integer = ReadDataIdInt(14053, 0, 0, 0, stt)
+            txtPercent.Text = If(stt <> 0, "", CStr(percent))
             tbPercent.Value = CInt(txtPercent.Text)
         Catch ex As Exception
         End Try
@@ -142,11 +147,17 @@ Public Class OpenLoopControl
     End Sub
 
     Private Sub Resettorque()
+        writeFailed = False
         writePercent(0)
         WriteDataID(14001, 0, 0, 0, 0)
         ' Setting Value in code does not raise Scroll, so the zero is not sent a second time.
         tbPercent.Value = 0
         txtPercent.Text = CStr(0)
+        If writeFailed AndAlso Not resetWarning Then
+            resetWarning = True
+            MessageBox.Show("Torque reset failed", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            resetWarning = False
+        End If
     End Sub
 
 End Class
