@@ -247,12 +247,12 @@ Public Class PIDControl
                 ' File fields map by position: 0 Kp, 1 Ki, 2 Kd, 3 integrator limit, 4 integrator
                 ' rate, 5 accel FF. This is the same order SavePIDFile writes. A non-numeric field
                 ' throws here, and the controls before it keep their new values.
-                Me.ID10331.GplValue = CSng(FileTextConfig(0))
-                Me.ID10332.GplValue = CSng(FileTextConfig(1))
-                Me.ID10333.GplValue = CSng(FileTextConfig(2))
-                Me.ID10334.GplValue = CSng(FileTextConfig(3))
-                Me.ID10335.GplValue = CSng(FileTextConfig(4))
-                Me.ID10336.GplValue = CSng(FileTextConfig(5))
+                Me.ID10331.GplValue = Convert.ToSingle(FileTextConfig(0), System.Globalization.CultureInfo.InvariantCulture)
+                Me.ID10332.GplValue = Convert.ToSingle(FileTextConfig(1), System.Globalization.CultureInfo.InvariantCulture)
+                Me.ID10333.GplValue = Convert.ToSingle(FileTextConfig(2), System.Globalization.CultureInfo.InvariantCulture)
+                Me.ID10334.GplValue = Convert.ToSingle(FileTextConfig(3), System.Globalization.CultureInfo.InvariantCulture)
+                Me.ID10335.GplValue = Convert.ToSingle(FileTextConfig(4), System.Globalization.CultureInfo.InvariantCulture)
+                Me.ID10336.GplValue = Convert.ToSingle(FileTextConfig(5), System.Globalization.CultureInfo.InvariantCulture)
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error Loading File", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -266,7 +266,7 @@ Public Class PIDControl
 
         Dim SaveFileName As String
         Dim SaveFileText As String
-        Dim SaveFileWriter As System.IO.StreamWriter
+        Dim SaveFileWriter As System.IO.StreamWriter = Nothing
 
         SaveFileDialog1.Title = "Save PID tuning data to axis tune file."
         SaveFileDialog1.Filter = "All Documents (*.*)|*.*|PID Axis File (*.pid)|*.pid"
@@ -282,17 +282,23 @@ Public Class PIDControl
                 SaveFileWriter = System.IO.File.CreateText(SaveFileName)
                 ' Writes one line of six comma-separated values in the order LoadPIDFile reads
                 ' them. CreateText replaces any existing file of that name.
-                SaveFileText = CStr(Me.ID10331.GplValue) & ","
-                SaveFileText = SaveFileText & CStr(Me.ID10332.GplValue) & ","
-                SaveFileText = SaveFileText & CStr(Me.ID10333.GplValue) & ","
-                SaveFileText = SaveFileText & CStr(Me.ID10334.GplValue) & ","
-                SaveFileText = SaveFileText & CStr(Me.ID10335.GplValue) & ","
-                SaveFileText = SaveFileText & CStr(Me.ID10336.GplValue)
+                SaveFileText = Convert.ToString(Me.ID10331.GplValue, System.Globalization.CultureInfo.InvariantCulture) & ","
+                SaveFileText = SaveFileText & Convert.ToString(Me.ID10332.GplValue, System.Globalization.CultureInfo.InvariantCulture) & ","
+                SaveFileText = SaveFileText & Convert.ToString(Me.ID10333.GplValue, System.Globalization.CultureInfo.InvariantCulture) & ","
+                SaveFileText = SaveFileText & Convert.ToString(Me.ID10334.GplValue, System.Globalization.CultureInfo.InvariantCulture) & ","
+                SaveFileText = SaveFileText & Convert.ToString(Me.ID10335.GplValue, System.Globalization.CultureInfo.InvariantCulture) & ","
+                SaveFileText = SaveFileText & Convert.ToString(Me.ID10336.GplValue, System.Globalization.CultureInfo.InvariantCulture)
 
                 SaveFileWriter.WriteLine(SaveFileText)
                 SaveFileWriter.Close()
 
             Catch ex As Exception
+                If SaveFileWriter IsNot Nothing Then
+                    Try
+                        SaveFileWriter.Close()
+                    Catch
+                    End Try
+                End If
                 MessageBox.Show(ex.Message, "File Save Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
