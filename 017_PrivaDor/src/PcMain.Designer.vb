@@ -8,7 +8,7 @@ Partial Class PcMain
                 Try
                     For Each ctrl As Control In doc.Child.Controls
                         If Not ctrl Is Nothing Then
-                            If ctrl.ToString.ToLower = "system.windows.forms.webbrowser" Then
+                            If TypeOf ctrl Is System.Windows.Forms.WebBrowser Then
                                 ctrl.Dispose()
                                 Application.DoEvents()
                             End If
