@@ -468,7 +468,7 @@ FirstConnect:
         End If
     End Function
     ''' <summary>
-    ''' All exceptions are swallowed. Only ConfigManager reacts to activation and deactivation.
+    ''' Exceptions are reported to the user. Only ConfigManager reacts to activation and deactivation.
     ''' </summary>
     Private Sub PlActivateControl(ByVal ControlName As String, ByVal doActivate As Boolean)
         Try
@@ -487,7 +487,8 @@ FirstConnect:
                         plConfigManager.GPLDeactivate()
                 End Select
             End If
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Configuration Manager Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub InitConnections()
@@ -590,7 +591,7 @@ FirstConnect:
         ' Repeat requests for the same URL (compared case-insensitively) within 10 seconds are
         ' dropped. Microsoft.VisualBasic.Timer counts seconds since midnight, so a request at
         ' 100.0 s blocks the same URL until 110.0 s.
-        If lastURL.ToLower = URL.ToLower AndAlso (Microsoft.VisualBasic.Timer - lastURLTime < 10) Then
+        If lastURL.ToLower = URL.ToLower AndAlso ((Microsoft.VisualBasic.Timer - lastURLTime + 86400) Mod 86400 < 10) Then
             Exit Sub 'Don't let the box open more than once in 10 seconds
         End If 'for the same request
         lastURL = URL
@@ -1010,14 +1011,14 @@ FirstConnect:
         ' "w", and webBrowser_TitleChange later rekeys them to the browser's location URL,
         ' which starts with "h" for http addresses. Both prefixes therefore reach the
         ' WebBrowser disposal branch.
-        Dim check As String = Me.DWM.ActiveDocument.Key.Substring(0, 1)
+        Dim check As String = e.DocumentWindow.Key.Substring(0, 1)
         If check = EPrefix OrElse check = "t" Then
         ElseIf check = "w" OrElse check = "h" Then
             Try
-                ' Only the first child whose string form matches the WebBrowser type name is
-                ' disposed. Errors are reported but do not cancel the close.
+                ' Only the first child of type WebBrowser is disposed. Errors are reported but do
+                ' not cancel the close.
                 For Each ctrl As Control In e.DocumentWindow.Child.Controls
-                    If ctrl.ToString.ToLower = "system.windows.forms.webbrowser" Then
+                    If ctrl.GetType().FullName.ToLower = "system.windows.forms.webbrowser" Then
                         ctrl.Dispose()
                         Exit For
                     End If
@@ -1142,14 +1143,14 @@ FirstConnect:
             If GPLCOMM.IsActive Then
                 Dim objmessage As TcpGplEdit.Communications.MessageObj = _
                     CType(GPLCOMM.GplShow(TcpGplEdit.Communications.Switch.lfc, ""), TcpGplEdit.Communications.MessageObj)
-                ' A Nothing reply ends silently, and exceptions are swallowed.
+                ' A Nothing reply ends silently, and exceptions are reported.
                 If objmessage Is Nothing Then Exit Sub
                 MessageBox.Show(objmessage.objData, "Controller Startup Log", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("Requires connection to controller.", "Not Connected.", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Controller Startup Log", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -1171,6 +1172,7 @@ FirstConnect:
         Dim F As New frmAbout
         F.Owner = Me
         F.ShowDialog()
+        F.Dispose()
 
     End Sub
 
