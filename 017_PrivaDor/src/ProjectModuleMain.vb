@@ -60,8 +60,8 @@ Module ProjectModuleMain
 #Region "Public Subroutines"
 
     ''' <summary>
-    ''' When the read fails, ReadDataIdInt returns 0, so high power is treated as already off and
-    ''' nothing is written.
+    ''' When the read fails, ReadDataIdInt returns 0 with status -999, so high power is not treated
+    ''' as already off.
     ''' </summary>
     Public Sub DisableHighPower(ByVal promptUser As Boolean)
         If Globals.GPLCOMM.IsActive Then
@@ -72,7 +72,7 @@ Module ProjectModuleMain
             Dim stt = 0
             Dim high_power_state As Integer = ReadDataIdInt(high_power_addr, unit1, unit2, arr_idx, stt)
             ' This skips the prompt and the write when the value is already 0.
-            If high_power_state = 0 Then Exit Sub
+            If high_power_state = 0 AndAlso stt = 0 Then Exit Sub
             If promptUser Then
                 If MessageBox.Show("Would you like to disable high power?", _
                     "Disable High Power?", MessageBoxButtons.YesNo) = DialogResult.No Then Exit Sub
@@ -220,8 +220,8 @@ Module ProjectModuleMain
 
     Public Function PutFile(ByVal mode As Resource, ByVal Fpath As String, _
              ByVal FName As String, ByVal FData As String) As Boolean
-        ' False is returned only when the user declines to overwrite or to connect. Otherwise the
-        ' result is True, even when FtpPutFile gave up, because FtpPutFile reports nothing back.
+        ' False is returned when the user declines to overwrite or to connect, or when the upload
+        ' gets a third 550 reply. Otherwise the result is True, even when the user declined a retry.
         PutFile = False
         Select Case mode
             Case Resource.PClocal, Resource.PClocalPrompt
@@ -259,7 +259,12 @@ Module ProjectModuleMain
                 End While
 
                 'Connected to controller, get Remote Resource and write the file
-                FtpPutFile(Fpath, FName, FData)
+                Try
+                    FtpPutFile(Fpath, FName, FData)
+                Catch ftpex As FTPException
+                    MessageBox.Show(ftpex.Message & ":" & ftpex.ReplyCode, "File Transfer Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Function
+                End Try
                 Thread.Sleep(200)
         End Select
         Return True
@@ -547,9 +552,9 @@ FldProjListExit:
     End Sub
 
     ''' <summary>
-    ''' Login failures are ignored and the listing is still attempted. Any exception stops the
-    ''' listing and returns the entries collected so far. The result is never Nothing, but it can be
-    ''' empty.
+    ''' Login failures are ignored and the listing is still attempted. Any exception is shown, stops
+    ''' the listing and returns the entries collected so far. The result is never Nothing, but it
+    ''' can be empty.
     ''' </summary>
     Public Function GetFTPDirectories(ByVal Path As String) As ArrayList
         Dim DirList As New ArrayList, FileInfo As pDirEntry
@@ -570,11 +575,12 @@ FldProjListExit:
                 End If
                 System.Console.WriteLine(DirEntry)
                 Dim DirEntArr() As String
-                ' Columns are split on runs of spaces and the last column is taken as the name, so
-                ' a name containing spaces keeps only its last word.
+                ' Columns are split on runs of spaces. The name is every column from the ninth on, or
+                ' the last column of a shorter line. The "total" summary line of a Unix listing is skipped.
                 DirEntArr = dirEntryToArray(DirEntry)
                 FilePath = DirEntArr(DirEntArr.Length - 1)
-                If FilePath = "." Or FilePath = ".." Then
+                If DirEntArr.Length > 9 Then FilePath = String.Join(" ", DirEntArr, 8, DirEntArr.Length - 8)
+                If FilePath = "." Or FilePath = ".." Or DirEntArr(0) = "total" Then
                     Continue For
                 End If
                 If DirEntArr.Length = 0 Then
@@ -595,7 +601,7 @@ FldProjListExit:
                 DirList.Add(FileInfo)
             Next
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Communication Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         GetFTPDirectories = DirList
     End Function
@@ -627,7 +633,7 @@ FldProjListExit:
         Dim FileData As String = ""
         Dim i As Integer = 0
         ' A 550 reply is tried three times in all, with 750 ms between attempts, and the third one
-        ' is rethrown to the caller. Any other FTPException ends the loop and returns "". A
+        ' is rethrown to the caller. Any other FTPException is shown, then ends the loop and returns "". A
         ' timeout that the user reconnects from resets the counter.
         While True
             Try
@@ -653,6 +659,8 @@ FldProjListExit:
                     Else
                         Throw ftpex
                     End If
+                Else
+                    MessageBox.Show(ftpex.Message & ":" & ftpex.ReplyCode, "Transfer Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             Catch ex As Exception
                 Dim eRetry As Boolean = False
@@ -819,7 +827,7 @@ FldProjListExit:
         Dim i = 0
         Dim unitFile As StreamWriter = Nothing
         ' No Login is issued here, so the FTP session must already be logged in. A 550 reply is
-        ' tried three times and then given up without a message. Other FTP errors, and errors that
+        ' tried three times and then rethrown to the caller. Other FTP errors, and errors that
         ' are not timeouts, ask the user, and the loop repeats for as long as the user chooses
         ' Yes.
         While True
@@ -841,7 +849,7 @@ FldProjListExit:
                         Thread.Sleep(750)
                         Continue While
                     Else
-                        GoTo FtpPutFileExit
+                        Throw myftpex
                     End If
                 Else
                     If MessageBox.Show(myftpex.Message & " :" & myftpex.ReplyCode & vbCrLf & _
