@@ -94,7 +94,7 @@ Public Class RobotAxisSelect
             Next
 
             SelectedRobot = 1
-            cbRobotSel.SelectedIndex = 0
+            If cbRobotSel.Items.Count > 0 Then cbRobotSel.SelectedIndex = 0
             cbRobotSel.Items.Clear()
             For Index = 1 To NumberOfRobots
                 Dim ItemString As String
@@ -103,8 +103,8 @@ Public Class RobotAxisSelect
             Next
 
             ' Setting the index raises cbRobotSel_SelectedIndexChanged, which loads the motors of
-            ' robot 1; at least one robot must be reported.
-            cbRobotSel.SelectedIndex = SelectedRobot - 1
+            ' robot 1; with no robots reported the list stays empty and nothing is selected.
+            If cbRobotSel.Items.Count > 0 Then cbRobotSel.SelectedIndex = SelectedRobot - 1
         End If
     End Sub
 
@@ -162,7 +162,12 @@ Public Class RobotAxisSelect
             SelectedAxis = cbAxisSel.SelectedIndex + 1
             ' The chosen motor is written to the controller before its state is read and the event
             ' is raised.
-            WriteDataID(14500, SelectedRobot, 0, 0, CStr(SelectedAxis))
+            Try
+                WriteDataID(14500, SelectedRobot, 0, 0, CStr(SelectedAxis))
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Wizard Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End Try
             If ReadDataIdInt(2013, SelectedRobot, 0, SelectedAxis, 0) = 1 Then
                 AxisIsValid = True
             Else
@@ -207,7 +212,7 @@ Public Class RobotAxisSelect
                 DataIdObj.objDataValue = Value
                 GPLCOMM.DataIdPut(DataIdObj)
             Catch ex As Exception
-
+                Throw
             End Try
         End If
     End Sub
