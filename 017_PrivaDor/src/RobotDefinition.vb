@@ -105,8 +105,10 @@ Public Class RobotDefinition
     End Property
     Public Property NumAxis() As Integer
         Get
-            ' cbRobNumAxes is editable, so its Text must hold a number here.
-            Return CInt(cbRobNumAxes.Text)
+            ' cbRobNumAxes is editable, so its Text may not hold a number; 0 is returned then.
+            Dim n As Integer
+            Integer.TryParse(cbRobNumAxes.Text, n)
+            Return n
         End Get
         Set(ByVal Value As Integer)
             cbRobNumAxes.Text = Value
@@ -139,7 +141,7 @@ Public Class RobotDefinition
         Next
         ' Example: picking Encoder Only (module 7, max 1) while 4 is shown leaves a list of just
         ' 1, and the text becomes 1.
-        If cbRobNumAxes.Text > mNumAxis Then
+        If NumAxis > mNumAxis Then
             cbRobNumAxes.Text = mNumAxis
         End If
 
