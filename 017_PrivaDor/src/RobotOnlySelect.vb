@@ -74,7 +74,7 @@ Public Class RobotOnlySelect
             SelectedRobot = 1
 
             ' Initialize controls.
-            Me.cbRobotSel.SelectedIndex = 0
+            If (Me.cbRobotSel.Items.Count > 0) Then Me.cbRobotSel.SelectedIndex = 0
 
             ' Robot Pull-down world.
             Me.cbRobotSel.Items.Clear()
@@ -84,7 +84,9 @@ Public Class RobotOnlySelect
             Next
             ' The list is 0-based and robots are 1-based, so robot 1 is entry 0. Setting the index
             ' raises SelectedIndexChanged, which reports the robot to the host.
-            Me.cbRobotSel.SelectedIndex = SelectedRobot - 1
+            If (Me.cbRobotSel.Items.Count > 0) Then
+                Me.cbRobotSel.SelectedIndex = SelectedRobot - 1
+            End If
 
         End If
 
