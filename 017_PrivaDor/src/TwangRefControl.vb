@@ -16,6 +16,7 @@ Public Class TwangRefControl
     Private SelectedRobot As Integer
     Private SelectedAxis As Integer
     Private noUpdate As Boolean = False
+    Private WriteFailed As Boolean = False
     Private SelectedMode As GplOperationMode = GplOperationMode.StandardTwangRef
     Private StartAngle As Integer = 0
     Public Enum TwangType
@@ -81,7 +82,10 @@ Public Class TwangRefControl
     Private Function ValidateInput(ByVal input As String) As Boolean
         ' IsNumeric accepts decimals such as 12.5, which CInt then rounds.
         If Not (IsNumeric(input)) Then
+            ' noUpdate stops the LostFocus raised by the dialog from showing it a second time.
+            noUpdate = True
             MessageBox.Show("Numeric Values Only", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            noUpdate = False
             ValidateInput = False
             Exit Function
         Else
@@ -94,10 +98,17 @@ Public Class TwangRefControl
             Dim txt As TextBox = CType(sender, TextBox)
             If txt.Text.Length <> 0 Then
                 If ValidateInput(txt.Text) Then
-                    ' The slider is set before the write, so a value outside 0 to 150 throws here
-                    ' and writePercent does not run.
-                    tbPercent.Value = CInt(txt.Text)
-                    writePercent(CInt(txt.Text))
+                    ' A value outside the slider range is rejected before the slider is set, so
+                    ' writePercent does not run for it.
+                    Dim v As Double = CDbl(txt.Text)
+                    If v < tbPercent.Minimum OrElse v > tbPercent.Maximum Then
+                        noUpdate = True
+                        MessageBox.Show("Value must be between " & tbPercent.Minimum & " and " & tbPercent.Maximum, "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        noUpdate = False
+                    Else
+                        tbPercent.Value = CInt(v)
+                        writePercent(CInt(v))
+                    End If
                 End If
             End If
         End If
@@ -120,7 +131,10 @@ Public Class TwangRefControl
                 DataWrite.objArrayIdx = ArrayIdx : DataWrite.objDataValue = Value
                 GPLCOMM.DataIdPut(DataWrite)
             Catch exp As Exception
-
+                WriteFailed = True
+                noUpdate = True
+                MessageBox.Show(exp.Message, "Communication Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                noUpdate = False
             End Try
         End If
     End Sub
@@ -164,8 +178,9 @@ Public Class TwangRefControl
         Dim Stt As Integer
         If Me.CommutationType = TwangType.StandardTwangref Then
             Dim Ret As Integer = ReadDataIdInt(14052, 0, 0, 0, Stt)
-            ' A zero from ReadDataIdInt ends the test, and that includes a failed read (Stt =
-            ' -999) or an inactive link, since both return 0 as well.
+            If Stt <> 0 Then Exit Sub
+            ' A failed read (Stt = -999) waits for the next tick; otherwise a zero ends the test,
+            ' and that includes an inactive link, which returns 0 with Stt left at 0.
             If Ret = 0 Then
                 TimerStepTest.Enabled = False
                 updateStatus()
@@ -177,6 +192,7 @@ Public Class TwangRefControl
             End If
         Else
             Dim Ret As Integer = ReadDataIdInt(14058, 0, 0, 0, Stt)
+            If Stt <> 0 Then Exit Sub
             If Ret = 0 Then
                 TimerStepTest.Enabled = False
                 updateStatus()
@@ -234,6 +250,7 @@ Public Class TwangRefControl
         ' The test only starts when 14000 reads exactly 1; any other value, including 0 from a
         ' failed read, returns without a message.
         If ReadDataIdInt(14000, 0, 0, 0, Stt) <> 1 Then Exit Sub
+        WriteFailed = False
         SetStatus(TestStates.EnableAmp)
         WriteDataID(14001, 0, 0, 0, CStr(1))
         'write the commutation start angle
@@ -247,6 +264,10 @@ Public Class TwangRefControl
         Else
             StartAngle = ReadDataIdInt(10760, SelectedRobot, 0, SelectedAxis, Stt)
             WriteDataID(14058, 0, 0, 0, CStr(StartAngle))
+        End If
+        If WriteFailed Then
+            ClearTest()
+            Exit Sub
         End If
         SetStatus(TestStates.TwangReference)
         ' This blocks the UI thread for 2 s before polling starts every 400 ms; SetStatus already
