@@ -103,7 +103,8 @@ Public Class TwangSetup
     End Function
 
     ''' <summary>
-    ''' Nothing is sent while GPLCOMM is inactive. A failed put is not reported to the caller.
+    ''' Nothing is sent while GPLCOMM is inactive. A failed put is shown to the user, not reported
+    ''' to the caller.
     ''' </summary>
     Private Sub WriteDataID(ByVal DataID As Integer, ByVal Unit1 As Integer, ByVal Unit2 As Integer, ByVal ArrayIdx As Integer, ByVal Value As String)
         If GPLCOMM.IsActive Then
@@ -116,7 +117,7 @@ Public Class TwangSetup
                 CDID.objDataValue = Value
                 GPLCOMM.DataIdPut(CDID)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Data Write Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub
