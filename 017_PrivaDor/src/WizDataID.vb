@@ -137,7 +137,9 @@ Public Property GPLSetDescription() As String
 
     Private Function ValidateInput(ByVal input As String) As Boolean
         If IsNumeric(input) = False Then
+            noUpdate = True
             MessageBox.Show("Numeric Values Only", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            noUpdate = False
             Return False
         End If
         Return True
@@ -146,13 +148,20 @@ Public Property GPLSetDescription() As String
     Private Sub WriteDataID(ByVal index As Integer, ByVal value As String)
         If GPLCOMM.IsActive Then
             Dim sendValue As String
-            If isInteger = True Then
-                ' CInt rounds half to even, so "2.5" is sent as "2" and "3.5" as "4"; values
-                ' outside the Integer range raise an OverflowException.
-                sendValue = CStr(CInt(value))
-            Else
-                sendValue = CStr(CSng(value))
-            End If
+            Try
+                If isInteger = True Then
+                    ' CInt rounds half to even, so "2.5" is sent as "2" and "3.5" as "4"; values
+                    ' outside the Integer range are reported below and not sent.
+                    sendValue = CStr(CInt(value))
+                Else
+                    sendValue = CStr(CSng(value))
+                End If
+            Catch ex As OverflowException
+                noUpdate = True
+                MessageBox.Show("Value Out Of Range", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+                noUpdate = False
+                Return
+            End Try
             Dim TXD As New TcpGplEdit.Communications.DataIDObj
 
             TXD.objDataUnit1 = Unit1Index
