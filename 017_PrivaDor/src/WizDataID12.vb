@@ -288,7 +288,8 @@ Public Class WizDataID12
 
     ''' <summary>
     ''' Setting noUpdate first keeps a forced value from being written back when the box later loses
-    ''' focus. An Index outside 1 to 12 changes no box, but the flag is still set.
+    ''' focus, until the next key press in a box clears it. An Index outside 1 to 12 changes no
+    ''' box, but the flag is still set.
     ''' </summary>
     Public Sub GPLForceValue(ByVal Index As Integer, ByVal Value As String)
 
@@ -460,7 +461,9 @@ Public Class WizDataID12
     Private Function ValidateInput(ByVal input As String) As Boolean
 
         If Not IsNumeric(input) Then
+            noUpdate = True
             MessageBox.Show("Numeric Values Only", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            noUpdate = False
             Return False
         End If
         Return True
@@ -472,15 +475,22 @@ Public Class WizDataID12
 
         If GPLCOMM.IsActive Then
             ' CInt rounds halves to even, so "2.5" is sent as 2 and "3.5" as 4. Text outside the
-            ' Int32 range throws OverflowException here.
-            If isInteger Then
-                DataVal = CStr(CInt(value))
-            Else
-                ' Single keeps about seven significant digits, so "0.123456789" is sent as
-                ' "0.1234568". CSng and CStr both follow the current culture for the decimal
-                ' separator.
-                DataVal = CStr(CSng(value))
-            End If
+            ' Int32 range is reported and nothing is sent.
+            Try
+                If isInteger Then
+                    DataVal = CStr(CInt(value))
+                Else
+                    ' Single keeps about seven significant digits, so "0.123456789" is sent as
+                    ' "0.1234568". CSng and CStr both follow the current culture for the decimal
+                    ' separator.
+                    DataVal = CStr(CSng(value))
+                End If
+            Catch ex As OverflowException
+                noUpdate = True
+                MessageBox.Show("Value Out Of Range", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                noUpdate = False
+                Exit Sub
+            End Try
             Dim ComDat As New TcpGplEdit.Communications.DataIDObj()
             ComDat.objDataUnit1 = Unit1Index
             ' With an axis selected, the axis is the array index. Otherwise the channel number is
@@ -561,6 +571,7 @@ Public Class WizDataID12
     Private Sub txtCh_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCh1.KeyDown, txtCh2.KeyDown, txtCh3.KeyDown, txtCh4.KeyDown, txtCh5.KeyDown, txtCh6.KeyDown, txtCh7.KeyDown, txtCh8.KeyDown, txtCh9.KeyDown, txtch10.KeyDown, txtch11.KeyDown, txtch12.KeyDown
         ' Enter runs the same write path. The box keeps focus, so leaving it afterward sends the
         ' same value again. e is passed as Nothing, which the handler never reads.
+        noUpdate = False
         Select Case e.KeyCode
             Case Keys.Return
                 txtCh_LostFocus(sender, Nothing)
