@@ -91,15 +91,18 @@ Public Class WizDataIDAdjust
 
             Dim objGPLDataId As New TcpGplEdit.Communications.DataIDObj
             objGPLDataId.objDataUnit1 = Unit1Index
+            objGPLDataId.objDataUnit2 = Unit2Index
             objGPLDataId.objArrayIdx = ArrayIndex
             objGPLDataId.objDataID = dataID
             GPLCOMM.DataIdGet(objGPLDataId)
             txtCh1.Text = objGPLDataId.objDataValue
 
             Try
-                ' With no entry selected the combo text is empty and fails conversion, so the step
-                ' falls back to 0.001.
-                AdjustAmount = CType(cbAmount.Text, Single)
+                ' With no entry selected the combo text is empty, so the current step is kept;
+                ' text that fails conversion makes the step fall back to 0.001.
+                If cbAmount.Text.Length <> 0 Then
+                    AdjustAmount = CType(cbAmount.Text, Single)
+                End If
             Catch ex As System.Exception
                 AdjustAmount = 0.001
             End Try
@@ -111,8 +114,10 @@ Public Class WizDataIDAdjust
 
         Select Case IdType
             Case WizDataIDAdjust.GplDataIdType.tySingle, WizDataIDAdjust.GplDataIdType.tyInteger
-                If (Not IsNumeric(input)) Then
+                If (Not IsNumeric(input)) OrElse (IdType = WizDataIDAdjust.GplDataIdType.tyInteger AndAlso (CDbl(input) < Integer.MinValue OrElse CDbl(input) > Integer.MaxValue)) Then
+                    noUpdate = True
                     MessageBox.Show("Numeric Values Only", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    noUpdate = False
                     Return False
                 Else
                     Return True
@@ -184,9 +189,9 @@ Public Class WizDataIDAdjust
     End Sub
 
     Private Sub btnPlus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlus.Click
-        If noUpdate = False Then
+        If noUpdate = False AndAlso IsNumeric(txtCh1.Text) Then
             Dim lVal As Single
-            ' Throws if the text is empty or not a number.
+            ' Does nothing if the text is empty or not a number.
             lVal = CType(txtCh1.Text, Single)
 
             lVal += AdjustAmount
@@ -205,7 +210,7 @@ Public Class WizDataIDAdjust
     End Sub
 
     Private Sub btnMinus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMinus.Click
-        If noUpdate = False Then
+        If noUpdate = False AndAlso IsNumeric(txtCh1.Text) Then
             Dim lVal As Single
             lVal = CType(txtCh1.Text, Single)
 
