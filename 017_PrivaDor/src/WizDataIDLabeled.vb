@@ -221,7 +221,9 @@ Public Class WizDataIDLabeled
 
     Private Function ValidateInput(ByVal input As String) As Boolean
         If IsNumeric(input) = False Then
+            noUpdate = True
             MessageBox.Show("Numeric Values Only", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            noUpdate = False
             Return False
         Else
             Return True
@@ -237,7 +239,14 @@ Public Class WizDataIDLabeled
         If isInteger = True Then
             ' Both conversions assume ValidateInput passed. The result is stored back as text, so
             ' in integer mode "2.6" is sent as "3".
-            tempValue = CType(value, Integer)
+            Try
+                tempValue = CType(value, Integer)
+            Catch ex As OverflowException
+                noUpdate = True
+                MessageBox.Show("Value Out Of Range", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                noUpdate = False
+                Exit Sub
+            End Try
         Else
             tempValue = CType(value, Single)
         End If
@@ -286,7 +295,7 @@ Public Class WizDataIDLabeled
     End Function
 
     Private Sub txtCh_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCh3.LostFocus, txtCh2.LostFocus, txtCh1.LostFocus, txtCh4.LostFocus
-        If noUpdate = True Then
+        If noUpdate = True Or isReadOnly = True Then
             Exit Sub
         End If
         Dim tempBox As TextBox
