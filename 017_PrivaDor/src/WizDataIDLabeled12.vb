@@ -422,7 +422,9 @@ Public Class WizDataIDLabeled12
         ' IsNumeric follows the current culture, so the decimal separator depends on regional
         ' settings. CInt and CSng parse with the same rules.
         If IsNumeric(input) = False Then
+            noUpdate = True
             MessageBox.Show("Numeric Values Only", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            noUpdate = False
             Return False
         End If
         Return True
@@ -434,12 +436,19 @@ Public Class WizDataIDLabeled12
         If GPLCOMM.IsActive Then
             Dim WriteValue As String
             ' CInt rounds half to even, so "2.5" is written as 2 and "3.5" as 4. A number outside
-            ' the Integer range throws OverflowException here.
-            If isInteger Then
-                WriteValue = CStr(CInt(value))
-            Else
-                WriteValue = CStr(CSng(value))
-            End If
+            ' the Integer range is reported and nothing is written.
+            Try
+                If isInteger Then
+                    WriteValue = CStr(CInt(value))
+                Else
+                    WriteValue = CStr(CSng(value))
+                End If
+            Catch ex As OverflowException
+                noUpdate = True
+                MessageBox.Show("Value Out Of Range", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+                noUpdate = False
+                Exit Sub
+            End Try
             Dim Data As New TcpGplEdit.Communications.DataIDObj
             With Data
                 .objDataUnit1 = Me.Unit1Index
@@ -502,8 +511,8 @@ Public Class WizDataIDLabeled12
         Return 0
     End Function
 
-    Private Sub txtCh_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCh1.LostFocus, txtCh2.LostFocus, txtCh3.LostFocus, txtCh4.LostFocus, txtCh7.LostFocus, txtCh8.LostFocus, txtCh9.LostFocus, txtCh10.LostFocus, txtCh11.LostFocus, txtCh12.LostFocus
-        If noUpdate = True Then Exit Sub
+    Private Sub txtCh_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCh1.LostFocus, txtCh2.LostFocus, txtCh3.LostFocus, txtCh4.LostFocus, txtCh5.LostFocus, txtCh6.LostFocus, txtCh7.LostFocus, txtCh8.LostFocus, txtCh9.LostFocus, txtCh10.LostFocus, txtCh11.LostFocus, txtCh12.LostFocus
+        If noUpdate = True Or isReadOnly = True Then Exit Sub
         Dim Box As TextBox
         Box = CType(sender, TextBox)
         ' An empty box is ignored, so clearing a box never writes anything to the controller.
@@ -535,7 +544,7 @@ Public Class WizDataIDLabeled12
         UpdateDataIDDisplay()
     End Sub
 
-    Private Sub txt_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCh1.KeyPress, txtCh2.KeyPress, txtCh3.KeyPress, txtCh4.KeyPress
+    Private Sub txt_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCh1.KeyPress, txtCh2.KeyPress, txtCh3.KeyPress, txtCh4.KeyPress, txtCh5.KeyPress, txtCh6.KeyPress, txtCh7.KeyPress, txtCh8.KeyPress, txtCh9.KeyPress, txtCh10.KeyPress, txtCh11.KeyPress, txtCh12.KeyPress
         If isReadOnly = True Then
             e.Handled = True
         End If
