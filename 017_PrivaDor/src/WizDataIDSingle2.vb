@@ -78,6 +78,7 @@ Public Class WizDataIDSingle2
         If IsConnected Then
             Dim DataIDObj As New Communications.DataIDObj
             DataIDObj.objDataUnit1 = Unit1Index
+            DataIDObj.objDataUnit2 = Unit2Index
             DataIDObj.objArrayIdx = ArrayIndex
             DataIDObj.objDataID = dataID
             GPLCOMM.DataIdGet(DataIDObj)
@@ -98,7 +99,9 @@ Public Class WizDataIDSingle2
         Select Case IdType
             Case GplDataIdType.tyInteger, GplDataIdType.tySingle
                 If Not IsNumeric(input) Then
+                    noUpdate = True
                     MessageBox.Show("Numeric Values Only", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    noUpdate = False
                     Return False
                 End If
         End Select
