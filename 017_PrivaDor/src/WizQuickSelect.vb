@@ -17,6 +17,8 @@ Public Class WizQuickSelect
 
     Public Event GPLLaunchWizard(ByVal wizard As WizSelect.wizTypes)
 
+    Private mRetrieveOk As Boolean = False
+
     Private Sub InitControl()
         Dim success As Boolean = False
 
@@ -31,23 +33,24 @@ Public Class WizQuickSelect
             Try
                 If IO.File.Exists(GDSSharedPath() & "Oem\oem_QuickWelcome.rtf") Then
                     RetrieveFile(GDSSharedPath() & "Oem\oem_QuickWelcome.rtf")
-                    success = True
+                    success = mRetrieveOk
                 End If
             Catch ex As System.Exception
 
             End Try
         End If
-        ' The default welcome text loads when not OEM, when the OEM file is absent, or when
-        ' checking for it threw.
+        ' The default welcome text loads when not OEM, when the OEM file is absent or cannot be
+        ' read, or when checking for it threw.
         If Not success Then
             RetrieveFile(AppDir & "\defaults\GCUQuickWelcome.rtf")
         End If
 
     End Sub
     Private Sub RetrieveFile(ByVal FileName As String)
-        Dim TextStreamReader As IO.StreamReader
+        Dim TextStreamReader As IO.StreamReader = Nothing
         Dim sData As String = ""
 
+        mRetrieveOk = False
         Try
             rtWizardInfo.Clear()
 
@@ -59,11 +62,15 @@ Public Class WizQuickSelect
             rtWizardInfo.SelectionStart = 1
             rtWizardInfo.SelectionLength = 0
 
-            TextStreamReader.Close()
+            mRetrieveOk = True
         Catch ex As Exception
             MessageBox.Show(Me.ParentForm, ex.Message & vbCrLf & _
                 "File: " & System.IO.Path.GetFileName(FileName), _
                 "File Access Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If TextStreamReader IsNot Nothing Then
+                TextStreamReader.Close()
+            End If
         End Try
 
         Dim sPath As String = AppDir

@@ -6,6 +6,7 @@ Public Class WizSelect
 
 #Region "Member Variables"
     Public Event GPLLaunchWizard(ByVal wizard As wizTypes)
+    Private mRetrieveOk As Boolean = False
 #End Region
 
     ''' <summary>
@@ -57,8 +58,8 @@ Public Class WizSelect
                 ' If the OEM text exists, use it to replace the default intro shown in the rich edit control
                 ' on the welcome screen
                 RetrieveFile(GDSSharedPath() & "Oem\oem_AdvancedWelcome.rtf")
-                ' Successful finding the OEM-specific file means no need to do other processing, so set flag to true
-                OemIntroTextFound = True
+                ' Successfully reading the OEM-specific file means no need to do other processing, so set flag to true
+                OemIntroTextFound = mRetrieveOk
             End If
         End If
 
@@ -70,10 +71,11 @@ Public Class WizSelect
     End Sub
 
     Private Sub RetrieveFile(ByVal FileName As String)
-        Dim FileStr As StreamReader
+        Dim FileStr As StreamReader = Nothing
         Dim rtfText As String = ""
         Dim appPath As String
 
+        mRetrieveOk = False
         Try
             rtWizardInfo.Clear()
 
@@ -85,12 +87,16 @@ Public Class WizSelect
             rtWizardInfo.SelectionStart = 1
             rtWizardInfo.SelectionLength = 0
 
-            FileStr.Close()
+            mRetrieveOk = True
 
         Catch excp As Exception
             ' This runs from the constructor, before the control is on a form, so ParentForm is
             ' Nothing and the box has no owner.
             MessageBox.Show(Me.ParentForm, excp.Message & vbCrLf & "File: " & Path.GetFileName(FileName), "File Access Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If FileStr IsNot Nothing Then
+                FileStr.Close()
+            End If
         End Try
         appPath = AppDir
     End Sub
