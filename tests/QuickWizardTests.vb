@@ -92,4 +92,24 @@ Public Class QuickWizardTests
         wiz.Dispose()
         back.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub TwoRobotsWithOnlyTheFirstRobotsFilesLoadEveryRobotOrNoConfiguration()
+        Dim sample As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "PacConfig"))
+        ' controller.pac names two robots (116 = 1,1); robot02.pac and calib02.pac are missing.
+        Dim dir As String = NewFolder(New String()() {
+            New String() {"Models.pat", Patterns},
+            New String() {"controller.pac", File.ReadAllText(Path.Combine(sample, "controller.pac")).Replace("module"" = 1,0", "module"" = 1,1")},
+            New String() {"robot01.pac", File.ReadAllText(Path.Combine(sample, "robot01.pac"))},
+            New String() {"calib01.pac", File.ReadAllText(Path.Combine(sample, "calib01.pac"))}})
+        ' The robot wizard holds an entry for each robot, the map wizard takes no configuration.
+        Dim wiz As wzdQuickRobot = LoadedWizard(dir)
+        Assert.Equal(2, wiz.CdObject.NumOfRobots)
+        Assert.Equal(2, wiz.CdObject.RobotPacArray.Count)
+        Dim map As New wzdQuickMap
+        map.GPLGetConfiguration(wzdQuickMap.OperationMode.SpecifiedConfiguration, dir)
+        Assert.Null(map.CdObject)
+        wiz.Dispose()
+        map.Dispose()
+    End Sub
 End Class

@@ -177,7 +177,7 @@ SkipSave:
     ''' <summary>
     ''' Builds a new CdObject from controller.pac and the robotNN/calibNN.pac files in the source
     ''' chosen by Mode. Errors are swallowed and a decode failure returns early, so callers detect
-    ''' failure by an empty controllerPAC.DataIDs.
+    ''' failure by a Nothing CdObject or an empty controllerPAC.DataIDs.
     ''' </summary>
     Public Sub GPLGetConfiguration(ByVal Mode As OperationMode, _
                                    ByVal filePath As String)
@@ -224,6 +224,7 @@ SkipSave:
                 GetFile(LoadResource, FileLoadPath & "calib" & "0" & (n + 1).ToString & ".pac", califile)
                 If califile.Length() > 0 Then
                     If Not rd.CalibPAC.DecodeData(califile) Then
+                        CdObject = Nothing
                         Exit Sub
                     End If
                     If Mode = OperationMode.NewConfiguration Then
@@ -233,6 +234,7 @@ SkipSave:
                 End If
                 If s.Length() > 0 Then
                     If Not rd.RobotPAC.DecodeData(s) Then
+                        CdObject = Nothing
                         Exit Sub
                     End If
                     If Mode = OperationMode.NewConfiguration Then
@@ -245,8 +247,12 @@ SkipSave:
                 End If
                 rd.AddDataID2009()
             Next n
+            If CdObject.RobotPacArray.Count < CdObject.NumOfRobots Then
+                CdObject = Nothing
+            End If
 
         Catch ex As Exception
+            CdObject = Nothing
         End Try
 
     End Sub
@@ -410,8 +416,9 @@ SkipSave:
                                         " axis " & (AxisCtr + 1)
                         GoTo PopupWarning
                     End If
-                    ' Valid entries skip the error labels below; only the GoTo paths fall into
-                    ' them.
+                    ' Valid entries are marked configured and skip the error labels below; only
+                    ' the GoTo paths fall into them.
+                    rd.AxisIsConfigured(AxisCtr) = True
                     Continue For
 DuplicateEntryError2010:
                     error_message = "Duplicate map entry for robot " & rd.RobotNum & _
@@ -435,8 +442,9 @@ PopupWarning:
                         bOK = False
                     End If
                     okSoFar = okSoFar And bOK
-                    ' This runs for every axis, so each check rewrites AxisIsConfigured for the
-                    ' whole map, including the calls made with bPopUp False.
+                    ' With the assignment before Continue For, every axis is written, so each
+                    ' check rewrites AxisIsConfigured for the whole map, including the calls
+                    ' made with bPopUp False.
                     rd.AxisIsConfigured(AxisCtr) = bOK
                 Next
             Next
@@ -586,12 +594,14 @@ PopupWarning:
                     ' names directly.
                     SpecifiedLoadFilePath = fbFolder.SelectedPath() & "\"
                 End If
+            Else
+                WizMode = OperationMode.NewConfiguration
             End If
         End If
         GPLGetConfiguration(WizMode, SpecifiedLoadFilePath)
 
-        ' GPLGetConfiguration swallows its errors, so an empty DataIDs collection is the only sign
-        ' the load failed. Cancelling keeps the wizard on this page.
+        ' GPLGetConfiguration swallows its errors, so a Nothing CdObject or an empty DataIDs
+        ' collection is the only sign the load failed. Cancelling keeps the wizard on this page.
         If CdObject Is Nothing OrElse CdObject.controllerPAC.DataIDs.Count = 0 Then
             MessageBox.Show("Failed to load configuration files.", _
                             "Warning!", _
