@@ -240,6 +240,7 @@ Error1:
                 GetFile(source, baseDir & "calib0" & CStr(ii + 1) & ".pac", sCalib)
                 If sCalib.Length > 0 Then
                     If Not rDef.CalibPAC.DecodeData(sCalib) Then
+                        CdObject = Nothing
                         Exit Sub
                     End If
                     If Mode = OperationMode.NewConfiguration Then
@@ -249,22 +250,23 @@ Error1:
                 End If
                 If sFileContents.Length > 0 Then
                     If Not rDef.RobotPAC.DecodeData(sFileContents) Then
+                        CdObject = Nothing
                         Exit Sub
                     End If
                     If Mode = OperationMode.NewConfiguration Then
                         rDef.RobotPAC.SetHeaderField("System software", "Guidance Configuration Utility.  Version " & assemblyVersion)
                         rDef.RobotPAC.SetHeaderField("File creation date", Now)
                     End If
-                    ' Only robots whose robot file is non-empty are added. Later code indexes
-                    ' RobotPacArray by robot number minus one.
-                    CdObject.RobotPacArray.Add(rDef)
                 End If
+                ' Every robot is added, even with an empty robot file. Later code indexes
+                ' RobotPacArray by robot number minus one.
+                CdObject.RobotPacArray.Add(rDef)
                 rDef.AddDataID2009() 'Initialize robot encoder type
             Next
         Catch excp As Exception
-            ' Any exception ends loading without reporting. CdObject keeps whatever had been
-            ' loaded.
-            Dim s As String = excp.Message
+            ' Any exception ends loading. CdObject is cleared, as on a robot or calib decode
+            ' failure, so the caller reports the failed load.
+            CdObject = Nothing
         End Try
     End Sub
 

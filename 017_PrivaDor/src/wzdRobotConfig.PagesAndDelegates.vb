@@ -234,7 +234,7 @@ Partial Public Class wzdRobotConfig
                 If CdObject.controllerPAC.DecodeData(TFileData) = False Then Exit Sub                'decode controller.pac files
             End If
             ' The robot count comes from controller.pac before any robot file is read, so it can
-            ' exceed the number of entries actually added.
+            ' exceed the number of entries added when a robot file fails to decode.
             Me.NumberOfRobots = CdObject.NumOfRobots
             Dim i As Integer
             For i = 0 To CdObject.NumOfRobots - 1
@@ -253,11 +253,10 @@ Partial Public Class wzdRobotConfig
 
                 If TFileData.Length > 0 Then
                     If Rd.RobotPAC.DecodeData(TFileData) = False Then Exit Sub
-
-                    ' A robot whose file comes back empty is not added. Later robots then move
-                    ' down one position, so RobotPacArray(ID - 1) no longer matches robot ID.
-                    CdObject.RobotPacArray.Add(Rd)
                 End If
+                ' Every robot is added, even with an empty robot file, so RobotPacArray(ID - 1)
+                ' matches robot ID.
+                CdObject.RobotPacArray.Add(Rd)
              
             Next
   
