@@ -249,6 +249,12 @@ Partial Public Class wzdRobotConfig
             NoOfRobots1 = CdObject.NumOfRobots
 
             cbRobotSelectEncoderType.Items.Clear()
+            If NoOfRobots1 = 0 Then
+                MessageBox.Show("There must be at least one robot defined with valid Kinematics." & vbNewLine &
+                                "Please verify robot configuration and try again.", "Invalid Robot Configuration", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Wizard1.SelectedPage = RobotDef
+                Return
+            End If
             For loopIdx = 1 To NoOfRobots1
                 Dim theDef As RobotDef
                 Dim robString As String
@@ -257,8 +263,8 @@ Partial Public Class wzdRobotConfig
                 cbRobotSelectEncoderType.Items.Add(robString)
             Next
             ' SelectedRobot is set here because the update call that follows reads it to show
-            ' robot 1. This page has no zero-robot check, so setting SelectedIndex to 0 needs at
-            ' least one robot in the list.
+            ' robot 1. The zero-robot check above leaves at least one robot in the list when
+            ' SelectedIndex is set to 0.
             SelectedRobot = 1
             cbRobotSelectEncoderType.SelectedIndex = 0
 
@@ -270,6 +276,12 @@ Partial Public Class wzdRobotConfig
             NoOfRobots1 = CdObject.NumOfRobots
 
             cbRobotSelectAmplifierType.Items.Clear()
+            If NoOfRobots1 = 0 Then
+                MessageBox.Show("There must be at least one robot defined with valid Kinematics." & vbNewLine &
+                                "Please verify robot configuration and try again.", "Invalid Robot Configuration", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Wizard1.SelectedPage = RobotDef
+                Return
+            End If
             For loopIdx = 1 To NoOfRobots1
                 Dim theDef As RobotDef
                 Dim robString As String
@@ -288,8 +300,7 @@ Partial Public Class wzdRobotConfig
             NoOfRobots1 = CdObject.NumOfRobots
 
             cbRobotSelect4.Items.Clear()
-            ' Only the motor page checks for zero robots, and it sends the user back to robot
-            ' definition.
+            ' With zero robots, the user is sent back to robot definition.
             If NoOfRobots1 = 0 Then
                 MessageBox.Show("There must be at least one robot defined with valid Kinematics." & vbNewLine &
                                 "Please verify robot configuration and try again.", "Invalid Robot Configuration", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -344,7 +355,7 @@ Partial Public Class wzdRobotConfig
                 updaterobotselect6()
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Node Mapping", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Else
             If NodeForm IsNot Nothing Then
