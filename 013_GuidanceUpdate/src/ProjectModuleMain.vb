@@ -424,9 +424,8 @@ Module ProjectModuleMain
                         Thread.Sleep(750)
                         Continue Do
                     End If
-                    Throw ftpEx
                 End If
-                ' Any other FTP reply is rethrown to the caller.
+                ' Any other FTP reply is rethrown to the caller at once.
                 Throw ftpEx
             Catch ex As Exception
                 Dim retry As Boolean = False
