@@ -1627,7 +1627,6 @@ RetryBackup:
 
             End If
 
-            iRetry = 0
             Throw (ex)
 
         Catch ex As Exception
