@@ -9,6 +9,26 @@ Public Class GuidanceUpdateTests
         Return target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
     End Function
 
+    ''' <summary>
+    ''' The arguments for /usr/bin/python3 that serve root over FTP on host and port (pyftpdlib) with
+    ''' the given rights. Like the controller, the server takes "\" between folders.
+    ''' </summary>
+    Private Shared Function FtpArgs(ByVal host As String, ByVal port As String, ByVal root As String, ByVal perm As String) As String
+        Dim script As String = String.Join(vbLf,
+            "import sys",
+            "from pyftpdlib.authorizers import DummyAuthorizer",
+            "from pyftpdlib.handlers import FTPHandler",
+            "from pyftpdlib.servers import FTPServer",
+            "from pyftpdlib.filesystems import AbstractedFS",
+            "class FS(AbstractedFS):",
+            "    def ftpnorm(self, p): return AbstractedFS.ftpnorm(self, p.replace(chr(92), '/'))",
+            "a = DummyAuthorizer(); a.add_user(sys.argv[2], sys.argv[3], sys.argv[4], perm=sys.argv[6])",
+            "FTPHandler.authorizer = a; FTPHandler.abstracted_fs = FS",
+            "FTPServer((sys.argv[5], int(sys.argv[1])), FTPHandler).serve_forever()")
+        Return "-c """ & script.Replace("""", "\""") & """ " & port & " " & GuidanceUpdate.ProjectModuleMain.userName & " " &
+            GuidanceUpdate.ProjectModuleMain.userPassword & " """ & root & """ " & host & " " & perm
+    End Function
+
     <Fact>
     Public Sub DataSetSavedAndLoadedGivesTheSameDataSet()
         Dim first As String = Path.GetTempFileName()
@@ -108,6 +128,98 @@ Public Class GuidanceUpdateTests
                 Assert.Contains("gpl.bin - Failed", log)
                 Assert.DoesNotContain("command connection", log)
                 Assert.Equal("1", f.lblErrCountValue.Text)
+            End Using
+        Finally
+            t.Stop()
+            server.Kill()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ADataSetWithoutRestartOrBackupLinesClearsThem()
+        Dim first As String = Path.GetTempFileName()
+        Dim second As String = Path.GetTempFileName()
+        File.WriteAllText(first, "Restart|Demo" & vbCrLf & "BackupFolder|C:\backup" & vbCrLf)
+        File.WriteAllText(second, "ControllerList|127.0.0.1" & vbCrLf)
+        Using f As New GuidanceUpdate.Form1
+            Run(f, "GPLLoadDataset", first)
+            Run(f, "GPLLoadDataset", second)
+            Assert.False(f.chkProjectRestart.Checked)
+            Assert.Equal("", f.txtProjectName.Text)
+            Assert.Equal("", f.txtBackupFolder.Text)
+        End Using
+        File.Delete(first)
+        File.Delete(second)
+    End Sub
+
+    <Fact>
+    Public Sub AnImageCopiedToOneControllerStartsNoFirmwareUpdateOnTheNext()
+        ' The first controller takes the image. The second one's flash is read-only and refuses it.
+        Dim root As String = Path.Combine(Path.GetTempPath(), "gu" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(root, "c1", "ROMDISK", "bin"))
+        Directory.CreateDirectory(Path.Combine(root, "c2", "ROMDISK", "bin"))
+        Dim image As String = Path.Combine(root, "gpl.bin")
+        File.WriteAllText(image, "image")
+        Dim first As Process = Nothing
+        GuidanceUpdate.ProjectModuleMain.ftp = FtpTestServer.Start(FtpArgs("127.0.0.1", "{port}", Path.Combine(root, "c1"), "elradfmw"), first)
+        Dim port As Integer = GuidanceUpdate.ProjectModuleMain.ftp.ControlPort
+        Dim second As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3",
+            FtpArgs("127.0.0.2", port.ToString(), Path.Combine(root, "c2"), "elr")) With {.UseShellExecute = False})
+        For i As Integer = 1 To 100
+            Try
+                Using c As New Net.Sockets.TcpClient("127.0.0.2", port)
+                End Using
+                Exit For
+            Catch ex As Exception
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        GuidanceUpdate.ProjectModuleMain.GPLComm = New Communications
+        Dim t As Timer = AnswerDialogs(DialogResult.OK)
+        Try
+            Using f As New GuidanceUpdate.Form1
+                f.lbControllerList.Items.Add("127.0.0.1")
+                f.lbControllerList.Items.Add("127.0.0.2")
+                f.txtGPL.Text = image
+                f.ExecuteUpdate()
+                Dim log As String = GuidanceUpdate.ProjectModuleMain.LogGlobal
+                Assert.True(File.Exists(Path.Combine(root, "c1", "ROMDISK", "bin", "gpl.bin")))
+                Assert.Contains("gpl.bin - Failed", log)
+                ' Only the first controller has an image to update its firmware from.
+                Assert.Contains("command connection to 127.0.0.1", log)
+                Assert.DoesNotContain("command connection to 127.0.0.2", log)
+            End Using
+        Finally
+            t.Stop()
+            first.Kill()
+            second.Kill()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BackupsReportAMissingConfigFolderAndSkipOnlyAnEmptyProject()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "gu" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(root, "ftp", "flash", "projects", "Archive"))
+        Directory.CreateDirectory(Path.Combine(root, "ftp", "flash", "projects", "Demo"))
+        File.WriteAllText(Path.Combine(root, "ftp", "flash", "projects", "Demo", "Main.gpl"), "Module Main" & vbLf)
+        Directory.CreateDirectory(Path.Combine(root, "backup"))
+        Dim server As Process = Nothing
+        GuidanceUpdate.ProjectModuleMain.ftp = FtpTestServer.Start(FtpArgs("127.0.0.1", "{port}", Path.Combine(root, "ftp"), "elr"), server)
+        Dim t As Timer = AnswerDialogs(DialogResult.OK)
+        Try
+            Using f As New GuidanceUpdate.Form1
+                f.txtBackupFolder.Text = Path.Combine(root, "backup")
+                f.chkAddIP.Checked = False
+                f.chkAddDateTime.Checked = False
+                Assert.Equal(0, CInt(Run(f, "FTPInitialize", "127.0.0.1")))
+                ' The controller has no \flash\config folder to back up.
+                Assert.Equal(-1, CInt(Run(f, "GPLBackupPAC", "127.0.0.1")))
+                ' The empty project, listed first, is skipped, and the next one is still backed up.
+                Assert.Equal(0, CInt(Run(f, "GPLBackupProjects", "127.0.0.1")))
+                Assert.Contains("\flash\projects\Archive - Skipped", GuidanceUpdate.ProjectModuleMain.LogGlobal)
+                Assert.Equal("Module Main" & vbLf, File.ReadAllText(Path.Combine(root, "backup", "Demo", "Main.gpl")))
             End Using
         Finally
             t.Stop()

@@ -181,6 +181,7 @@ cleanup:
 
         Catch ex As Exception
             LogOperation(" - Failed " + ex.Message, True, False)
+            returnVal = -1
         End Try
 
 cleanup:

@@ -21,9 +21,11 @@ Partial Public Class Form1
         Dim mFlashStart As Date
         Dim mElapsed As TimeSpan
         Dim counter As Integer
+        Dim rebootNeeded As Boolean
 
 
-        ' These run-wide flags are reset once per run, not per controller.
+        ' These flags are reset once per run. The GPL, FPGA and configuration flags are also reset
+        ' for each controller in the loop below.
         GplBackupFolder = GetBackupFolder()
         isInstallOk = False
         isInstallCancel = False
@@ -51,6 +53,13 @@ Partial Public Class Form1
 
         'Controller Processing Loop ########################################
         For controller = 0 To lbControllerList.Items.Count - 1
+
+            ' Only this controller's own copies start its firmware update. rebootNeeded keeps
+            ' whether any earlier controller had one, for the reboot notice after the loop.
+            rebootNeeded = rebootNeeded Or flgGPL Or flgFPGA Or flgPacFiles
+            flgGPL = False
+            flgFPGA = False
+            flgPacFiles = False
 
             'Reset the Controller Progress Bar
             ProgressCurrent.Value = 0
@@ -825,8 +834,8 @@ NextControllerEnd:
         ProgressTotal.Value = ProgressTotal.Maximum
 
         'Display reboot message
-        If flgFPGA Or flgPacFiles Or flgGPL Then
-            ' The flags were set by any controller in the run, so the message lists no controller.
+        If rebootNeeded Or flgFPGA Or flgPacFiles Or flgGPL Then
+            ' Any controller in the run can have asked for it, so the message lists no controller.
             ' It asks for every updated controller to be power-cycled.
             MessageBox.Show("Some of the updates require that the controller power be cycled." + vbNewLine + "Please cycle power on each controller that has been updated for " + vbNewLine + "the update to take affect.", "Reboot Required!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If

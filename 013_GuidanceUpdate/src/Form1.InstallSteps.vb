@@ -145,6 +145,9 @@ Partial Public Class Form1
             chkAddIP.Checked = True
             chkAppendPath.Checked = False
             txtAddString.Text = ""
+            chkProjectRestart.Checked = False
+            txtProjectName.Text = ""
+            txtBackupFolder.Text = ""
 
             ' Splitting on line feed alone leaves a carriage return at the end of each line of a
             ' CRLF file, which is why keys and values are trimmed. Keys are also lower-cased, so
@@ -605,9 +608,8 @@ Partial Public Class Form1
                     projectFiles = ProjectModuleMain.GetFldFileDirectory("\flash\projects\" & item.EntryName)
                     If (projectFiles Is Nothing) Then
                         LogOperation("No project folder: \flash\projects\" & item.EntryName & " - Skipped", True, False)
-                        ' Exit For here leaves the loop over projects, so no later project is
-                        ' backed up.
-                        Exit For
+                        ' Only this project is skipped. The later projects are still backed up.
+                        GoTo Update_Progress_Bar
                     End If
                     ProjectModuleMain.PcAddFolder(localFolder & "\" & item.EntryName)
                     Dim ndx3 As Integer
