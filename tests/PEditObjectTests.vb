@@ -131,6 +131,66 @@ Public Class PEditObjectTests
         End Using
     End Sub
 
+    ''' <summary>On a system that writes "," as its decimal point, coordinates keep "." in the text, so
+    ''' each call keeps its six arguments.</summary>
+    <Fact>
+    Public Sub FractionsKeepTheirPointUnderACommaCulture()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Using edit As New PEdit.GplMotionObjectEdit
+                edit("arm") = "Module arm" & vbCrLf &
+                    "    '<MotionFrame>Tray" & vbCrLf & "    Tray.Loc.XYZ(10.5,0,0,0,0,0)" & vbCrLf & "    '</MotionFrame>" & vbCrLf &
+                    "    '<MotionLocation>Pick" & vbCrLf & "    Pick.XYZ(1.5,2.25,3,0,90.5,0)" & vbCrLf & "    Pick.ZClearance = 0.5" & vbCrLf & "    '</MotionLocation>" & vbCrLf
+                Dim text As String = edit("arm")
+                Assert.Contains("Tray.Loc.XYZ(10.5,0,0,0,0,0)", text)
+                Assert.Contains("Pick.XYZ(1.5,2.25,3,0,90.5,0)", text)
+                Assert.Contains("Pick.ZClearance = 0.5" & vbCrLf, text)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    ''' <summary>A controller that reports no robots leaves the jog panel's robot list empty.</summary>
+    <Fact>
+    Public Sub JogPanelStandsWithNoRobots()
+        Using fake As New FakeController(Function(l) FakeController.Reply(If(l.StartsWith("PD "), l.Substring(3) & ",""Value""=0", "0")))
+            Assert.True(Comm.Connect("127.0.0.1", fake.Port))
+            Try
+                Using jog As New PEdit.JogControl
+                    jog.GplInitComm(Comm)
+                    jog.GplDeActivate()
+                    Assert.Empty(jog.Controls.Find("cbRobotSelect", True).OfType(Of ComboBox)().Single().Items)
+                End Using
+            Finally
+                Comm.DisConnect()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Jog To stands a position reply of fewer than six values, and a pointer leaving Jog
+    ''' Back when no location is set.</summary>
+    <Fact>
+    Public Sub JogToStandsAShortPositionAndNoLocation()
+        Using fake As New FakeController(Function(l) FakeController.Reply(If(l.StartsWith("PD "), l.Substring(3) & ",""Value""=5", "0")))
+            Assert.True(Comm.Connect("127.0.0.1", fake.Port))
+            Try
+                Using jog As New PEdit.JogToControl
+                    jog.GPlupdateCurrentPos()
+                    Assert.Equal("5.000 ", jog.Controls.Find("lblXpos", True).Single().Text)
+                End Using
+            Finally
+                Comm.DisConnect()
+            End Try
+        End Using
+        Using jog As New PEdit.JogToControl
+            jog.GplSetLocDest(Nothing, 1)
+            GetType(Control).GetMethod("OnMouseLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(jog.Controls.Find("btnJogBack", True).Single(), {EventArgs.Empty})
+            Assert.Equal("", jog.Controls.Find("lblName", True).Single().Text)
+        End Using
+    End Sub
+
     ''' <summary>Teach Location and Jog To take the location's name under the caret, also where a ")"
     ''' closes the call around it.</summary>
     <Fact>

@@ -31,6 +31,9 @@ Partial Public Class GplMotionObjectEdit
         Dim iStartMarker As Integer
         Dim iEnd As Int32
         Dim ii As Int32
+        ' Numbers in the module text always use "." as the decimal point, as EncodeOutput writes
+        ' them.
+        Dim inv As IFormatProvider = Globalization.CultureInfo.InvariantCulture
 
         If strMotionframe Is Nothing Then Return frame
         If strMotionframe.Length = 0 Then Return frame
@@ -107,11 +110,11 @@ Partial Public Class GplMotionObjectEdit
                             frame.PalletMaxLayers = CInt(splt2(1))
 
                         Case "palletpitch(1)"
-                            frame.PalletPitchRow = CSng(splt2(1))
+                            frame.PalletPitchRow = Single.Parse(splt2(1), inv)
                         Case "palletpitch(2)"
-                            frame.PalletPitchColumn = CSng(splt2(1))
+                            frame.PalletPitchColumn = Single.Parse(splt2(1), inv)
                         Case "palletpitch(3)"
-                            frame.PalletPitchLayer = CSng(splt2(1))
+                            frame.PalletPitchLayer = Single.Parse(splt2(1), inv)
 
                         Case "palletorder"
                             ' CType does not check the enum, so an undefined number is stored as
@@ -135,12 +138,12 @@ Partial Public Class GplMotionObjectEdit
                                 ' is caught.
                                 xyzLine = splt2(1).Substring(iStartMarker, iEnd - iStartMarker)
                                 Dim arXYZ As String() = xyzLine.Split(New Char() {CChar(",")})
-                                frame.X = CSng(arXYZ(0))
-                                frame.Y = CSng(arXYZ(1))
-                                frame.Z = CSng(arXYZ(2))
-                                frame.Yaw = CSng(arXYZ(3))
-                                frame.Pitch = CSng(arXYZ(4))
-                                frame.Roll = CSng(arXYZ(5))
+                                frame.X = Single.Parse(arXYZ(0), inv)
+                                frame.Y = Single.Parse(arXYZ(1), inv)
+                                frame.Z = Single.Parse(arXYZ(2), inv)
+                                frame.Yaw = Single.Parse(arXYZ(3), inv)
+                                frame.Pitch = Single.Parse(arXYZ(4), inv)
+                                frame.Roll = Single.Parse(arXYZ(5), inv)
                             End If
                         Case "loc.refframe"
                             frame.RefFrame = splt2(1).Trim

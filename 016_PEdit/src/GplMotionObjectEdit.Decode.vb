@@ -339,6 +339,9 @@ Partial Public Class GplMotionObjectEdit
         Dim newMotionLocation As New MotionLocationDefinition
 
         Dim VarArrayString() As String
+        ' Numbers in the module text always use "." as the decimal point, as EncodeOutput writes
+        ' them.
+        Dim inv As IFormatProvider = Globalization.CultureInfo.InvariantCulture
         If strMotionLocation Is Nothing OrElse strMotionLocation.Length = 0 Then Return newMotionLocation
 
 
@@ -400,12 +403,12 @@ Partial Public Class GplMotionObjectEdit
                         ' At least six values are required, and twelve in the angles case. There
                         ' is no Try in this function, so a short list or a non-numeric value
                         ' throws out of GetObjectBlocks.
-                        newMotionLocation.X = CType(Parms(0), Single)
-                        newMotionLocation.Y = CType(Parms(1), Single)
-                        newMotionLocation.Z = CType(Parms(2), Single)
-                        newMotionLocation.Yaw = CType(Parms(3), Single)
-                        newMotionLocation.Pitch = CType(Parms(4), Single)
-                        newMotionLocation.Roll = CType(Parms(5), Single)
+                        newMotionLocation.X = Single.Parse(Parms(0), inv)
+                        newMotionLocation.Y = Single.Parse(Parms(1), inv)
+                        newMotionLocation.Z = Single.Parse(Parms(2), inv)
+                        newMotionLocation.Yaw = Single.Parse(Parms(3), inv)
+                        newMotionLocation.Pitch = Single.Parse(Parms(4), inv)
+                        newMotionLocation.Roll = Single.Parse(Parms(5), inv)
                     Case "angles"
                         k1 = InStr(TmpString2(1), "(")
                         k2 = InStr(TmpString2(1), ")") - 1
@@ -414,20 +417,20 @@ Partial Public Class GplMotionObjectEdit
                         ' span as the xyz case.
                         Dim TempString2 As String = TempString.Substring(k1, k2 - k1)
                         Dim Parms() As String = TempString2.Split(",")
-                        newMotionLocation.Angle01 = CType(Parms(0), Single)
-                        newMotionLocation.Angle02 = CType(Parms(1), Single)
-                        newMotionLocation.Angle03 = CType(Parms(2), Single)
-                        newMotionLocation.Angle04 = CType(Parms(3), Single)
-                        newMotionLocation.Angle05 = CType(Parms(4), Single)
-                        newMotionLocation.Angle06 = CType(Parms(5), Single)
-                        newMotionLocation.Angle07 = CType(Parms(6), Single)
-                        newMotionLocation.Angle08 = CType(Parms(7), Single)
-                        newMotionLocation.Angle09 = CType(Parms(8), Single)
-                        newMotionLocation.Angle10 = CType(Parms(9), Single)
-                        newMotionLocation.Angle11 = CType(Parms(10), Single)
-                        newMotionLocation.Angle12 = CType(Parms(11), Single)
+                        newMotionLocation.Angle01 = Single.Parse(Parms(0), inv)
+                        newMotionLocation.Angle02 = Single.Parse(Parms(1), inv)
+                        newMotionLocation.Angle03 = Single.Parse(Parms(2), inv)
+                        newMotionLocation.Angle04 = Single.Parse(Parms(3), inv)
+                        newMotionLocation.Angle05 = Single.Parse(Parms(4), inv)
+                        newMotionLocation.Angle06 = Single.Parse(Parms(5), inv)
+                        newMotionLocation.Angle07 = Single.Parse(Parms(6), inv)
+                        newMotionLocation.Angle08 = Single.Parse(Parms(7), inv)
+                        newMotionLocation.Angle09 = Single.Parse(Parms(8), inv)
+                        newMotionLocation.Angle10 = Single.Parse(Parms(9), inv)
+                        newMotionLocation.Angle11 = Single.Parse(Parms(10), inv)
+                        newMotionLocation.Angle12 = Single.Parse(Parms(11), inv)
                     Case "zclearance"
-                        newMotionLocation.ZClearance = CType(TmpString2(1), Single)
+                        newMotionLocation.ZClearance = Single.Parse(TmpString2(1), inv)
                     Case "config"
                         newMotionLocation.Config = CType(TmpString2(1), Integer)
                     Case "zworld"
@@ -479,6 +482,7 @@ Partial Public Class GplMotionObjectEdit
 
         Dim VarArrayString() As String
         Dim StrTemp() As String
+        Dim inv As IFormatProvider = Globalization.CultureInfo.InvariantCulture
 
         If strMotionProfile Is Nothing OrElse strMotionProfile.Length = 0 Then Return newMotionProfile
 
@@ -530,9 +534,9 @@ Partial Public Class GplMotionObjectEdit
                         Case "decel"
                             newMotionProfile.Decel = CType(TmpString2(1), Integer)
                         Case "accelramp"
-                            newMotionProfile.AccelRamp = CType(TmpString2(1), Single)
+                            newMotionProfile.AccelRamp = Single.Parse(TmpString2(1), inv)
                         Case "decelramp"
-                            newMotionProfile.DecelRamp = CType(TmpString2(1), Single)
+                            newMotionProfile.DecelRamp = Single.Parse(TmpString2(1), inv)
                         Case "straight"
                             ' Any value other than true, including a missing or misspelled value,
                             ' sets Straight to False.

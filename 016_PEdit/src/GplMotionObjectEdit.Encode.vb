@@ -21,6 +21,9 @@ Partial Public Class GplMotionObjectEdit
         Dim strLocationName As String
         Dim i As Integer
         Dim strIndex As String
+        ' Numbers are written with "." as the decimal point on every system, since "," separates
+        ' the arguments.
+        Dim inv As IFormatProvider = Globalization.CultureInfo.InvariantCulture
 
         Dim strEncoded As String = ""
         strEncoded = "'GPL Generated Code.  Please do not manually edit" & vbCrLf
@@ -222,12 +225,12 @@ Partial Public Class GplMotionObjectEdit
                 strEncoded &= "    " & strLocationName & ".PalletMaxIndex(1) = " & Frame.PalletMaxRows.ToString & vbCrLf
                 strEncoded &= "    " & strLocationName & ".PalletMaxIndex(2) = " & Frame.PalletMaxColumns.ToString & vbCrLf
                 strEncoded &= "    " & strLocationName & ".PalletMaxIndex(3) = " & Frame.PalletMaxLayers.ToString & vbCrLf
-                strEncoded &= "    " & strLocationName & ".PalletPitch(1) = " & Frame.PalletPitchRow.ToString & vbCrLf
-                strEncoded &= "    " & strLocationName & ".PalletPitch(2) = " & Frame.PalletPitchColumn.ToString & vbCrLf
-                strEncoded &= "    " & strLocationName & ".PalletPitch(3) = " & Frame.PalletPitchLayer.ToString & vbCrLf
+                strEncoded &= "    " & strLocationName & ".PalletPitch(1) = " & Frame.PalletPitchRow.ToString(inv) & vbCrLf
+                strEncoded &= "    " & strLocationName & ".PalletPitch(2) = " & Frame.PalletPitchColumn.ToString(inv) & vbCrLf
+                strEncoded &= "    " & strLocationName & ".PalletPitch(3) = " & Frame.PalletPitchLayer.ToString(inv) & vbCrLf
                 strEncoded &= "    " & strLocationName & ".PalletOrder = " & CInt(Frame.PalletOrder).ToString & vbCrLf
             End If
-            strEncoded &= "    " & strLocationName & ".Loc.XYZ(" & Frame.X.ToString & "," & Frame.Y.ToString & "," & Frame.Z.ToString & "," & Frame.Yaw.ToString & "," & Frame.Pitch.ToString & "," & Frame.Roll.ToString & ")" & vbCrLf
+            strEncoded &= "    " & strLocationName & ".Loc.XYZ(" & Frame.X.ToString(inv) & "," & Frame.Y.ToString(inv) & "," & Frame.Z.ToString(inv) & "," & Frame.Yaw.ToString(inv) & "," & Frame.Pitch.ToString(inv) & "," & Frame.Roll.ToString(inv) & ")" & vbCrLf
             strEncoded &= "    '</MotionFrame>" & vbCrLf & vbCrLf
             If Frame.Arraydepth > 0 Then
                 nIndex += 1
@@ -265,13 +268,13 @@ Partial Public Class GplMotionObjectEdit
             ' location given as XYZ plus yaw, pitch and roll.
             If MLoc.Type = LocationType.Angles Then
                 strEncoded &= "    " & strIndex & ".Type = 1" & vbCrLf
-                strEncoded &= "    " & strIndex & ".Angles(" & MLoc.Angle01.ToString & "," & MLoc.Angle02.ToString & "," & MLoc.Angle03.ToString & "," & MLoc.Angle04.ToString & "," & MLoc.Angle05.ToString & "," & MLoc.Angle06.ToString & "," & MLoc.Angle07.ToString & "," & MLoc.Angle08.ToString & "," & MLoc.Angle09.ToString & "," & MLoc.Angle10.ToString & "," & MLoc.Angle11.ToString & "," & MLoc.Angle12.ToString & ")" & vbCrLf
+                strEncoded &= "    " & strIndex & ".Angles(" & MLoc.Angle01.ToString(inv) & "," & MLoc.Angle02.ToString(inv) & "," & MLoc.Angle03.ToString(inv) & "," & MLoc.Angle04.ToString(inv) & "," & MLoc.Angle05.ToString(inv) & "," & MLoc.Angle06.ToString(inv) & "," & MLoc.Angle07.ToString(inv) & "," & MLoc.Angle08.ToString(inv) & "," & MLoc.Angle09.ToString(inv) & "," & MLoc.Angle10.ToString(inv) & "," & MLoc.Angle11.ToString(inv) & "," & MLoc.Angle12.ToString(inv) & ")" & vbCrLf
             Else
                 strEncoded &= "    " & strIndex & ".Type = 0" & vbCrLf
-                strEncoded &= "    " & strIndex & ".XYZ(" & MLoc.X.ToString & "," & MLoc.Y.ToString & "," & MLoc.Z.ToString & "," & MLoc.Yaw.ToString & "," & MLoc.Pitch.ToString & "," & MLoc.Roll.ToString & ")" & vbCrLf
+                strEncoded &= "    " & strIndex & ".XYZ(" & MLoc.X.ToString(inv) & "," & MLoc.Y.ToString(inv) & "," & MLoc.Z.ToString(inv) & "," & MLoc.Yaw.ToString(inv) & "," & MLoc.Pitch.ToString(inv) & "," & MLoc.Roll.ToString(inv) & ")" & vbCrLf
             End If
             strEncoded &= "    " & strIndex & ".ZWorld = " & MLoc.ZWorld.ToString & vbCrLf
-            strEncoded &= "    " & strIndex & ".ZClearance = " & MLoc.ZClearance.ToString & vbCrLf
+            strEncoded &= "    " & strIndex & ".ZClearance = " & MLoc.ZClearance.ToString(inv) & vbCrLf
             ' Pos and RefFrame are each written only when non-empty, and both are written
             ' unquoted.
             If MLoc.Pos.Length > 0 Then
@@ -324,10 +327,10 @@ Partial Public Class GplMotionObjectEdit
             strEncoded &= "    " & strLocationName & ".Speed2 = " & MProf.Speed2.ToString & vbCrLf
             strEncoded &= "    " & strLocationName & ".Accel = " & MProf.Accel.ToString & vbCrLf
             strEncoded &= "    " & strLocationName & ".Decel = " & MProf.Decel.ToString & vbCrLf
-            strEncoded &= "    " & strLocationName & ".AccelRamp = " & MProf.AccelRamp.ToString & vbCrLf
-            strEncoded &= "    " & strLocationName & ".DecelRamp = " & MProf.DecelRamp.ToString & vbCrLf
+            strEncoded &= "    " & strLocationName & ".AccelRamp = " & MProf.AccelRamp.ToString(inv) & vbCrLf
+            strEncoded &= "    " & strLocationName & ".DecelRamp = " & MProf.DecelRamp.ToString(inv) & vbCrLf
             strEncoded &= "    " & strLocationName & ".Straight = " & MProf.Straight.ToString & vbCrLf
-            strEncoded &= "    " & strLocationName & ".InRange = " & MProf.InRange.ToString & vbCrLf
+            strEncoded &= "    " & strLocationName & ".InRange = " & MProf.InRange.ToString(inv) & vbCrLf
             strEncoded &= "    '</MotionProfile>" & vbCrLf & vbCrLf
             If MProf.Arraydepth > 0 Then
                 nIndex += 1

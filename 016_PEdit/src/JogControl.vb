@@ -80,15 +80,14 @@ Public Class JogControl
                 ctl.Enabled = True
             Next
             cbRobotSelect.Items.Clear()
-            ' A count of 0 leaves the list empty, and setting index 0 below throws
-            ' ArgumentOutOfRangeException, which nothing here catches.
+            ' A count of 0 leaves the list empty, with no robot to select.
             robotCount = CInt(ReadDataId(111, 0, 0, 0, stt))
             For x = 1 To robotCount
                 cbRobotSelect.Items.Add("Robot " & x)
             Next
             ' Every UpdateForm resets the selection to Robot 1. Setting the index also raises
             ' cbRobotSelect_SelectedIndexChanged, which sets gplRob the same way.
-            cbRobotSelect.SelectedIndex = 0
+            If cbRobotSelect.Items.Count > 0 Then cbRobotSelect.SelectedIndex = 0
             gplRob = 1
         Else
             For Each ctl As Control In Me.Controls

@@ -151,8 +151,8 @@ Partial Public Class JogToControl
         Dim stt As Integer
 
         If GPLCOMM.IsActive Then
-            ' Expects at least six comma-separated numbers. Each is reformatted as "0.000", so
-            ' "12.5" becomes "12.500".
+            ' Expects six comma-separated numbers. Each is reformatted as "0.000", so "12.5"
+            ' becomes "12.500". A shorter reply leaves the missing labels blank.
             location = ReadDataId(3506, Me.GplRobot, 0, 0, stt)
 
             Dim split() As String
@@ -163,6 +163,7 @@ Partial Public Class JogToControl
                 sngPos = split(i)
                 split(i) = Format(sngPos, "0.000")
             Next
+            If split.Length < 6 Then ReDim Preserve split(5)
             lblXpos.Text = split(0) & " "
             lblYpos.Text = split(1) & " "
             lblZpos.Text = split(2) & " "
@@ -489,7 +490,7 @@ Partial Public Class JogToControl
 
     ''' <summary>
     ''' While the pointer is over Jog Back, this shows the stored start angles in place of the point
-    ''' name. Leaving restores LocationName.
+    ''' name. Leaving restores LocationName, or an empty name when there is no location.
     ''' </summary>
     Private Sub displayGoBack(ByVal isEnabled As Boolean)
         If isEnabled Then
@@ -503,7 +504,7 @@ Partial Public Class JogToControl
             pnlGoBack.Visible = True
         Else
             pnlGoBack.Visible = False
-            lblName.Text = GplLocDest.LocationName
+            lblName.Text = If(GplLocDest Is Nothing, "", GplLocDest.LocationName)
         End If
     End Sub
 
