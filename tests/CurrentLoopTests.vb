@@ -198,4 +198,61 @@ Public Class CurrentLoopTests
         Assert.Equal(5, topics.Count)
         Assert.All(topics, Sub(topic) Assert.EndsWith("/Joint_Limits/joint_limits.htm", topic))
     End Sub
+
+    <Fact>
+    Public Sub HallTestRunsOnceAtATimeAndStopsWhenTheSensorNeverChanges()
+        Dim ids As New Dictionary(Of String, String) From {{"14000,0,0,0", "1"}}
+        Dim clicked As Boolean = False
+        Dim stuckReads As Integer = 0
+        Dim host As New Form
+        Dim cs As CurrentStepControl = Nothing
+        ' The hall state follows the commanded angle (one state each 60 degrees) unless it is stuck.
+        Using fake As New FakeController(
+            Function(line)
+                If Not line.StartsWith("PD 12600") Then Return Answer(ids, line)
+                If Not clicked Then host.BeginInvoke(New MethodInvoker(Sub() cs.btnPerform.PerformClick())) : clicked = True   ' the operator clicks Check again
+                Dim state As Integer = If(ids.ContainsKey("14504,0,0,0"), CInt(ids("14504,0,0,0")), 0) \ 60 Mod 6 + 1
+                If stuckReads > 0 Then stuckReads -= 1 : state = 1
+                Return FakeController.Reply("12600,1,0,1,""""=" & state * 32)
+            End Function)
+            Dim comm As Communications = Connect(fake)
+            cs = New CurrentStepControl With {.GplMode = CurrentStepControl.GplOperationMode.HallTestMode, .SelectedRobot = 1, .SelectedAxis = 1}
+            host.Controls.Add(cs)
+            host.Show()
+            Dim answers As System.Windows.Forms.Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)
+            cs.btnPerform.PerformClick()
+            Assert.Single(fake.Received.FindAll(Function(l) l.StartsWith("PC(14001,0,0,0)=") AndAlso l.EndsWith("1")))
+            Assert.Equal("0", ids("14001,0,0,0"))
+            ' A sensor that never changes stops the search after one electrical turn, saving nothing.
+            ids.Remove("10750,1,0,1")
+            stuckReads = 200
+            cs.btnPerform.PerformClick()
+            Assert.Equal("360", ids("14504,0,0,0"))
+            Assert.False(ids.ContainsKey("10750,1,0,1"))
+            Assert.Equal("0", ids("14001,0,0,0"))
+            answers.Dispose()
+            host.Dispose()
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EncoderCountsRaiseTheWholePackedSettingWithFilterAndAbsolute()
+        Dim host As New Form
+        Dim setup As New EncoderSetup
+        host.Controls.Add(setup)
+        host.Show()
+        Dim sent As New List(Of Integer)
+        AddHandler setup.GPLSettingsChanges, Sub(rev, idx, config) sent.Add(config)
+        Dim keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim lostFocus As Reflection.MethodInfo = GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ' Config 3 with the third filter (code 0x40 plus the enable bit).
+        setup.GPLUpdateSettings(4000, 1, &H53)
+        keyDown.Invoke(setup.txtCntRev, {New KeyEventArgs(Keys.Enter)})
+        lostFocus.Invoke(setup.txtRevIdx, {EventArgs.Empty})
+        setup.GPLUpdateSettings(4000, 1, -1)
+        keyDown.Invoke(setup.txtCntRev, {New KeyEventArgs(Keys.Enter)})
+        Assert.Equal({&H53, &H53, -1}, sent.ToArray())
+        host.Dispose()
+    End Sub
 End Class

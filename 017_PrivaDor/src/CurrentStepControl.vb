@@ -534,8 +534,7 @@ Public Class CurrentStepControl
         Dim TestAxis As Integer = SelectedAxis
 
         Try
-            ' Cleared here because btnPerform_Click set it just before this call.
-            Testbusy = False
+            ' Testbusy stays set by btnPerform_Click, so a click during the test is refused.
             TestHallIndex = 0
 
             ' Get the current count and encoder sign from the commutating axis
@@ -844,8 +843,9 @@ Public Class CurrentStepControl
         HallEffect = StartHallEffect
 
         ' Search for the first transition
-        Do While HallEffect = StartHallEffect
-            ' The loop exits only when the hall state differs from the state read before it.
+        Do While HallEffect = StartHallEffect AndAlso Me.StartAngle < 360
+            ' The loop exits when the hall state differs from the state read before it, or after
+            ' one electrical revolution without a change.
             Me.StartAngle += 5
             WriteDataID(14504, 0, 0, 0, Me.StartAngle)
             WriteDataID(14050, 0, 0, 0, 1)
@@ -853,6 +853,13 @@ Public Class CurrentStepControl
             HallEffect = (ReadDataIdInt(12600, Me.SelectedRobot, 0, Me.SelectedAxis, 0) And &HE0) / 31
             Application.DoEvents()
         Loop
+        If HallEffect = StartHallEffect Then
+            Me.ClearHallTest()                         ' shut off the motor
+            MessageBox.Show("Hall sensor failure.  The hall-effect sensor reading did not" & Chr(13) & Chr(10) &
+                            "change over one electrical revolution." & Chr(13) & Chr(10) &
+                            "Operation Aborted!", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         Me.SetStatus(TestStates.SteppingMiddle)
 
         ' Set this point as the middle of segment 1.  Note we are increasing the command

@@ -192,7 +192,7 @@ Public Class EncoderSetup
         End Try
 
         If e.KeyCode = Keys.Enter Then
-            RaiseEvent GPLSettingsChanges(CType(txtCntRev.Text, Integer), CType(txtRevIdx.Text, Integer), cbConfig.SelectedIndex)
+            RaiseEvent GPLSettingsChanges(CType(txtCntRev.Text, Integer), CType(txtRevIdx.Text, Integer), getEncoderConfig())
         End If
     End Sub
 
@@ -204,7 +204,7 @@ Public Class EncoderSetup
             i = CType(txtRevIdx.Text, Integer)
 
             ' Raises on every focus loss, even when neither value changed.
-            RaiseEvent GPLSettingsChanges(CType(txtCntRev.Text, Integer), CType(txtRevIdx.Text, Integer), cbConfig.SelectedIndex)
+            RaiseEvent GPLSettingsChanges(CType(txtCntRev.Text, Integer), CType(txtRevIdx.Text, Integer), getEncoderConfig())
         Catch ex As Exception
             MessageBox.Show("Invalid Entry", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -214,13 +214,15 @@ Public Class EncoderSetup
     ''' Packs the selections into one setting: bits 0-2 hold the config index, bit 0x10 enables the
     ''' filter, and the bits above it hold the frequency code. For filter index n of 1 or more, the
     ''' code is (n-1)*0x20 plus the enable bit. For example, index 3 gives 0x40 + 0x10 = 0x50.
-    ''' GPLUpdateSettings decodes this same layout, so both must change together.
+    ''' An absolute encoder gives -1. GPLUpdateSettings decodes this same layout, so both must
+    ''' change together.
     ''' </summary>
     Private Function getEncoderConfig() As Integer
         Dim encconfig As Integer = 0
 
         'get encoder config index
         encconfig = cbConfig.SelectedIndex
+        If encconfig = 8 Then Return -1 '*** Absolute ***
 
         'add filter
         Select Case cbFilter.SelectedIndex 'Filter setting.
