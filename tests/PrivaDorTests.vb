@@ -98,4 +98,31 @@ Public Class PrivaDorTests
             comm.DisConnect()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CommandServerSendsEveryArgumentAndGivesUpOnACommandNeverTaken()
+        Dim taken As Boolean = True
+        Using fake As New FakeController(
+            Function(line)
+                If line.StartsWith("PD 1810") Then Return FakeController.Reply("1810,0,0,0,""""=" & If(taken, "", "move"))
+                If line.StartsWith("PD 1815") Then Return FakeController.Reply("1815,0,0,0,""""=done")
+                Return FakeController.Reply("0,0,0,0,""""=0")
+            End Function)
+            Dim tc As Communications = Connect(fake)
+            Dim cmd As New ModulePCUCmdServer.PCommand With {.CmdOut = "move", .argOut1 = "1", .argOut2 = "2", .argOut3 = "3", .argOut4 = "4"}
+            Dim rsp As ModulePCUCmdServer.PResponse = ModulePCUCmdServer.PCmdSend(cmd)
+            Assert.Equal(0, rsp.replyStt)
+            Assert.Equal("done", rsp.ReplyData1)
+            Assert.Equal(New String() {"PC(1811,0,0,0)=""1""", "PC(1812,0,0,0)=""2""", "PC(1813,0,0,0)=""3""", "PC(1814,0,0,0)=""4""", "PC(1810,0,0,0)=""move"""},
+                         fake.Received.FindAll(Function(l) l.StartsWith("PC(")).ToArray())
+            ' A controller that never takes the command: the call ends with -1, and the next one is sent.
+            taken = False
+            Dim send As Task(Of ModulePCUCmdServer.PResponse) = Task.Run(Function() ModulePCUCmdServer.PCmdSend(cmd))
+            Assert.True(send.Wait(20000))
+            Assert.Equal(-1, send.Result.replyStt)
+            taken = True
+            Assert.Equal(0, ModulePCUCmdServer.PCmdSend(cmd).replyStt)
+            tc.DisConnect()
+        End Using
+    End Sub
 End Class

@@ -112,4 +112,24 @@ Public Class QuickWizardTests
         wiz.Dispose()
         map.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub HomeLimitSaveThatTheControllerReportsFailedIsNotMarkedComplete()
+        ' The flash status read (910) answers an error, as when writing to flash failed.
+        Using fake As New FakeController(Function(line) If(line.StartsWith("PD 910"), FakeController.Reply("", "-1,""Flash write failed"""), FakeController.Reply("0,0,0,0,""""=0")))
+            Dim comm As New TcpGplEdit.Communications
+            Assert.True(comm.Connect("127.0.0.1", fake.Port))
+            Globals.GPLCOMM = comm
+            Dim wiz As New wzdQuickHomeLimit
+            comm.DataModified = True
+            Dim answer As Timer = DialogAnswer.AnswerDialogs(DialogResult.Yes)
+            GetType(wzdQuickHomeLimit).GetMethod("btnSave_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wiz, New Object() {Nothing, EventArgs.Empty})
+            answer.Stop()
+            Assert.Contains("PC(901,0,0,0)=1", fake.Received)
+            Assert.False(wiz.SaveSettingsComplete.Complete)
+            Assert.True(comm.DataModified)
+            wiz.Dispose()
+            comm.DisConnect()
+        End Using
+    End Sub
 End Class

@@ -123,4 +123,63 @@ Public Class RobotConfigTests
         Assert.Equal(flags, dlg.GetLog(custom))
         Assert.Equal("10331,10332", custom)
     End Sub
+
+    <Fact>
+    Public Sub MotorSignsPageVisitedTwiceHandlesAnAxisChangeOnce()
+        Using fake As New FakeController(Function(line) As String
+                                             Dim key As String = line.Substring(3).Trim()
+                                             If key.StartsWith("111,") Then Return FakeController.Reply(key & ",""""=1")
+                                             If key.StartsWith("2000,") Then Return FakeController.Reply(key & ",""""=2")
+                                             If key.StartsWith("2012,") Then Return FakeController.Reply(key & ",""""=""X"",""Y""")
+                                             If key.StartsWith("2013,") Then Return FakeController.Reply(key & ",""""=1")
+                                             Return FakeController.Reply("0,0,0,0,""""=0")
+                                         End Function)
+            Dim comm As New Communications
+            Assert.True(comm.Connect("127.0.0.1", fake.Port))
+            Globals.GPLCOMM = comm
+            Globals.IsConnected = True
+            Globals.GPLControllerVersion = "3.169"
+            Try
+                Dim wzd As New wzdPosLoop
+                ' Next to the page, Back and Next again.
+                wzd.Wizard1.SelectedPage = wzd.MotorSigns
+                wzd.Wizard1.SelectedPage = wzd.PositionLoop
+                wzd.Wizard1.SelectedPage = wzd.MotorSigns
+                SyncLock fake.Received
+                    fake.Received.Clear()
+                End SyncLock
+                wzd.RobotAxisSelect1.cbAxisSel.SelectedIndex = 1
+                SyncLock fake.Received
+                    ' The motor type (10030) is read once for the one change.
+                    Assert.Single(fake.Received.FindAll(Function(l) l.StartsWith("PD 10030")))
+                End SyncLock
+                wzd.Dispose()
+            Finally
+                Globals.IsConnected = False
+                comm.DisConnect()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ANewConfigurationWhoseRobotFileCannotBeReadIsNotTaken()
+        Dim saved As String = GDSCommon.GDSCommon.AppDir
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "RobotConfigUnreadable")
+        Try
+            Directory.CreateDirectory(Path.Combine(dir, "Library", "DefaultConfig"))
+            File.WriteAllText(Path.Combine(dir, "Library", "DefaultConfig", "controller.pac"), "116 int robot ""Robot kinematic module"" = 1" & vbLf)
+            File.WriteAllText(Path.Combine(dir, "Library", "DefaultConfig", "robot01.pac"), "not a configuration line" & vbLf)
+            GDSCommon.GDSCommon.AppDir = dir
+            Dim wzd As New wzdRobotConfig
+            Dim answer As Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)
+            wzd.GPLGetConfiguration(wzdRobotConfig.OperationMode.NewConfiguration)
+            answer.Stop()
+            ' Reported and cleared, as Next then stays on the first page, not left with one robot and no robot file.
+            Assert.Null(wzd.CdObject)
+            wzd.Dispose()
+        Finally
+            GDSCommon.GDSCommon.AppDir = saved
+            If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class

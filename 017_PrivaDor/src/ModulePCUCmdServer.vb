@@ -58,16 +58,22 @@ Module ModulePCUCmdServer
     cmdBusy = True
 
     Try
-      ' The argument is written before the command, so it is already in its slot when the command
-      ' appears.
+      ' The arguments are written before the command, so they are already in their slots when the
+      ' command appears.
       ProjectModuleMain.WriteDataIDStr(arg1Id, 0, 0, 0, Cmd.argOut1)
+      ProjectModuleMain.WriteDataIDStr(arg2Id, 0, 0, 0, Cmd.argOut2)
+      ProjectModuleMain.WriteDataIDStr(arg3Id, 0, 0, 0, Cmd.argOut3)
+      ProjectModuleMain.WriteDataIDStr(arg4Id, 0, 0, 0, Cmd.argOut4)
       ProjectModuleMain.WriteDataIDStr(cmdId, 0, 0, 0, Cmd.CmdOut)
 
       ' Polls every 200 ms until the command slot reads back empty, meaning the controller has
-      ' taken the command.
+      ' taken the command. A command not taken within 5 seconds ends the call as an exception.
+      Dim cnt As Integer = 0
       While ProjectModuleMain.ReadDataId(cmdId, 0, 0, 0, Stt).Length > 0
         System.Threading.Thread.Sleep(200)
         System.Windows.Forms.Application.DoEvents()
+        cnt += 1
+        If cnt > 25 Then Throw New TimeoutException("The controller did not take the command.")
       End While
 
       ' Then waits for the reply slot to change from 1.

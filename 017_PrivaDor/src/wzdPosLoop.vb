@@ -154,6 +154,7 @@ Public Class wzdPosLoop
             RobotAxisSelect1.GplActivate()
             ' Each page subscribes to the selection event when it is shown, so axis changes on
             ' that page reach robotAxisSelectEvent.
+            RemoveHandler RobotAxisSelect1.GPLSelectionChanged, AddressOf robotAxisSelectEvent
             AddHandler RobotAxisSelect1.GPLSelectionChanged, AddressOf robotAxisSelectEvent
             SelectedRobot = RobotAxisSelect1.GplSelectRobot
             SelectedAxis = RobotAxisSelect1.GplSelectAxis
@@ -170,6 +171,7 @@ Public Class wzdPosLoop
         If Wizard1.SelectedPage Is PositionLoop Then
             '** Initialize Robot Select **
             RobotAxisSelect2.GplActivate()
+            RemoveHandler RobotAxisSelect2.GPLSelectionChanged, AddressOf robotAxisSelectEvent
             AddHandler RobotAxisSelect2.GPLSelectionChanged, AddressOf robotAxisSelectEvent
             SelectedRobot = RobotAxisSelect2.GplSelectRobot
             SelectedAxis = RobotAxisSelect2.GplSelectAxis

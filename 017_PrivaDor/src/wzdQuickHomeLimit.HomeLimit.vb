@@ -154,6 +154,12 @@ Partial Public Class wzdQuickHomeLimit
 
             statusDlg.Close()
 
+            ' A negative status means the save was not confirmed: the changes stay marked unsaved.
+            If saveStatus < 0 Then
+                MessageBox.Show("The changes could not be saved to flash memory on the controller.", "Save Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+
             ' Clearing DataModified stops Cancel/Finish from warning about unsaved changes.
             SaveSettingsComplete.Complete = True
             GPLCOMM.DataModified = False

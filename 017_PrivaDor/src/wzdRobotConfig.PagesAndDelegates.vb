@@ -44,6 +44,8 @@ Partial Public Class wzdRobotConfig
             ' Runs on every Next from this page and rebuilds CdObject each time. If neither option
             ' is checked, WizMode keeps its previous value.
             GPLGetConfiguration(WizMode) 'get configuration information
+            ' A configuration that could not be read is reported there, and the wizard stays here.
+            If CdObject Is Nothing Then e.Cancel = True
         End If
         If Wizard1.SelectedPage Is RobotDef Then
             Dim i As Integer
@@ -224,14 +226,14 @@ Partial Public Class wzdRobotConfig
 
 
             ' Replaces the whole definition, so edits made earlier in the wizard are dropped. A
-            ' decode failure or a swallowed exception leaves it partly filled.
+            ' decode failure or any other error is reported and clears it.
             CdObject = New PacManager.ControllerDef()
             'Collect separate file info for each robot definition
             TFileData = ""
             GetFile(Res, Path & "controller.pac", TFileData)
 
             If TFileData.Length > 0 Then
-                If CdObject.controllerPAC.DecodeData(TFileData) = False Then Exit Sub                'decode controller.pac files
+                If CdObject.controllerPAC.DecodeData(TFileData) = False Then Throw New Exception("controller.pac could not be decoded.")                'decode controller.pac files
             End If
             ' The robot count comes from controller.pac before any robot file is read, so it can
             ' exceed the number of entries added when a robot file fails to decode.
@@ -247,12 +249,12 @@ Partial Public Class wzdRobotConfig
 
                 If TfileDataCalib.Length > 0 Then
                     If Rd.CalibPAC.DecodeData(TfileDataCalib) = False Then
-                        Exit Sub
+                        Throw New Exception("calib0" & i + 1 & ".pac could not be decoded.")
                     End If
                 End If
 
                 If TFileData.Length > 0 Then
-                    If Rd.RobotPAC.DecodeData(TFileData) = False Then Exit Sub
+                    If Rd.RobotPAC.DecodeData(TFileData) = False Then Throw New Exception("robot0" & i + 1 & ".pac could not be decoded.")
                 End If
                 ' Every robot is added, even with an empty robot file, so RobotPacArray(ID - 1)
                 ' matches robot ID.
@@ -262,7 +264,8 @@ Partial Public Class wzdRobotConfig
   
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Configuration Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            CdObject = Nothing
         End Try
     End Sub
 
