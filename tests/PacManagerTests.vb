@@ -85,4 +85,34 @@ Public Class PacManagerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PcTree_ListsOnlyFoldersWhoseControllerPacDecodes()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "pacmgr" & Guid.NewGuid().ToString("N"))
+        ' Empty controller.pac files are written before, between and after the valid ones.
+        For Each name As String In New String() {"E1", "V1", "E2", "V2", "E3"}
+            Directory.CreateDirectory(Path.Combine(root, name))
+            If name.StartsWith("V") Then
+                File.Copy(Path.Combine(SampleDir, "controller.pac"), Path.Combine(root, name, "controller.pac"))
+            Else
+                File.WriteAllText(Path.Combine(root, name, "controller.pac"), "")
+            End If
+        Next
+        Dim form As New Form
+        Try
+            ' The module keeps the last activation's folders, which an earlier test may have removed.
+            ProjectModuleMain.PcAppDir = SampleDir
+            Dim mgr As New PrecisePacManager
+            form.Controls.Add(mgr)
+            form.Show()
+            mgr.GPLActivate(SampleDir, SampleDir & Path.DirectorySeparatorChar, root, New String(4) {}, "127.0.0.1", New Communications, Nothing, False)
+            Dim tv As TreeView = CType(GetType(PrecisePacManager).GetProperty("tvPcConfig", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(mgr), TreeView)
+            tv.Nodes(0).Expand()
+            Dim texts() As String = tv.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray()
+            Assert.Equal(New String() {"V1: Lab Controller", "V2: Lab Controller"}, texts)
+        Finally
+            form.Dispose()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
 End Class

@@ -703,6 +703,7 @@ Partial Public Class PrecisePacManager
                         Dim NodeData As String = ""
                         GetFile(mode, NewTag.Path & "controller.pac", NodeData)
 
+                        isConfigured = False
                         If NodeData.Length > 0 Then
                             isConfigured = conDef.controllerPAC.DecodeData(NodeData)
                             NewTag.Controller = conDef
