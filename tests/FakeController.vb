@@ -83,6 +83,25 @@ Public Module FtpTestServer
         Next
         Return ftp
     End Function
+
+    ''' <summary>
+    ''' The arguments for /usr/bin/python3 that serve root over FTP on host and port (pyftpdlib) for
+    ''' user with the given rights. Like the controller, the server takes "\" between folders.
+    ''' </summary>
+    Public Function BackslashArgs(ByVal host As String, ByVal port As String, ByVal user As String, ByVal password As String, ByVal root As String, ByVal perm As String) As String
+        Dim script As String = String.Join(vbLf,
+            "import sys",
+            "from pyftpdlib.authorizers import DummyAuthorizer",
+            "from pyftpdlib.handlers import FTPHandler",
+            "from pyftpdlib.servers import FTPServer",
+            "from pyftpdlib.filesystems import AbstractedFS",
+            "class FS(AbstractedFS):",
+            "    def ftpnorm(self, p): return AbstractedFS.ftpnorm(self, p.replace(chr(92), '/'))",
+            "a = DummyAuthorizer(); a.add_user(sys.argv[2], sys.argv[3], sys.argv[4], perm=sys.argv[6])",
+            "FTPHandler.authorizer = a; FTPHandler.abstracted_fs = FS",
+            "FTPServer((sys.argv[5], int(sys.argv[1])), FTPHandler).serve_forever()")
+        Return "-c """ & script.Replace("""", "\""") & """ " & port & " " & user & " " & password & " """ & root & """ " & host & " " & perm
+    End Function
 End Module
 
 ''' <summary>Answers every modal dialog (message boxes) with the given result, as a user would, until stopped.</summary>

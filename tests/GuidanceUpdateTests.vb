@@ -9,24 +9,9 @@ Public Class GuidanceUpdateTests
         Return target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
     End Function
 
-    ''' <summary>
-    ''' The arguments for /usr/bin/python3 that serve root over FTP on host and port (pyftpdlib) with
-    ''' the given rights. Like the controller, the server takes "\" between folders.
-    ''' </summary>
+    ''' <summary>The arguments for a server of root on host and port, with the controller's user.</summary>
     Private Shared Function FtpArgs(ByVal host As String, ByVal port As String, ByVal root As String, ByVal perm As String) As String
-        Dim script As String = String.Join(vbLf,
-            "import sys",
-            "from pyftpdlib.authorizers import DummyAuthorizer",
-            "from pyftpdlib.handlers import FTPHandler",
-            "from pyftpdlib.servers import FTPServer",
-            "from pyftpdlib.filesystems import AbstractedFS",
-            "class FS(AbstractedFS):",
-            "    def ftpnorm(self, p): return AbstractedFS.ftpnorm(self, p.replace(chr(92), '/'))",
-            "a = DummyAuthorizer(); a.add_user(sys.argv[2], sys.argv[3], sys.argv[4], perm=sys.argv[6])",
-            "FTPHandler.authorizer = a; FTPHandler.abstracted_fs = FS",
-            "FTPServer((sys.argv[5], int(sys.argv[1])), FTPHandler).serve_forever()")
-        Return "-c """ & script.Replace("""", "\""") & """ " & port & " " & GuidanceUpdate.ProjectModuleMain.userName & " " &
-            GuidanceUpdate.ProjectModuleMain.userPassword & " """ & root & """ " & host & " " & perm
+        Return FtpTestServer.BackslashArgs(host, port, GuidanceUpdate.ProjectModuleMain.userName, GuidanceUpdate.ProjectModuleMain.userPassword, root, perm)
     End Function
 
     <Fact>

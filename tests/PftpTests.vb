@@ -19,18 +19,7 @@ Public Class PftpTests
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(root, "flash"))
         File.WriteAllText(Path.Combine(root, "flash", "a.gpl"), "Module A" & vbLf)
-        Dim script As String = String.Join(vbLf,
-            "import sys",
-            "from pyftpdlib.authorizers import DummyAuthorizer",
-            "from pyftpdlib.handlers import FTPHandler",
-            "from pyftpdlib.servers import FTPServer",
-            "from pyftpdlib.filesystems import AbstractedFS",
-            "class FS(AbstractedFS):",
-            "    def ftpnorm(self, p): return AbstractedFS.ftpnorm(self, p.replace(chr(92), '/'))",
-            "a = DummyAuthorizer(); a.add_user(sys.argv[2], sys.argv[3], sys.argv[4], perm='elradfmw')",
-            "FTPHandler.authorizer = a; FTPHandler.abstracted_fs = FS",
-            "FTPServer(('127.0.0.1', int(sys.argv[1])), FTPHandler).serve_forever()")
-        Dim ftp As FTPClient = FtpTestServer.Start("-c """ & script.Replace("""", "\""") & """ {port} " & User & " " & Password & " """ & root & """", server)
+        Dim ftp As FTPClient = FtpTestServer.Start(FtpTestServer.BackslashArgs("127.0.0.1", "{port}", User, Password, root, "elradfmw"), server)
         form.Controls.Add(fm)
         form.Show()
         fm.PlActivate("127.0.0.1", User, Password, True, ftp, True)
