@@ -180,4 +180,59 @@ Public Class PEditJobsTests
         End Using
     End Sub
 
+    ''' <summary>A controller at 2.1.7 is older than 2.169, so its threads are asked for one by one
+    ''' and not with the single query of later versions.</summary>
+    <Fact>
+    Public Sub AControllerWithAOneDigitBugFixIsAskedForItsThreadsAsItsVersionNeeds()
+        Dim globals As Type = GetType(PEdit.pEdit).Assembly.GetType("PEdit.Globals")
+        Dim version As New Dictionary(Of String, String) From {{"104", "2"}, {"105", "1"}, {"106", "7"}}
+        Using fake As New FakeController(Function(l) FakeController.Reply(If(l.StartsWith("PD "), l.Substring(3) & ",""Version""=" & version(l.Substring(3, 3)), "")))
+            Try
+                WithEditor(Sub(editor)
+                               Assert.True(editor.gComm.Connect("127.0.0.1", fake.Port))
+                               Run(editor, "GetControllerVersion")
+                               Run(editor, "GetThreadInfo", True)
+                           End Sub)
+            Finally
+                globals.GetField("GPLControllerVersion").SetValue(Nothing, "")
+            End Try
+            SyncLock fake.Received
+                Assert.Equal(New String() {"Show Thread "}, fake.Received.Where(Function(l) l.StartsWith("Show Thread")).ToArray())
+            End SyncLock
+        End Using
+    End Sub
+
+    ''' <summary>Where the layout cannot be saved as the editor closes, the editor still asks about
+    ''' the changed file, and the user's Yes saves it.</summary>
+    <Fact>
+    Public Sub ClosingWhereTheLayoutCannotBeSavedStillSavesTheChangedFile()
+        Dim file As String = Path.GetTempFileName()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim globals As Type = GetType(PEdit.pEdit).Assembly.GetType("PEdit.Globals")
+        Dim appPath As Object = globals.GetField("GPLAppPath").GetValue(Nothing)
+        Dim activated As Object = globals.GetField("GDE_Activated").GetValue(Nothing)
+        Dim appDir As String = GDSCommon.GDSCommon.AppDir
+        Try
+            Directory.CreateDirectory(dir)
+            IO.File.WriteAllText(Path.Combine(dir, "app"), "")   ' a file where the layouts' folder would go
+            WithEditor(Sub(editor)
+                           Run(editor, "plFileEditEvent", file, "Module A" & vbCrLf & "End Module", CFileLocal, False, Nothing, False)
+                           TextEditor(editor).Document.Text = "Module B" & vbCrLf & "End Module"
+                           globals.GetField("GPLAppPath").SetValue(Nothing, Path.Combine(dir, "app") & "/")
+                           globals.GetField("GDE_Activated").SetValue(Nothing, 1)
+                           GDSCommon.GDSCommon.AppDir = dir
+                           Dim yes As Timer = AnswerDialogs(DialogResult.Yes)
+                           editor.Close()
+                           yes.Stop()
+                       End Sub)
+            Assert.StartsWith("Module B", IO.File.ReadAllText(file))
+        Finally
+            globals.GetField("GPLAppPath").SetValue(Nothing, appPath)
+            globals.GetField("GDE_Activated").SetValue(Nothing, activated)
+            GDSCommon.GDSCommon.AppDir = appDir
+            IO.File.Delete(file)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class

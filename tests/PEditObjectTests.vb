@@ -210,4 +210,76 @@ Public Class PEditObjectTests
         End Using
     End Sub
 
+    ''' <summary>Set with a destination value that is not a number sends no part of the point, keeps
+    ''' the point as it was and leaves the jog buttons off.</summary>
+    <Fact>
+    Public Sub JogToSetRefusesADestinationThatIsNotANumber()
+        Using fake As New FakeController(Function(l) If(l.StartsWith("Set Global"), Nothing, FakeController.Reply("0")))
+            Assert.True(Comm.Connect("127.0.0.1", fake.Port))
+            Try
+                Using form As New Form, jog As New PEdit.JogToControl
+                    form.Controls.Add(jog)
+                    form.Show()
+                    jog.GplSetLocDest(New PEdit.GplMotionObjectEdit.MotionLocationDefinition With {.LocationName = "Pick", .X = 1}, 1)
+                    SyncLock fake.Received
+                        fake.Received.Clear()
+                    End SyncLock
+                    jog.Controls.Find("txtDestX", True).Single().Text = "2"
+                    jog.Controls.Find("txtDestY", True).Single().Text = "abc"
+                    Dim ok As Timer = AnswerDialogs(DialogResult.OK)
+                    jog.Controls.Find("btnSet", True).OfType(Of Button)().Single().PerformClick()
+                    ok.Stop()
+                    SyncLock fake.Received
+                        Assert.DoesNotContain(fake.Received, Function(l) l.StartsWith("Set Global JtLoc"))
+                    End SyncLock
+                    Assert.Equal(1.0F, jog.GplLocDest.X)
+                    Assert.False(jog.Controls.Find("btnHoldToJog", True).Single().Enabled)
+                End Using
+            Finally
+                Comm.DisConnect()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>The array prompt does not accept an array whose depth box was cleared, and Cancel in
+    ''' Change Array Depth leaves the array as it was.</summary>
+    <Fact>
+    Public Sub AClearedArrayDepthIsNotAcceptedAndCancelKeepsTheArray()
+        Using dlg As New PEdit.dlgPromptArray
+            dlg.GplAskUser = "Tray"
+            dlg.GplIsArray = True
+            dlg.Controls.Find("txtArrayDepth", True).Single().Text = ""
+            Dim ticks As Integer = 0
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   ticks += 1
+                                   If ticks = 1 Then
+                                       dlg.Controls.Find("btnOK", True).OfType(Of Button)().Single().PerformClick()
+                                   Else
+                                       dlg.DialogResult = DialogResult.Cancel
+                                   End If
+                               End Sub
+            t.Start()
+            Assert.Equal(DialogResult.Cancel, dlg.ShowDialog())
+            t.Stop()
+        End Using
+        Using form As New Form, edit As New PEdit.GplMotionObjectEdit
+            form.Controls.Add(edit)
+            form.Show()
+            edit("arm") = Sample
+            ClickNode(edit, "Names(1)")
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As PEdit.dlgPromptArray In Application.OpenForms.OfType(Of PEdit.dlgPromptArray)().ToArray()
+                                       f.Controls.Find("txtArrayDepth", True).Single().Text = ""
+                                       f.DialogResult = DialogResult.Cancel
+                                   Next
+                               End Sub
+            t.Start()
+            GetType(PEdit.GplMotionObjectEdit).GetMethod("ArrayDepthMenuItem_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(edit, {Nothing, EventArgs.Empty})
+            t.Stop()
+            Assert.Contains("Public Names(1) As String", edit("arm"))
+        End Using
+    End Sub
+
 End Class

@@ -322,9 +322,8 @@ Partial Public Class GplMotionObjectEdit
                 origDepth = fr.Arraydepth
                 fDlg.GplArrayDepth = fr.Arraydepth
                 fDlg.GplAskUser = fr.FrameName
-                ' The dialog result is not checked. Only the depth read back decides what happens,
-                ' and an unchanged depth leaves the list alone.
-                fDlg.ShowDialog()
+                ' Cancel leaves the list alone, as does an unchanged depth read back after OK.
+                If fDlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
                 If origDepth <> fDlg.GplArrayDepth Then
                     If origDepth < fDlg.GplArrayDepth Then
@@ -399,7 +398,7 @@ Partial Public Class GplMotionObjectEdit
                 origDepth = loc.Arraydepth
                 fDlg.GplArrayDepth = loc.Arraydepth
                 fDlg.GplAskUser = loc.LocationName
-                fDlg.ShowDialog()
+                If fDlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
                 If origDepth <> fDlg.GplArrayDepth Then
                     If origDepth < fDlg.GplArrayDepth Then
@@ -470,7 +469,7 @@ Partial Public Class GplMotionObjectEdit
                 origDepth = prof.Arraydepth
                 fDlg.GplArrayDepth = prof.Arraydepth
                 fDlg.GplAskUser = prof.ProfileName
-                fDlg.ShowDialog()
+                If fDlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
                 If origDepth <> fDlg.GplArrayDepth Then
                     If origDepth < fDlg.GplArrayDepth Then
@@ -536,7 +535,7 @@ Partial Public Class GplMotionObjectEdit
 
                 fDlg.GplArrayDepth = var.Arraydepth
                 fDlg.GplAskUser = var.BaseName
-                fDlg.ShowDialog()
+                If fDlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
                 ' A variable keeps one entry per array, so only the depth changes and no entries
                 ' are added or removed. The change event fires even when the depth stays the same.

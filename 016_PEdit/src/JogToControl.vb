@@ -334,11 +334,14 @@ Partial Public Class JogToControl
         End If
     End Sub
 
-    Private Sub UpdateLocObject()
+    Private Function UpdateLocObject() As Boolean
 
-        ' All fields are parsed in one Try, so the first bad value stops parsing. Earlier fields
-        ' keep their new values, later ones their old values, and the globals are still sent.
+        ' Every box is converted once before any field is stored, so a value that is not a number
+        ' leaves the point as it was: the user is told, nothing is sent and False is returned.
         Try
+            For Each box As TextBox In New TextBox() {txtDestX, txtDestY, txtDestZ, txtDestYaw, txtDestPitch, txtDestRoll, txtDestZClearance}
+                Dim value As Single = CSng(box.Text)
+            Next
             If GplLocDest.Type = LocationType.Cartesian Then
                 GplLocDest.X = CSng(txtDestX.Text)
                 GplLocDest.Y = CSng(txtDestY.Text)
@@ -356,6 +359,9 @@ Partial Public Class JogToControl
             End If
             GplLocDest.ZClearance = CSng(txtDestZClearance.Text)
             GplLocDest.Text = lblName.Text
+        Catch ex As InvalidCastException
+            MessageBox.Show("The destination values must be numbers", "Operation Aborted", MessageBoxButtons.OK)
+            Return False
         Catch ex As Exception
 
         End Try
@@ -390,10 +396,12 @@ Partial Public Class JogToControl
         End Try
 
         btnSet.Enabled = False
-    End Sub
+        Return True
+    End Function
 
     Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSet.Click
-        UpdateLocObject()
+        ' A value that is not a number keeps the edit open and the jog buttons off.
+        If Not UpdateLocObject() Then Exit Sub
         ' Must follow UpdateLocObject, so the jog buttons come back only after the new point is
         ' sent.
         isChanged = False

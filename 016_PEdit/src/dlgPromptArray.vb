@@ -60,7 +60,7 @@ Public Class dlgPromptArray
 
     ''' <summary>
     ''' Text and Integer convert implicitly; reading empty or non-numeric text throws
-    ''' InvalidCastException.
+    ''' InvalidCastException, so OK does not accept an array without a numeric depth.
     ''' </summary>
     Public Property GplArrayDepth() As Integer
         Set(ByVal Value As Integer)
@@ -90,6 +90,11 @@ Public Class dlgPromptArray
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        ' As with Enter in the depth box, an array stays open until its depth is a number.
+        If chkIsArray.Checked AndAlso Not IsNumeric(txtArrayDepth.Text) Then
+            DialogResult = System.Windows.Forms.DialogResult.None
+            Exit Sub
+        End If
         DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

@@ -816,14 +816,15 @@ ProjectSelected:
                 dIdObj.objDataID = 104
                 gComm.DataIdGet(dIdObj)
                 ' The version text is built from three data IDs. For example, 2, 1 and 69 give
-                ' "2.", then "2.1", then "2.169". A failure midway keeps the partial text.
+                ' "2.", then "2.1", then "2.169". The bug fix takes two digits, so 2, 1 and 7 give
+                ' "2.107", below 2.169. A failure midway keeps the partial text.
                 GPLControllerVersion = dIdObj.objDataValue & "."
                 dIdObj.objDataID = 105
                 gComm.DataIdGet(dIdObj)
                 GPLControllerVersion &= dIdObj.objDataValue
                 dIdObj.objDataID = 106
                 gComm.DataIdGet(dIdObj)
-                GPLControllerVersion &= dIdObj.objDataValue
+                GPLControllerVersion &= dIdObj.objDataValue.PadLeft(2, "0"c)
             Catch
             End Try
             ' Only an empty result falls back to "0.0", which is below the 2.169 threshold in

@@ -168,7 +168,13 @@ Partial Public Class pEdit
             ' state in which SetActivationState locks the UI.
             If GDE_Activated <> 0 Then
                 Dim FileP As String = GPLAppPath & GPLlayoutFolder & GPLLayoutLast
-                Me.DWM.SaveLayoutToFile(FileP)
+                ' A layout that cannot be saved is reported, and closing goes on to the
+                ' preferences and the editors' save check below.
+                Try
+                    Me.DWM.SaveLayoutToFile(FileP)
+                Catch err1 As Exception
+                    MessageBox.Show(err1.Message, "Failed Saving Layout", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End Try
                 SavePreferences(FilePreferences)
             End If
 

@@ -411,10 +411,11 @@ FirstConnect:
                 GPLControllerVersion += DataItemObj.objDataValue
                 DataItemObj.objDataID = 106 'Bug fix version
                 gComm.DataIdGet(DataItemObj)
-                GPLControllerVersion += DataItemObj.objDataValue 'Bug fix version
+                GPLControllerVersion += DataItemObj.objDataValue.PadLeft(2, "0"c) 'Bug fix version
                 ' The version is built as the text "major.minorbugfix" and then converted. For
-                ' example, major 3, minor 2 and bug fix 1 give "3.21", which becomes 3.21.
-                ' Minor and bug fix are joined with no separator between them.
+                ' example, major 3, minor 2 and bug fix 1 give "3.201", which becomes 3.201.
+                ' Minor and bug fix are joined with no separator between them, the bug fix in
+                ' two digits.
                 ControllerVersion = CSng(GPLControllerVersion)
                 DataItemObj.objDataID = 101 'Module number
                 gComm.DataIdGet(DataItemObj)
