@@ -255,4 +255,85 @@ Public Class CurrentLoopTests
         Assert.Equal({&H53, &H53, -1}, sent.ToArray())
         host.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub HallTestAbortsAndShutsDownOnAnIllegalHallState()
+        Dim ids As New Dictionary(Of String, String) From {{"14000,0,0,0", "1"}}
+        Dim badFrom As Integer = 60
+        ' The hall state follows the commanded angle until it reads the illegal state 7 from badFrom on.
+        Using fake As New FakeController(
+            Function(line)
+                If Not line.StartsWith("PD 12600") Then Return Answer(ids, line)
+                Dim angle As Integer = CInt(ids("14504,0,0,0"))
+                Return FakeController.Reply("12600,1,0,1,""""=" & If(angle >= badFrom, 7, angle \ 60 Mod 6 + 1) * 32)
+            End Function)
+            Dim comm As Communications = Connect(fake)
+            Dim host As New Form
+            Dim cs As New CurrentStepControl With {.GplMode = CurrentStepControl.GplOperationMode.HallTestMode, .SelectedRobot = 1, .SelectedAxis = 1}
+            host.Controls.Add(cs)
+            host.Show()
+            Dim answers As System.Windows.Forms.Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)
+            ' First at the middle of the first segment, then at the middle of a later one.
+            For Each badFrom In {60, 150}
+                cs.btnPerform.PerformClick()
+                Assert.Equal("0", ids("14002,0,0,0"))
+                Assert.Equal("0", ids("14001,0,0,0"))
+                Assert.False(ids.ContainsKey("10750,1,0,1"))
+            Next
+            answers.Dispose()
+            host.Dispose()
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TorquePercentOutsideTheSliderRangeIsRefusedAndNotWritten()
+        Dim ids As New Dictionary(Of String, String) From {{"14511,0,0,0", "50"}}
+        Using fake As New FakeController(Function(line) Answer(ids, line))
+            Dim comm As Communications = Connect(fake)
+            Dim host As New Form
+            Dim cs As New CurrentStepControl
+            host.Controls.Add(cs)
+            host.Show()
+            Dim keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim lostFocus As Reflection.MethodInfo = GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim answers As System.Windows.Forms.Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)
+            cs.txtPercent.Text = "250"
+            lostFocus.Invoke(cs.txtPercent, {EventArgs.Empty})
+            cs.txtPercent.Text = "-5"
+            keyDown.Invoke(cs.txtPercent, {New KeyEventArgs(Keys.Enter)})
+            Assert.Equal(50, cs.tbPercent.Value)
+            Assert.Equal("50", ids("14511,0,0,0"))
+            cs.txtPercent.Text = "120"
+            lostFocus.Invoke(cs.txtPercent, {EventArgs.Empty})
+            Assert.Equal(120, cs.tbPercent.Value)
+            Assert.Equal("120", ids("14511,0,0,0"))
+            answers.Dispose()
+            host.Dispose()
+            comm.DisConnect()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EncoderFilterUnlocksAfterAbsoluteAndBadCountTextRaisesNothing()
+        Dim host As New Form
+        Dim setup As New EncoderSetup
+        host.Controls.Add(setup)
+        host.Show()
+        Dim sent As New List(Of Integer)
+        AddHandler setup.GPLSettingsChanges, Sub(rev, idx, config) sent.Add(config)
+        setup.GPLUpdateSettings(4000, 1, -1)
+        setup.GPLUpdateSettings(4000, 1, &H53)
+        Assert.True(setup.cbConfig.Enabled)
+        Assert.True(setup.cbFilter.Enabled)
+        Dim answers As System.Windows.Forms.Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)
+        setup.txtCntRev.Text = "abc"
+        setup.cbFilter.SelectedIndex = 1
+        Assert.Empty(sent)
+        ' A new index latch with bad count text shows the spacing as not matching.
+        setup.GPLUpdatePosition(500, 4000)
+        Assert.Equal(Color.LightYellow, setup.txtDelta.BackColor)
+        answers.Dispose()
+        host.Dispose()
+    End Sub
 End Class

@@ -179,8 +179,13 @@ Public Class CurrentStepControl
         Dim thisTextBox As TextBox = CType(sender, TextBox)
         If thisTextBox.Text.Length = 0 Then Return
         If ValidateInput(thisTextBox.Text) Then
-            ' tbPercent accepts only 0 to 200, so an out-of-range entry throws here before
+            ' tbPercent accepts only 0 to 200, so an out-of-range entry is refused before
             ' writePercent runs. Text such as "12.5" passes IsNumeric and is rounded by CType.
+            Dim v As Double = CType(thisTextBox.Text, Double)
+            If v < tbPercent.Minimum OrElse v > tbPercent.Maximum Then
+                MessageBox.Show("Value must be between " & tbPercent.Minimum & " and " & tbPercent.Maximum, "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End If
             tbPercent.Value = CType(thisTextBox.Text, Integer)
             writePercent(CType(thisTextBox.Text, Integer))
         End If
@@ -875,6 +880,16 @@ Public Class CurrentStepControl
         Next
 
         HallEffect = (ReadDataIdInt(12600, Me.SelectedRobot, 0, Me.SelectedAxis, 0) And &HE0) / 31
+        ' States 0 and 7 are illegal and 7 is past the end of TestHallAngle, so the motor is shut
+        ' off and the test aborted before indexing.
+        If HallEffect = &H7 Or HallEffect = 0 Then
+            Me.ClearHallTest()                         ' shut off the motor
+            MessageBox.Show("Hall sensor failure.  There has been an illegal hall-effect" & Chr(13) & Chr(10) &
+                            "sensor reading.  Legal values are between 1 and 6." & Chr(13) & Chr(10) &
+                            "A value of " & HallEffect.ToString & " has been detected." & Chr(13) & Chr(10) &
+                            "Operation Aborted!", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         ' Recorded under whatever hall state is read here, not in the order the segments are
         ' visited.
         Me.TestHallAngle(HallEffect) = Me.StartAngle
@@ -897,6 +912,14 @@ Public Class CurrentStepControl
             ' Record the middle point
 
             HallEffect = (ReadDataIdInt(12600, Me.SelectedRobot, 0, Me.SelectedAxis, 0) And &HE0) / 31
+            If HallEffect = &H7 Or HallEffect = 0 Then
+                Me.ClearHallTest()                         ' shut off the motor
+                MessageBox.Show("Hall sensor failure.  There has been an illegal hall-effect" & Chr(13) & Chr(10) &
+                                "sensor reading.  Legal values are between 1 and 6." & Chr(13) & Chr(10) &
+                                "A value of " & HallEffect.ToString & " has been detected." & Chr(13) & Chr(10) &
+                                "Operation Aborted!", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End If
             Me.TestHallAngle(HallEffect) = Me.StartAngle
             If Me.TestHallAngle(HallEffect) > 360 Then Me.TestHallAngle(HallEffect) -= 360
         Next

@@ -72,6 +72,7 @@ Public Class EncoderSetup
                 i = EncConfig And 7  '(Home encoder config select.)
                 cbConfig.SelectedIndex = i
                 cbConfig.Enabled = True
+                cbFilter.Enabled = True
                 If CType(GPLFPGAVersion, Double) >= 2.2 Then
                     'filter
                     tmpFilterFreq = EncConfig And &H1E0
@@ -169,12 +170,17 @@ Public Class EncoderSetup
     End Sub
 
     Public Sub UpdateDeltaBackground()
-        ' Green only when the index spacing equals Cnts/Rev exactly, ignoring the sign.
-        If Math.Abs(CType(txtDelta.Text, Integer)) <> CType(txtCntRev.Text, Integer) Then
+        ' Green only when the index spacing equals Cnts/Rev exactly, ignoring the sign. Cnts/Rev
+        ' text that is not a number shows yellow.
+        Try
+            If Math.Abs(CType(txtDelta.Text, Integer)) <> CType(txtCntRev.Text, Integer) Then
+                txtDelta.BackColor = Color.LightYellow
+            Else
+                txtDelta.BackColor = Color.LightGreen
+            End If
+        Catch ex As Exception
             txtDelta.BackColor = Color.LightYellow
-        Else
-            txtDelta.BackColor = Color.LightGreen
-        End If
+        End Try
     End Sub
 
     Private Sub txtCntRev_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCntRev.KeyDown, txtRevIdx.KeyDown
@@ -278,7 +284,16 @@ Public Class EncoderSetup
 
         Dim encconfig As Integer = getEncoderConfig()
 
-        RaiseEvent GPLSettingsChanges(CType(txtCntRev.Text, Integer), CType(txtRevIdx.Text, Integer), encconfig)
+        Dim cntRev, revIdx As Integer
+        Try
+            cntRev = CType(txtCntRev.Text, Integer)
+            revIdx = CType(txtRevIdx.Text, Integer)
+        Catch ex As Exception
+            MessageBox.Show("Invalid Entry", "Data Entry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
+
+        RaiseEvent GPLSettingsChanges(cntRev, revIdx, encconfig)
     End Sub
 
 
