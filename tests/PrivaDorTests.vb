@@ -125,4 +125,23 @@ Public Class PrivaDorTests
             tc.DisConnect()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CommandServerReplyCarriesBothDataStrings()
+        Using fake As New FakeController(
+            Function(line)
+                If line.StartsWith("PD 1810") Then Return FakeController.Reply("1810,0,0,0,""""=")
+                If line.StartsWith("PD 1815") Then Return FakeController.Reply("1815,0,0,0,""""=first")
+                If line.StartsWith("PD 1816") Then Return FakeController.Reply("1816,0,0,0,""""=second")
+                Return FakeController.Reply("0,0,0,0,""""=0")
+            End Function)
+            Dim tc As Communications = Connect(fake)
+            Dim cmd As New ModulePCUCmdServer.PCommand With {.CmdOut = "getpos", .argOut1 = "1", .argOut2 = "", .argOut3 = "", .argOut4 = ""}
+            Dim rsp As ModulePCUCmdServer.PResponse = ModulePCUCmdServer.PCmdSend(cmd)
+            Assert.Equal(0, rsp.replyStt)
+            Assert.Equal("first", rsp.ReplyData1)
+            Assert.Equal("second", rsp.ReplyData2)
+            tc.DisConnect()
+        End Using
+    End Sub
 End Class

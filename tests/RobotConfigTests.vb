@@ -182,4 +182,76 @@ Public Class RobotConfigTests
             If Directory.Exists(dir) Then Directory.Delete(dir, True)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AddingARobotWhoseTemplateIsEmptyOrUnreadableStaysOnTheRobotPage()
+        Dim saved As String = GDSCommon.GDSCommon.AppDir
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "RobotConfigNoTemplate")
+        Try
+            ' The library's DefaultConfig (one robot) without the Encoder Only templates robot02/calib02.pac.
+            Dim library As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(RobotConfigTests).Assembly.CodeBase).LocalPath), "Library", "DefaultConfig")
+            Dim cfg As String = Path.Combine(dir, "Library", "DefaultConfig")
+            Directory.CreateDirectory(cfg)
+            For Each f As String In New String() {"controller.pac", "robot01.pac", "calib01.pac"}
+                File.Copy(Path.Combine(library, f), Path.Combine(cfg, f))
+            Next
+            GDSCommon.GDSCommon.AppDir = dir
+            Dim wzd As New wzdRobotConfig
+            wzd.Show()
+            wzd.GPLGetConfiguration(wzdRobotConfig.OperationMode.NewConfiguration)
+            wzd.Wizard1.SelectedPage = wzd.RobotDef
+            ' Two robots, the second Encoder Only, then Next.
+            wzd.NumberOfRobots = 2
+            wzd.RobotDefinition2.RobotKModule = 7
+            Dim nextButton As Button = wzd.Wizard1.Controls.OfType(Of Button)().First(Function(b) b.Text = "Next >")
+            nextButton.PerformClick()
+            Assert.Same(wzd.RobotDef, wzd.Wizard1.SelectedPage)
+            Assert.Equal(1, wzd.CdObject.RobotPacArray.Count)
+            Assert.Equal(1, wzd.CdObject.NumOfRobots)
+            ' A template that cannot be decoded keeps the wizard here too.
+            File.WriteAllText(Path.Combine(cfg, "robot02.pac"), "not a configuration line" & vbLf)
+            nextButton.PerformClick()
+            Assert.Same(wzd.RobotDef, wzd.Wizard1.SelectedPage)
+            Assert.Equal(1, wzd.CdObject.RobotPacArray.Count)
+            wzd.Dispose()
+        Finally
+            GDSCommon.GDSCommon.AppDir = saved
+            If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PointToPointTestGivesUpWhenTheCommandServerNeverTakesTheCommand()
+        ' The server's reply stays 0 (never running the command) for 2500 polls, then reports an error.
+        Dim polls As Integer = 0
+        Using fake As New FakeController(Function(line) As String
+                                             If line.Contains(Chr(26)) Then Return Nothing ' the value line of Set Global
+                                             If line.StartsWith("Show Global reply ") Then
+                                                 polls += 1
+                                                 Return FakeController.Reply(If(polls > 2500, "5", "0"))
+                                             End If
+                                             If line.StartsWith("Show Global replystr1 ") Then Return FakeController.Reply("Axis not homed")
+                                             Return FakeController.Reply("")
+                                         End Function)
+            Dim comm As New Communications
+            Assert.True(comm.Connect("127.0.0.1", fake.Port))
+            Globals.GPLCOMM = comm
+            Dim wzd As New wzdPosLoop
+            wzd.SelectedRobot = 1
+            wzd.SelectedAxis = 1
+            Dim answer As Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)
+            Try
+                GetType(wzdPosLoop).GetMethod("PerformTest", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wzd, Nothing)
+            Finally
+                answer.Stop()
+                wzd.Dispose()
+                comm.DisConnect()
+            End Try
+            ' It stopped waiting (Timeout) before the server ever answered.
+            Assert.True(polls <= 2500, polls & " polls")
+            SyncLock fake.Received
+                Assert.DoesNotContain(fake.Received, Function(l) l.StartsWith("Show Global replystr1"))
+            End SyncLock
+        End Using
+    End Sub
 End Class

@@ -84,6 +84,7 @@ Module ModulePCUCmdServer
 
       rsp.CmdReply = ProjectModuleMain.ReadDataIdSng(replyId, 0, 0, 0, Stt)
       rsp.ReplyData1 = ProjectModuleMain.ReadDataId(replyStr1, 0, 0, 0, Stt)
+      rsp.ReplyData2 = ProjectModuleMain.ReadDataId(replyStr2, 0, 0, 0, Stt)
       ' Status from the last read. -1 also means no link, a call already in progress, or an
       ' exception.
       rsp.replyStt = Stt

@@ -574,16 +574,23 @@ Public Class wzdPosLoop
         Dim vars As TcpGplEdit.Communications.VariableObj = Nothing
         GPLCOMM.SetGlobal("cmdin", "runtest", "pcu_cmd_server")
         Dim done As Boolean = False
+        Dim cnt As Integer = 0
         While done = False
             vars = GPLCOMM.GetGlobal("reply", "pcu_cmd_server")
+            ' Bounded at 2000 polls, as the wait below is, for a server that never takes the command.
             If vars.objVariableValue(0) <> "0" Then
                 done = True
             Else
                 Application.DoEvents()
             End If
+            cnt += 1
+            If cnt > 2000 Then
+                MessageBox.Show("Timeout", "Test Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
         End While
         done = False
-        Dim cnt As Integer = 0
+        cnt = 0
         While done = False
             vars = GPLCOMM.GetGlobal("reply", "pcu_cmd_server")
             ' Bounded at 2000 polls. On timeout it returns without reading replystr1.

@@ -87,16 +87,19 @@ Partial Public Class wzdRobotConfig
                             GetFile(MainRes, MainPath & "calib02.pac", TfileDataCalib)
                         End If
 
-                        ' An empty template is skipped. A failed decode leaves the robots already
-                        ' added in RobotPacArray and creates no further ones.
+                        ' An empty calibration template is skipped. An empty robot template or a
+                        ' failed decode leaves the robots already added in RobotPacArray, creates no
+                        ' further ones and keeps the wizard on this page.
                         If TfileDataCalib.Length > 0 Then
                             If Rd.CalibPAC.DecodeData(TfileDataCalib) = False Then
+                                e.Cancel = True
                                 Exit Sub
                             End If
                         End If
 
                         If TfileData.Length > 0 Then
                             If Rd.RobotPAC.DecodeData(TfileData) = False Then
+                                e.Cancel = True
                                 Exit Sub
                             Else
                                 Select Case i
@@ -133,11 +136,15 @@ Partial Public Class wzdRobotConfig
                                 End Select
 
                                 ' A robot is added only when its robot template is non-empty and
-                                ' decodes. The loop below reads RobotPacArray(i - 1) for every
-                                ' robot up to NumberOfRobots.
+                                ' decodes. The loop below, reached only when every robot was
+                                ' added, reads RobotPacArray(i - 1) for every robot up to
+                                ' NumberOfRobots.
                                 CdObject.RobotPacArray.Add(Rd)
                             End If
 
+                        Else
+                            e.Cancel = True
+                            Exit Sub
                         End If
                     Next 'next robot definition to create
 
