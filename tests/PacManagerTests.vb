@@ -115,4 +115,179 @@ Public Class PacManagerTests
         End Try
     End Sub
 
+    Private Shared Function PcTree(ByVal mgr As PrecisePacManager) As TreeView
+        Return CType(GetType(PrecisePacManager).GetProperty("tvPcConfig", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(mgr), TreeView)
+    End Function
+
+    ''' <summary>Writes the sample controller with the given robot kinematics (116), and the sample robot 1 and its calibration, in folder.</summary>
+    Private Shared Sub WriteController(ByVal folder As String, ByVal robots As String)
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "controller.pac"), File.ReadAllText(Path.Combine(SampleDir, "controller.pac")).Replace("= 1,0", "= " & robots))
+        File.Copy(Path.Combine(SampleDir, "robot01.pac"), Path.Combine(folder, "robot01.pac"))
+        File.Copy(Path.Combine(SampleDir, "calib01.pac"), Path.Combine(folder, "calib01.pac"))
+    End Sub
+
+    Private Shared Function NewManager(ByVal form As Form, ByVal root As String) As PrecisePacManager
+        ProjectModuleMain.PcAppDir = SampleDir
+        Dim mgr As New PrecisePacManager
+        form.Controls.Add(mgr)
+        form.Show()
+        mgr.GPLActivate(SampleDir, SampleDir & Path.DirectorySeparatorChar, root, New String(4) {}, "127.0.0.1", New Communications, Nothing, False)
+        Return mgr
+    End Function
+
+    <Fact>
+    Public Sub RobotNode_ShowsItsOwnMotorsWhenAnEarlierRobotFailedToLoad()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "pacmgr" & Guid.NewGuid().ToString("N"))
+        Dim cell As String = Path.Combine(root, "Cell")
+        WriteController(cell, "1,1,1")
+        ' Robot 1's file is missing; robot 2 is the sample, robot 3 has other axes.
+        File.Move(Path.Combine(cell, "robot01.pac"), Path.Combine(cell, "robot02.pac"))
+        File.WriteAllText(Path.Combine(cell, "robot03.pac"), File.ReadAllText(Path.Combine(cell, "robot02.pac")).Replace("""X"",""Y""", """U"",""V"""))
+        Dim form As New Form
+        Dim t As Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)    ' the load error of robot 1
+        Try
+            Dim tv As TreeView = PcTree(NewManager(form, root))
+            tv.Nodes(0).Expand()
+            Dim ctrl As TreeNode = tv.Nodes(0).Nodes(0)
+            ctrl.Expand()
+            Assert.Equal(2, ctrl.Nodes.Count)
+            ctrl.Nodes(0).Expand()
+            ctrl.Nodes(1).Expand()
+            Assert.Equal(New String() {"X", "Y"}, ctrl.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text.Substring(n.Text.Length - 1)).ToArray())
+            Assert.Equal(New String() {"U", "V"}, ctrl.Nodes(1).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text.Substring(n.Text.Length - 1)).ToArray())
+        Finally
+            t.Stop()
+            form.Dispose()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveConfiguration_KeepsEditsMarkedWhenTheFileIsNotWritten()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "pacmgr" & Guid.NewGuid().ToString("N"))
+        Dim cell As String = Path.Combine(root, "Cell")
+        WriteController(cell, "1,0")
+        Dim form As New Form
+        Dim t As Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)    ' the error boxes
+        Try
+            Dim mgr As PrecisePacManager = NewManager(form, root)
+            Dim tv As TreeView = PcTree(mgr)
+            tv.Nodes(0).Expand()
+            Dim node As TreeNode = tv.Nodes(0).Nodes(0)
+            node.Expand()
+            Dim ctrl As ControllerDef = CType(node.Tag, TvTagID).Controller
+            Dim robot As RobotDef = CType(ctrl.RobotPacArray(0), RobotDef)
+            ctrl.isModified = True
+            robot.isModified = True
+
+            ' The folder is gone, so the local write fails.
+            Directory.Delete(cell, True)
+            mgr.GPLSaveConfiguration(node)
+            Assert.True(ctrl.isModified)
+            Assert.True(robot.isModified)
+
+            ' The same configuration on the controller, with no link to it.
+            Dim remote As New TreeNode With {.Tag = New TvTagID With {.NodeType = NodeType.Controller, .Path = "/flash/config/", .ResourceType = ProjectModuleMain.Resource.RemoteConfig, .Controller = ctrl}}
+            mgr.GPLSaveConfiguration(remote)
+            Assert.True(ctrl.isModified)
+            Assert.True(robot.isModified)
+
+            ' Once the folder is back, the save writes both files and clears the marks.
+            Directory.CreateDirectory(cell)
+            mgr.GPLSaveConfiguration(node)
+            Assert.False(ctrl.isModified)
+            Assert.False(robot.isModified)
+            Assert.True(File.Exists(Path.Combine(cell, "controller.pac")))
+            Assert.True(File.Exists(Path.Combine(cell, "robot01.pac")))
+        Finally
+            t.Stop()
+            form.Dispose()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveConfiguration_ToAFlashThatRefusesTheWriteKeepsTheControllerMarked()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "pacmgr" & Guid.NewGuid().ToString("N"))
+        Dim flash As String = Path.Combine(root, "ftp", "flash", "config")
+        Directory.CreateDirectory(flash)
+        For Each f As String In Directory.GetFiles(SampleDir, "*.pac")
+            File.Copy(f, Path.Combine(flash, Path.GetFileName(f)))
+        Next
+
+        ' Without -w the server only reads.
+        Dim server As Process = Nothing
+        Dim ftp As EnterpriseDT.Net.Ftp.FTPClient = FtpTestServer.Start(String.Format("-m pyftpdlib -i 127.0.0.1 -p {{port}} -d ""{0}"" -u {1} -P ""{2}""",
+            Path.Combine(root, "ftp"), ProjectModuleMain.userName, ProjectModuleMain.userPassword), server)
+        Dim t As Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)    ' the error box
+        Try
+            Using fake As New FakeController(Function(line) FakeController.Reply(""))
+                Dim comm As New Communications
+                Assert.True(comm.Connect("127.0.0.1", fake.Port))
+                Dim mgr As New PrecisePacManager
+                mgr.GPLActivate(root, root & Path.DirectorySeparatorChar, root, New String(4) {}, "127.0.0.1", comm, ftp, True)
+                Dim tv As TreeView = CType(GetType(PrecisePacManager).GetProperty("tvFlashConfig", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(mgr), TreeView)
+                Dim ctrl As ControllerDef = CType(tv.Nodes(0).Tag, TvTagID).Controller
+                ctrl.ControllerName = "Cell 2"
+                ctrl.isModified = True
+                mgr.GPLSaveConfiguration(tv.Nodes(0))
+                Assert.True(ctrl.isModified)
+                Assert.Contains("Lab Controller", File.ReadAllText(Path.Combine(flash, "controller.pac")))
+                mgr.GPLDeactivate()
+                comm.DisConnect()
+            End Using
+        Finally
+            t.Stop()
+            server.Kill()
+            server.WaitForExit()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RemoveConfiguration_RebuildsOnlyItsParentFolder()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "pacmgr" & Guid.NewGuid().ToString("N"))
+        WriteController(Path.Combine(root, "A"), "1,0")
+        WriteController(Path.Combine(root, "X", "P"), "1,0")
+        WriteController(Path.Combine(root, "X", "Q"), "1,0")
+        Dim form As New Form
+        Dim t As Timer = DialogAnswer.AnswerDialogs(DialogResult.Yes)    ' "Remove Configuration?"
+        Try
+            Dim mgr As PrecisePacManager = NewManager(form, root)
+            Dim tv As TreeView = PcTree(mgr)
+            Dim pcRoot As TreeNode = tv.Nodes(0)
+            pcRoot.Expand()
+            Dim a As TreeNode = pcRoot.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith("A:"))
+            Dim x As TreeNode = pcRoot.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "X")
+            ' An unsaved edit of A's robot.
+            a.Expand()
+            tv.SelectedNode = a.Nodes(0)
+            mgr.GPLUpdateSelectedNode(True)
+            Dim aRobot As RobotDef = CType(CType(a.Tag, TvTagID).Controller.RobotPacArray(0), RobotDef)
+            Assert.True(aRobot.isModified)
+            x.Expand()
+            Dim remove As Reflection.MethodInfo = GetType(PrecisePacManager).GetMethod("GplRemoveConfiguration", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+            ' Q, after P: the folder X is listed again, and P is not loaded as if it were expanded.
+            tv.SelectedNode = x.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith("Q:"))
+            remove.Invoke(mgr, Nothing)
+            Assert.False(Directory.Exists(Path.Combine(root, "X", "Q")))
+            Assert.Equal(New String() {"P: Lab Controller"}, x.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            Assert.Null(x.Nodes(0).Nodes(0).Tag)
+
+            ' P, first in X: the rest of the tree and A's unsaved edit stay.
+            tv.SelectedNode = x.Nodes(0)
+            remove.Invoke(mgr, Nothing)
+            Assert.False(Directory.Exists(Path.Combine(root, "X", "P")))
+            Dim aNow As TreeNode = tv.Nodes(0).Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text.StartsWith("A:"))
+            Assert.Same(a, aNow)
+            Assert.True(CType(CType(aNow.Tag, TvTagID).Controller.RobotPacArray(0), RobotDef).isModified)
+        Finally
+            t.Stop()
+            form.Dispose()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
 End Class

@@ -141,8 +141,7 @@ Partial Public Class PrecisePacManager
                 ' controller.pac is written only when the controller itself is flagged. Robot
                 ' files are written independently of this flag.
                 If .isModified Then
-                    GPLSaveFiles(R, P, F, D)
-                    .isModified = False
+                    If GPLSaveFiles(R, P, F, D) Then .isModified = False
                 End If
 
                 ' Modified motors are merged into their robot before the robot's flag is checked.
@@ -162,8 +161,7 @@ Partial Public Class PrecisePacManager
                         ' "robot02.pac".
                         F = "robot0" + oRobot.RobotNum.ToString + ".pac"
                         strData = oRobot.RobotPAC.EncodeData(oRobot)
-                        GPLSaveFiles(R, P, F, strData)
-                        oRobot.isModified = False
+                        If GPLSaveFiles(R, P, F, strData) Then oRobot.isModified = False
                     End If
                 Next
             End With
@@ -172,23 +170,25 @@ Partial Public Class PrecisePacManager
     End Sub
 
 
-    Public Sub GPLSaveFiles(ByVal Mode As Resource, _
-         ByVal sPath As String, ByVal sFile As String, ByVal fData As String)
+    Public Function GPLSaveFiles(ByVal Mode As Resource, _
+         ByVal sPath As String, ByVal sFile As String, ByVal fData As String) As Boolean
 
         ' Only remote saves need the live connection. PC saves go ahead while disconnected. File
-        ' errors are shown to the user rather than passed to the caller.
+        ' errors are shown to the user, and the caller gets False for a file not written.
         If Mode = Resource.RemoteConfig And Not GPLcomm.IsActive Then
             MessageBox.Show("GDE is not able to save this file because it is not connected to the controller.", "Connection not available", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Sub
+            Return False
         End If
 
         Try
             PutFile(Mode, sPath, sFile, fData)
         Catch ex As Exception
             MessageBox.Show(ex.Message & ": " & ex.Source, "File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Try
+        Return True
 
-    End Sub
+    End Function
 
     Public Function GPLGetLoadedProjects() As String()
         Return getLoadedProjects()
@@ -358,9 +358,9 @@ Partial Public Class PrecisePacManager
                             MessageBox.Show(ex.Message, "Error Removing Configuration", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                         dlgStt.Dispose()
-                        ' PrevNode is the previous sibling. When it is Nothing, the whole tree is
-                        ' rebuilt instead of one node.
-                        Dim ParentNode As TreeNode = TreeNode.PrevNode
+                        ' The parent's listing is rebuilt from the disk. When there is no parent,
+                        ' the whole tree is rebuilt instead of one node.
+                        Dim ParentNode As TreeNode = TreeNode.Parent
 
                         If (Not TreeNode.NextNode Is Nothing) Then
                             ' The selection is moved before Remove so that it never rests on the
@@ -794,10 +794,13 @@ Partial Public Class PrecisePacManager
             Case NodeType.Robot
                 Dim robotNum As Integer = TagObject.RobNum
                 If robotNum <= 0 Then Exit Select
-                ' This assumes that position RobNum - 1 in RobotPacArray holds robot RobNum. That
-                ' only holds if every lower-numbered robot loaded without error during the
-                ' controller expand.
-                Dim robot As RobotDef = CType(TagObject.Controller.RobotPacArray(TagObject.RobNum - 1), RobotDef)
+                ' The robot is found by its number, because a robot that failed to load during the
+                ' controller expand is missing from RobotPacArray.
+                Dim robot As RobotDef = Nothing
+                For Each oRobot As RobotDef In TagObject.Controller.RobotPacArray
+                    If oRobot.RobotNum = robotNum Then robot = oRobot
+                Next
+                If robot Is Nothing Then Exit Select
 
                 For Each Motor As MotorDef In robot.MotorPacArray
                     Dim xNode As New TreeNode

@@ -92,8 +92,7 @@ Public Module ProjectModuleMain
                 writer.Close()
             Case Resource.RemoteConfig
                 Call FtpPutFile(Fpath, FName, FData)
-                ' The 200 ms pause runs after every remote put, including one where FtpPutFile
-                ' gave up.
+                ' The 200 ms pause runs after every remote put that FtpPutFile finished.
                 Thread.Sleep(200)
         End Select
     End Sub
@@ -826,8 +825,8 @@ Public Module ProjectModuleMain
                     writer.Close()
                     writer = Nothing
                 End If
-                ' Three 550 replies in a row end the loop with no prompt, and the put is then left
-                ' undone. Other FTP errors ask the user whether to retry.
+                ' Three 550 replies in a row end the retries with no prompt. Other FTP errors ask
+                ' the user whether to retry. A put given up is passed on to the caller.
                 If ftpex.ReplyCode = 550 Then  '[] relies on specific lib error code
                     cnt = cnt + 1
                     If (cnt < 3) Then
@@ -843,6 +842,7 @@ Public Module ProjectModuleMain
                     End If
                 End If
                 cnt = 0  ' Explictly reset retry counter
+                Throw
 
             Catch ex As Exception
                 If Not writer Is Nothing Then
@@ -860,6 +860,7 @@ Public Module ProjectModuleMain
                     Thread.Sleep(1000)
                     Continue While
                 End If
+                Throw
             End Try
             Exit While
         End While
