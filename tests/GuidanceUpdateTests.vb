@@ -213,4 +213,82 @@ Public Class GuidanceUpdateTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ADataSetOrLogThatCannotBeWrittenIsReportedAsFailed()
+        Dim missing As String = Path.Combine(Path.GetTempPath(), "gu" & Guid.NewGuid().ToString("N"), "job.pau")
+        Dim t As Timer = AnswerDialogs(DialogResult.OK)
+        Try
+            Using f As New GuidanceUpdate.Form1
+                f.lbControllerList.Items.Add("127.0.0.1")
+                ' The folder does not exist, so neither file can be created.
+                Assert.Equal(-1, CInt(Run(f, "GPLSaveDataSet", missing)))
+                Assert.Equal(-1, CInt(Run(f, "GPLSaveLog", missing)))
+            End Using
+        Finally
+            t.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AFailedFirmwareUpdateStillEndsTheUpdateAndCountsTheLaterSteps()
+        ' The controller takes the image, then drops the command connection at the firmware update.
+        Dim root As String = Path.Combine(Path.GetTempPath(), "gu" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(root, "c1", "ROMDISK", "bin"))
+        Dim image As String = Path.Combine(root, "gpl.bin")
+        File.WriteAllText(image, "image")
+        Dim server As Process = Nothing
+        GuidanceUpdate.ProjectModuleMain.ftp = FtpTestServer.Start(FtpArgs("127.0.0.1", "{port}", Path.Combine(root, "c1"), "elradfmw"), server)
+        Dim t As Timer = AnswerDialogs(DialogResult.OK)
+        Try
+            Using fake As New FakeController(Function(line) As String
+                                                 If line.StartsWith("PC(907") Then Throw New IOException("link lost")
+                                                 Return FakeController.Reply("100000/400000")
+                                             End Function)
+                Using f As New GuidanceUpdate.Form1
+                    GuidanceUpdate.ProjectModuleMain.GPLComm = New Communications
+                    Assert.True(GuidanceUpdate.ProjectModuleMain.GPLComm.Connect("127.0.0.1", fake.Port))
+                    f.lbControllerList.Items.Add("127.0.0.1")
+                    f.txtGPL.Text = image
+                    f.chkSetTime.Checked = True
+                    f.lbConsole.Items.Add("Show Thread")
+                    f.ExecuteUpdate()
+                    Dim log As String = GuidanceUpdate.ProjectModuleMain.LogGlobal
+                    Assert.Contains("Firmware Update Failed", log)
+                    Assert.Contains("Set Time Error: Not Connected to Controller", log)
+                    Assert.Contains("Console Command Error: Not Connected to Controller", log)
+                    Assert.Contains("End of update at", log)
+                    Assert.Equal("3", f.lblErrCountValue.Text)
+                End Using
+            End Using
+        Finally
+            t.Stop()
+            server.Kill()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AProjectBackupWhoseListingFailsIsReportedAsFailed()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "gu" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(root, "ftp", "flash", "projects", "Demo"))
+        File.WriteAllText(Path.Combine(root, "ftp", "flash", "projects", "Demo", "Main.gpl"), "Module Main" & vbLf)
+        Directory.CreateDirectory(Path.Combine(root, "backup"))
+        Dim server As Process = Nothing
+        GuidanceUpdate.ProjectModuleMain.ftp = FtpTestServer.Start(FtpArgs("127.0.0.1", "{port}", Path.Combine(root, "ftp"), "elr"), server)
+        Dim t As Timer = AnswerDialogs(DialogResult.OK)
+        Try
+            Using f As New GuidanceUpdate.Form1
+                f.txtBackupFolder.Text = Path.Combine(root, "backup")
+                Assert.Equal(0, CInt(Run(f, "FTPInitialize", "127.0.0.1")))
+                ' The controller goes away before its projects are listed.
+                server.Kill()
+                server.WaitForExit()
+                Assert.Equal(-1, CInt(Run(f, "GPLBackupProjects", "127.0.0.1")))
+            End Using
+        Finally
+            t.Stop()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
 End Class

@@ -646,24 +646,38 @@ NextControllerFTP:
                 ' Step 7  Set Controller time if requested
                 '-------------------------------------------------------
                 If chkSetTime.Checked Then
+                    Try
 
-                    'Provide status message
-                    LogOperation("Set Controller Time:  " & GetGPLTime(), True)
+                        'Provide status message
+                        LogOperation("Set Controller Time:  " & GetGPLTime(), True)
 
-                    'Execute setup command
-                    Dim ObjResponse As MessageObj = GPLComm.SendCmd("pc(121,1,1,0)=""" & GetGPLTime() & """")
+                        'Execute setup command
+                        Dim ObjResponse As MessageObj = GPLComm.SendCmd("pc(121,1,1,0)=""" & GetGPLTime() & """")
 
 
-                    If ObjResponse IsNot Nothing Then
-                        LogOperation("Set Time REPLY: " & ObjResponse.objStatusDesc, True)
-                    Else
-                        LogOperation("Set Time DONE:  ", True)
-                    End If
+                        If ObjResponse IsNot Nothing Then
+                            LogOperation("Set Time REPLY: " & ObjResponse.objStatusDesc, True)
+                        Else
+                            LogOperation("Set Time DONE:  ", True)
+                        End If
+                    Catch ex As Exception
+                        LogOperation("Set Time Error: " & ex.Message, True)
+                        ErrCount += 1
+
+                    End Try
                 End If
 
                 ' Step 8 - Check for console console commands in installing vision
                 '----------------------------------------------------------
-                If rbConsoleEnd.Checked = True Then GplConsoleCmd()
+                If rbConsoleEnd.Checked = True Then
+                    Try
+                        GplConsoleCmd()
+                    Catch ex As Exception
+                        LogOperation("Console Command Error: " & ex.Message, True)
+                        ErrCount += 1
+
+                    End Try
+                End If
 
 
                 ' Step 9 - Restart application if required
@@ -932,8 +946,8 @@ NextControllerEnd:
 
 
     ''' <summary>
-    ''' File.CreateText overwrites any existing file. Write errors are swallowed and the function
-    ''' always returns 0.
+    ''' File.CreateText overwrites any existing file. A write error is shown to the user and returns
+    ''' -1; otherwise 0 is returned.
     ''' </summary>
     Private Function GPLSaveLog(ByVal FileName As String) As Integer
         Dim tsw As StreamWriter = Nothing
@@ -944,6 +958,8 @@ NextControllerEnd:
         Catch ex As Exception
             ' Closes the writer when the write failed after the file was opened.
             If tsw IsNot Nothing Then tsw.Close()
+            MessageBox.Show(ex.Message, "Save Log Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return -1
         End Try
     End Function
 

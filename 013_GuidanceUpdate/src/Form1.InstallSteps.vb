@@ -4,7 +4,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Writes the job settings as one "Key|value" or bare "Key" line per setting, in the form
     ''' GPLLoadDataset reads back. Backup options are written only when a backup folder is set. The
-    ''' restart line is written only when its box is checked and a project name is given.
+    ''' restart line is written only when its box is checked and a project name is given. A failed
+    ''' write is shown to the user and returns -1; otherwise 0 is returned.
     ''' </summary>
     Private Function GPLSaveDataSet(ByVal FileName As String) As Integer
 
@@ -99,7 +100,8 @@ Partial Public Class Form1
             If (Not writer Is Nothing) Then
                 writer.Close()
             End If
-            Exit Function
+            System.Windows.Forms.MessageBox.Show(Me, ex.Message, "Save Data Set Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return -1
         Finally
 
         End Try
@@ -555,12 +557,13 @@ Partial Public Class Form1
         End If
         'get projects
         Try
-            ' A failed listing leaves projects as Nothing, which skips the backup and returns 0.
+            ' A failed listing leaves projects as Nothing, which fails the backup with -1.
             projects = ProjectModuleMain.GetFTPDirectories("\flash\projects\")
         Catch e As Exception
             Exit Try
         End Try
         If (projects Is Nothing) Then
+            stat = -1
             GoTo Restore_Progress_Bar
         End If
         If (ProjectModuleMain.isInstallCancel = True) Then

@@ -326,8 +326,8 @@ Module ProjectModuleMain
 
     ''' <summary>
     ''' Login errors are ignored and the listing is still tried. A 550 reply (no such folder) ends
-    ''' the listing silently and any other error is shown; either way the entries gathered so far
-    ''' are returned, so this never returns Nothing.
+    ''' the listing silently and returns the entries gathered so far. Any other error is shown and
+    ''' returns Nothing.
     ''' </summary>
     Public Function GetFTPDirectories(ByVal Path As String) As ArrayList
         Dim entries As New ArrayList
@@ -366,6 +366,7 @@ Module ProjectModuleMain
         Catch ftpEx As FTPException When ftpEx.ReplyCode = 550
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Directory Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return Nothing
         End Try
         Return entries
     End Function
