@@ -835,6 +835,14 @@ Public Class CurrentStepControl
         Me.Testbusy = False
     End Sub
 
+    ''' <summary>Tells the operator that the hall sensor read an illegal state and the test is aborted.</summary>
+    Private Sub ShowIllegalHallState(ByVal HallEffect As Integer)
+        MessageBox.Show("Hall sensor failure.  There has been an illegal hall-effect" & Chr(13) & Chr(10) &
+                        "sensor reading.  Legal values are between 1 and 6." & Chr(13) & Chr(10) &
+                        "A value of " & HallEffect.ToString & " has been detected." & Chr(13) & Chr(10) &
+                        "Operation Aborted!", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
+    End Sub
+
     Private Sub HallTest()
         Dim I As Integer
         Dim J As Integer
@@ -884,10 +892,7 @@ Public Class CurrentStepControl
         ' off and the test aborted before indexing.
         If HallEffect = &H7 Or HallEffect = 0 Then
             Me.ClearHallTest()                         ' shut off the motor
-            MessageBox.Show("Hall sensor failure.  There has been an illegal hall-effect" & Chr(13) & Chr(10) &
-                            "sensor reading.  Legal values are between 1 and 6." & Chr(13) & Chr(10) &
-                            "A value of " & HallEffect.ToString & " has been detected." & Chr(13) & Chr(10) &
-                            "Operation Aborted!", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowIllegalHallState(HallEffect)
             Return
         End If
         ' Recorded under whatever hall state is read here, not in the order the segments are
@@ -914,10 +919,7 @@ Public Class CurrentStepControl
             HallEffect = (ReadDataIdInt(12600, Me.SelectedRobot, 0, Me.SelectedAxis, 0) And &HE0) / 31
             If HallEffect = &H7 Or HallEffect = 0 Then
                 Me.ClearHallTest()                         ' shut off the motor
-                MessageBox.Show("Hall sensor failure.  There has been an illegal hall-effect" & Chr(13) & Chr(10) &
-                                "sensor reading.  Legal values are between 1 and 6." & Chr(13) & Chr(10) &
-                                "A value of " & HallEffect.ToString & " has been detected." & Chr(13) & Chr(10) &
-                                "Operation Aborted!", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                ShowIllegalHallState(HallEffect)
                 Return
             End If
             Me.TestHallAngle(HallEffect) = Me.StartAngle
@@ -951,10 +953,7 @@ Public Class CurrentStepControl
             ' States 0 and 7 are rejected before indexing; 7 would also be past the end of
             ' TestHallAngle.
             If HallEffect = &H7 Or HallEffect = 0 Then
-                MessageBox.Show("Hall sensor failure.  There has been an illegal hall-effect" & Chr(13) & Chr(10) &
-                                "sensor reading.  Legal values are between 1 and 6." & Chr(13) & Chr(10) &
-                                "A value of " & HallEffect.ToString & " has been detected." & Chr(13) & Chr(10) &
-                                "Operation Aborted!", "Operation Aborted", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                ShowIllegalHallState(HallEffect)
                 TimerHallTest.Enabled = False       ' disable the timer
                 Me.ClearHallTest()                         ' shut off the motor
                 Return
