@@ -4,12 +4,8 @@ Imports Xunit
 
 Public Class CurrentLoopTests
 
-    Private Shared Function Connect(ByVal fake As FakeController) As Communications
-        Dim comm As New Communications
-        Assert.True(comm.Connect("127.0.0.1", fake.Port))
-        Globals.GPLCOMM = comm
-        Return comm
-    End Function
+    Private Shared ReadOnly keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    Private Shared ReadOnly lostFocus As Reflection.MethodInfo = GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
     ''' <summary>A data-ID controller: PD answers from the table (0 when absent), PC stores.</summary>
     Private Shared Function Answer(ByVal ids As Dictionary(Of String, String), ByVal line As String) As String
@@ -26,7 +22,7 @@ Public Class CurrentLoopTests
     Public Sub CountsPerElectricalCycleIsCountsPerRevOverPolePairsAndWrittenToTheAxis()
         Dim ids As New Dictionary(Of String, String) From {{"10203,1,0,2", "8000"}, {"10651,1,0,2", "4"}}
         Using fake As New FakeController(Function(line) Answer(ids, line))
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Assert.Equal(2000.0, CurrentLoopWizard.ComputeCountsPerCycle(1, 2))
             Assert.Equal("2000", ids("10652,1,0,2"))
             comm.DisConnect()
@@ -39,7 +35,7 @@ Public Class CurrentLoopTests
     Public Sub PastingFromThePidBufferSetsTheGains()
         Dim ids As New Dictionary(Of String, String)
         Using fake As New FakeController(Function(line) Answer(ids, line))
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Dim host As New Form
             Dim pid As New PIDControl With {.SelectedRobot = 1, .SelectedAxis = 3}
             host.Controls.Add(pid)
@@ -67,7 +63,7 @@ Public Class CurrentLoopTests
         Dim ids As New Dictionary(Of String, String) From {{"111,0,0,0", "2"}, {"2000,1,0,0", "2"}, {"2000,2,0,0", "2"}, {"3504,2,0,0", "12.5,40"},
             {"116,0,0,2", "7"}, {"10105,1,0,1", "10001"}, {"10106,1,0,1", "10002"}, {"10107,1,0,1", "10003"}}
         Using fake As New FakeController(Function(line) Answer(ids, line))
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Globals.IsConnected = True
             Dim joint As New wzdJointCartesian
             joint.Show()
@@ -98,7 +94,7 @@ Public Class CurrentLoopTests
     Public Sub FixScaleFactorsMakesANegativeOnePositiveAndKeepsTheAxisDirection()
         Dim ids As New Dictionary(Of String, String) From {{"2000,1,0,0", "2"}, {"2300,1,0,1", "100"}, {"2300,1,0,2", "-50"}, {"10202,1,0,2", "1"}, {"10609,1,0,2", "-1"}}
         Using fake As New FakeController(Function(line) Answer(ids, line))
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             ' As the Quick Home page's Fix Scale Factors button opens it.
             Dim dlg As New dlgFixScaleFactors(1)
             dlg.Show()
@@ -124,7 +120,7 @@ Public Class CurrentLoopTests
                 If line.StartsWith("PC(906,") Then started = ids("906,0,0,0") : ids("906,0,0,0") = "0"
                 Return r
             End Function)
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Dim wiz As New wzdFirmwareUpdate
             Dim copied As String = Nothing
             Dim disconnected As Boolean = False
@@ -147,7 +143,7 @@ Public Class CurrentLoopTests
     Public Sub OlderCurrentLoopWizardRunOncePlotsTheLogOfThatRunInOneViewer()
         Dim ids As New Dictionary(Of String, String) From {{"14000,0,0,0", "1"}, {"111,0,0,0", "1"}, {"2000,1,0,0", "1"}, {"10656,1,0,1", "0.5"}, {"10657,1,0,1", "0.2"}}
         Using fake As New FakeController(Function(line) Answer(ids, line))
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Globals.IsConnected = True
             Globals.GPLControllerVersion = "3"
             Dim wzd As New wzdCurrentLoopBak
@@ -215,7 +211,7 @@ Public Class CurrentLoopTests
                 If stuckReads > 0 Then stuckReads -= 1 : state = 1
                 Return FakeController.Reply("12600,1,0,1,""""=" & state * 32)
             End Function)
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             cs = New CurrentStepControl With {.GplMode = CurrentStepControl.GplOperationMode.HallTestMode, .SelectedRobot = 1, .SelectedAxis = 1}
             host.Controls.Add(cs)
             host.Show()
@@ -244,8 +240,6 @@ Public Class CurrentLoopTests
         host.Show()
         Dim sent As New List(Of Integer)
         AddHandler setup.GPLSettingsChanges, Sub(rev, idx, config) sent.Add(config)
-        Dim keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Dim lostFocus As Reflection.MethodInfo = GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         ' Config 3 with the third filter (code 0x40 plus the enable bit).
         setup.GPLUpdateSettings(4000, 1, &H53)
         keyDown.Invoke(setup.txtCntRev, {New KeyEventArgs(Keys.Enter)})
@@ -267,7 +261,7 @@ Public Class CurrentLoopTests
                 Dim angle As Integer = CInt(ids("14504,0,0,0"))
                 Return FakeController.Reply("12600,1,0,1,""""=" & If(angle >= badFrom, 7, angle \ 60 Mod 6 + 1) * 32)
             End Function)
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Dim host As New Form
             Dim cs As New CurrentStepControl With {.GplMode = CurrentStepControl.GplOperationMode.HallTestMode, .SelectedRobot = 1, .SelectedAxis = 1}
             host.Controls.Add(cs)
@@ -290,13 +284,11 @@ Public Class CurrentLoopTests
     Public Sub TorquePercentOutsideTheSliderRangeIsRefusedAndNotWritten()
         Dim ids As New Dictionary(Of String, String) From {{"14511,0,0,0", "50"}}
         Using fake As New FakeController(Function(line) Answer(ids, line))
-            Dim comm As Communications = Connect(fake)
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Dim host As New Form
             Dim cs As New CurrentStepControl
             host.Controls.Add(cs)
             host.Show()
-            Dim keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Dim lostFocus As Reflection.MethodInfo = GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Dim answers As System.Windows.Forms.Timer = DialogAnswer.AnswerDialogs(DialogResult.OK)
             cs.txtPercent.Text = "250"
             lostFocus.Invoke(cs.txtPercent, {EventArgs.Empty})

@@ -184,7 +184,7 @@ Public Class GuidanceUpdateTests
     End Sub
 
     <Fact>
-    Public Sub BackupsReportAMissingConfigFolderAndSkipOnlyAnEmptyProject()
+    Public Sub BackupsReportAMissingConfigFolderOrAFailedListingAndSkipOnlyAnEmptyProject()
         Dim root As String = Path.Combine(Path.GetTempPath(), "gu" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(root, "ftp", "flash", "projects", "Archive"))
         Directory.CreateDirectory(Path.Combine(root, "ftp", "flash", "projects", "Demo"))
@@ -205,10 +205,14 @@ Public Class GuidanceUpdateTests
                 Assert.Equal(0, CInt(Run(f, "GPLBackupProjects", "127.0.0.1")))
                 Assert.Contains("\flash\projects\Archive - Skipped", GuidanceUpdate.ProjectModuleMain.LogGlobal)
                 Assert.Equal("Module Main" & vbLf, File.ReadAllText(Path.Combine(root, "backup", "Demo", "Main.gpl")))
+                ' The controller goes away before its projects are listed.
+                server.Kill()
+                server.WaitForExit()
+                Assert.Equal(-1, CInt(Run(f, "GPLBackupProjects", "127.0.0.1")))
             End Using
         Finally
             t.Stop()
-            server.Kill()
+            If Not server.HasExited Then server.Kill()
             Directory.Delete(root, True)
         End Try
     End Sub
@@ -263,30 +267,6 @@ Public Class GuidanceUpdateTests
         Finally
             t.Stop()
             server.Kill()
-            Directory.Delete(root, True)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub AProjectBackupWhoseListingFailsIsReportedAsFailed()
-        Dim root As String = Path.Combine(Path.GetTempPath(), "gu" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(root, "ftp", "flash", "projects", "Demo"))
-        File.WriteAllText(Path.Combine(root, "ftp", "flash", "projects", "Demo", "Main.gpl"), "Module Main" & vbLf)
-        Directory.CreateDirectory(Path.Combine(root, "backup"))
-        Dim server As Process = Nothing
-        GuidanceUpdate.ProjectModuleMain.ftp = FtpTestServer.Start(FtpArgs("127.0.0.1", "{port}", Path.Combine(root, "ftp"), "elr"), server)
-        Dim t As Timer = AnswerDialogs(DialogResult.OK)
-        Try
-            Using f As New GuidanceUpdate.Form1
-                f.txtBackupFolder.Text = Path.Combine(root, "backup")
-                Assert.Equal(0, CInt(Run(f, "FTPInitialize", "127.0.0.1")))
-                ' The controller goes away before its projects are listed.
-                server.Kill()
-                server.WaitForExit()
-                Assert.Equal(-1, CInt(Run(f, "GPLBackupProjects", "127.0.0.1")))
-            End Using
-        Finally
-            t.Stop()
             Directory.Delete(root, True)
         End Try
     End Sub

@@ -4,7 +4,8 @@ Imports Xunit
 
 Public Class PrivaDorTests
 
-    Private Shared Function Connect(ByVal fake As FakeController) As Communications
+    ''' <summary>Connects to the fake controller as PrivaDor's command link.</summary>
+    Friend Shared Function Connect(ByVal fake As FakeController) As Communications
         Dim comm As New Communications
         Assert.True(comm.Connect("127.0.0.1", fake.Port))
         Globals.GPLCOMM = comm

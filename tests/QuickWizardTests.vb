@@ -117,9 +117,7 @@ Public Class QuickWizardTests
     Public Sub HomeLimitSaveThatTheControllerReportsFailedIsNotMarkedComplete()
         ' The flash status read (910) answers an error, as when writing to flash failed.
         Using fake As New FakeController(Function(line) If(line.StartsWith("PD 910"), FakeController.Reply("", "-1,""Flash write failed"""), FakeController.Reply("0,0,0,0,""""=0")))
-            Dim comm As New TcpGplEdit.Communications
-            Assert.True(comm.Connect("127.0.0.1", fake.Port))
-            Globals.GPLCOMM = comm
+            Dim comm As TcpGplEdit.Communications = PrivaDorTests.Connect(fake)
             Dim wiz As New wzdQuickHomeLimit
             comm.DataModified = True
             Dim answer As Timer = DialogAnswer.AnswerDialogs(DialogResult.Yes)

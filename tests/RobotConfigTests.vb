@@ -68,9 +68,7 @@ Public Class RobotConfigTests
                                              If line.StartsWith("PD 2002") Then Return FakeController.Reply("2002,1,0,0,""""=""Gantry""")
                                              Return FakeController.Reply("0,0,0,0,""""=0")
                                          End Function)
-            Dim comm As New Communications
-            Assert.True(comm.Connect("127.0.0.1", fake.Port))
-            Globals.GPLCOMM = comm
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Globals.IsConnected = True
             Try
                 Dim wzd As New wzdPosLoop
@@ -134,9 +132,7 @@ Public Class RobotConfigTests
                                              If key.StartsWith("2013,") Then Return FakeController.Reply(key & ",""""=1")
                                              Return FakeController.Reply("0,0,0,0,""""=0")
                                          End Function)
-            Dim comm As New Communications
-            Assert.True(comm.Connect("127.0.0.1", fake.Port))
-            Globals.GPLCOMM = comm
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Globals.IsConnected = True
             Globals.GPLControllerVersion = "3.169"
             Try
@@ -233,9 +229,7 @@ Public Class RobotConfigTests
                                              If line.StartsWith("Show Global replystr1 ") Then Return FakeController.Reply("Axis not homed")
                                              Return FakeController.Reply("")
                                          End Function)
-            Dim comm As New Communications
-            Assert.True(comm.Connect("127.0.0.1", fake.Port))
-            Globals.GPLCOMM = comm
+            Dim comm As Communications = PrivaDorTests.Connect(fake)
             Dim wzd As New wzdPosLoop
             wzd.SelectedRobot = 1
             wzd.SelectedAxis = 1
